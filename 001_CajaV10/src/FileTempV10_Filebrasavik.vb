@@ -1,0 +1,22 @@
+Imports System.IO
+Partial Module FileTempV10_Filebrasavik
+    Function CreaFile_brasavik(ByVal RutaArchivo As String) As Boolean
+        Try
+            ' OpenOrCreate does not truncate, so an existing longer file keeps its trailing bytes.
+            Dim oFile As New System.IO.FileStream(RutaArchivo, _
+                                                  System.IO.FileMode.OpenOrCreate)
+            Dim oWriter As New _
+                System.IO.BinaryWriter(oFile)
+            oWriter.Seek(0, SeekOrigin.Begin)
+            oWriter.Write(Filebrasavik)
+
+            oWriter.Close()
+            oFile.Close()
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+
+    End Function
+End Module
