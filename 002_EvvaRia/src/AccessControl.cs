@@ -582,7 +582,7 @@ namespace EvvaRia
         /// <param name="Usuario">Nombre de la cuenta de usuario</param>
         /// <param name="Password">Contraseña de cuenta de usuario</param>
         /// <returns></returns>
-        public string Access_Conexion(string DataBaseDataSource, string Usuario, string Password)
+        public string Access_Conexion(string DataBaseDataSource, string Usuario = "", string Password = "")
         {
             string Conexion;
             Conexion = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + DataBaseDataSource + ";User Id=" + Usuario + ";Password=" + Password;

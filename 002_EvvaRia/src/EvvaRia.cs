@@ -5,7 +5,7 @@ using System.Data;
 using System.Data.OleDb;
 using System.IO;
 using EvvaRia;
-using DbControlEBS;
+using static EvvaRia.DbControlEBS;
 using PersonInfoEBS;
 
 namespace EvvaRia
