@@ -10,6 +10,7 @@ Class AccessControl
     Public LoggesAccess As Boolean = False
 
     Public DBconect As New OleDbConnection
+    Private AccessHerramientas As New Global.EvvaRia.AccessControl
     Public ConexionAbierta As Boolean = False
 
     Public Function CreateStructure(ByVal Conexion As String) As Boolean

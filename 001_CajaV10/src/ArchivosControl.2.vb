@@ -3,7 +3,7 @@ Imports System.IO
 ''' <summary>
 ''' Conjunto de funciones que manipulan archivos en unidad de disco duro del equipo cliente o en red local o en internet para lectura o escritura de datos
 ''' </summary>
-Module ArchivosControl
+Partial Module ArchivosControl
 
     ''' <summary>
     ''' Función para abrir archivo de texto colocado en el directorio local del equipo para lectura de datos

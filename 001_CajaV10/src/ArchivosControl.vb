@@ -1,6 +1,6 @@
 Imports System.IO
 
-Module ArchivosControl
+Partial Module ArchivosControl
     ''' <summary>
     ''' Reads the whole file with the system default ANSI code page and rejoins the lines with CRLF.
     ''' Any error, such as a missing file, returns an empty string.
@@ -30,7 +30,7 @@ Module ArchivosControl
         End Try
         Return NuevoTexto
     End Function
-    Public Function CreaArchivo(ByVal RutaArchivo As String, ByVal Contenido As String, ByVal AñadirLinea As Boolean) As Boolean
+    Public Function CreaArchivo(ByVal RutaArchivo As String, ByVal Contenido As String, Optional ByVal AñadirLinea As Boolean = False) As Boolean
         Dim Arc2 As StreamWriter
         ' The old text must be read before the StreamWriter below opens the file, because opening
         ' it with append False empties the file.

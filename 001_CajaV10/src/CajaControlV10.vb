@@ -219,7 +219,7 @@ Module CajaControlV10
             CajaV10.LABEL_Cliente.Text = "VENTA PUBLICO EN GENERAL"
             ' The customer with CUSTOMER_ID 0 stands for the general public. If it is absent from
             ' DtCliente, ClienteId stays "0".
-            DtClienteDetalle = SelectDataTable(DtCliente, "CUSTOMER_ID=" & ClienteId)
+            DtClienteDetalle = SelectDataTable(DtCliente, "CUSTOMER_ID=" & ClienteId, "")
             If DtClienteDetalle.Rows.Count > 0 Then
                 ClienteId = Trim(DtClienteDetalle.Rows(0).Item("numero_cliente"))
             Else
@@ -567,8 +567,8 @@ Module CajaControlV10
             ' The order is inserted first because the ticket row needs its id, and every sale line
             ' and the payment hang off these two ids.
             NumOrden = 0
-            NumOrden = InsertaTabla_REGISTRO_ORDENES(1, 1, 1, "X")
-            NumTicket = InsertaTabla_REGISTRO_TICKETS(NumOrden)
+            NumOrden = InsertaTabla_REGISTRO_ORDENES(1, 1, 1, "X", 1, 1)
+            NumTicket = InsertaTabla_REGISTRO_TICKETS(NumOrden, 1, 1)
 
             ' Any failed line insert sets NumTicket to 0 and stops the loop. Lines already
             ' inserted are not removed here, and the payment is never recorded.
@@ -624,7 +624,7 @@ Module CajaControlV10
             ' The payment is written only when every line went in. A return of 0 always means the
             ' sale was not fully registered.
             If NumTicket <> 0 Then
-                If InsertaTabla_REGISTRO_PAGOS(NumTicket, FORMA_PAGO, MONEDA_HOME, MONEDA_CLIENTE, TIPO_CAMBIO, IMPORTE) = True Then
+                If InsertaTabla_REGISTRO_PAGOS(NumTicket, FORMA_PAGO, MONEDA_HOME, MONEDA_CLIENTE, TIPO_CAMBIO, IMPORTE, 1) = True Then
                 Else
                     MsgBox("Error al Registrar la venta")
                     NumTicket = 0

@@ -19,10 +19,10 @@ Public Class Fondo
     ''' </summary>
     Public Sub LogUser()
         Try
-            Dim F = New EvvaRia.FORM_Login(SistemaCaption:="CajaV10", RutaData:=SeguridadControl.RutaData, RutaTemplate:=SeguridadControl.RutaDataTemplate)
+            Dim F = New EvvaRia.FORM_Login(AppId:="CajaV10", RutaData:=SeguridadControl.RutaData, RutaDataTemplate:=SeguridadControl.RutaDataTemplate)
             F.ShowDialog()
             SeguridadControl.UsuarioActivo = F.UsuarioPublico 'Contiene los datos del usuario activo
-            SeguridadControl.Login(Usubver:=SeguridadControl.UsuarioActivo.UserName, PasswordVer:=SeguridadControl.UsuarioActivo.Password)
+            SeguridadControl.Login(Usuario:=SeguridadControl.UsuarioActivo.UserName, Password:=SeguridadControl.UsuarioActivo.Password)
         Catch ex As Exception
             MsgBox(ex.Message)
             MostrarUser.Enabled = True
@@ -37,7 +37,7 @@ Public Class Fondo
     Private Sub Fondo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CajaControlV10.FechaSistema = Date.Today
         Dim oToday = New EvvaRia.VersionEBS
-        CajaControlV10.VersionSistema = oToday.VersionApp(versiondb:=2.6, ProductApp:=Application.ProductName)
+        CajaControlV10.VersionSistema = oToday.VersionApp(version:=2.6, AppId:=Application.ProductName)
 
         ' When started with the argument VERSION, the program quits here, after the version has
         ' been computed and before any dialog or configuration step.

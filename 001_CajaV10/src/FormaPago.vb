@@ -200,9 +200,9 @@ Public Class FormaPago
         For t0 = 0 To DtFormasPagoCuenta.Rows.Count - 1
             If DtFormasPagoCuenta.Rows(t0)("FORMA_PAGO") = Nombre And _
                 DtFormasPagoCuenta.Rows(t0)("MONTO") = MontoEdit And _
-                DtFormasPagoCuenta(t0)("AUTORIZACION") = AutorizacionEdit And _
-                DtFormasPagoCuenta(t0)("REFERENCIA") = ReferenciaEdit And _
-                DtFormasPagoCuenta(t0)("BANCO") = BancoEdit Then
+                DtFormasPagoCuenta.Rows(t0)("AUTORIZACION") = AutorizacionEdit And _
+                DtFormasPagoCuenta.Rows(t0)("REFERENCIA") = ReferenciaEdit And _
+                DtFormasPagoCuenta.Rows(t0)("BANCO") = BancoEdit Then
 
                 'encontre la forma de pago borro la fila de detalle de cuentas
                 DtFormasPagoCuenta.Rows(t0).Delete()
@@ -754,9 +754,9 @@ Public Class FormaPago
                     ' after it.
                     If DtFormasPagoCuenta.Rows(t0)("FORMA_PAGO") = Nombre And _
                         DtFormasPagoCuenta.Rows(t0)("MONTO") = MontoEdit And _
-                        DtFormasPagoCuenta(t0)("AUTORIZACION") = AutorizacionEdit And _
-                        DtFormasPagoCuenta(t0)("REFERENCIA") = ReferenciaEdit And _
-                        DtFormasPagoCuenta(t0)("BANCO") = BancoEdit Then
+                        DtFormasPagoCuenta.Rows(t0)("AUTORIZACION") = AutorizacionEdit And _
+                        DtFormasPagoCuenta.Rows(t0)("REFERENCIA") = ReferenciaEdit And _
+                        DtFormasPagoCuenta.Rows(t0)("BANCO") = BancoEdit Then
                         'encontre la forma de pago a editar
                         DtFormasPagoCuenta.Rows(t0)("MONTO") = Val(DtFormasPagoCuenta.Rows(t0)("MONTO")) - Val(MontoEdit)
                         DtFormasPagoCuenta.Rows(t0)("MONTO") = Val(DtFormasPagoCuenta.Rows(t0)("MONTO")) + Val(TotalCapturadoFormaPago)

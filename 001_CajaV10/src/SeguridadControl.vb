@@ -90,9 +90,9 @@ Module SeguridadControl
     Public RutaDataTemplate As String = Application.StartupPath & "\DataTemplate"
 
     'OBJETOS DE ACCESO
-    Public UsuarioActivo As New EvvaRia.AccesoEBS.Usuario
-    Public RolActivo As New EvvaRia.AccesoEBS.RolEBS
-    Public PermisosActivos As New EvvaRia.AccesoEBS.PermisosEBS
+    Public UsuarioActivo As New EvvaRia.EvvaRia.AccesoEBS.Usuario
+    Public RolActivo As New EvvaRia.EvvaRia.AccesoEBS.RolEBS
+    Public PermisosActivos As New EvvaRia.EvvaRia.AccesoEBS.PermisosEBS
 
     Function Login(ByVal Usuario As String, _
                      ByVal Password As String)
