@@ -105,6 +105,7 @@ namespace EvvaRia
                 else
                 {
                     this.TablasUsuarios.CargaScriptXml(this.RutaDataTemplate + "\\USUARIOS.xml");
+                    this.TablaUsuario = this.TablasUsuarios["USUARIO"];
                     if (!File.Exists(this.RutaDB))
                     {
                         CreateTablesEBS ct = new CreateTablesEBS(this.AppId, this.User);
@@ -184,7 +185,6 @@ namespace EvvaRia
                         for (int i = 0; i < dt2.Rows.Count; i++)
                         {
                             Users[i] = ConsultaUsuario(Convert.ToString(dt2.Rows[i]["RowId"]).Trim());
-                            AgregaUsuario(Users[i]);
                         }
                     }
                     else
@@ -256,6 +256,7 @@ namespace EvvaRia
                         r["EMAIL"] = email;
                         ct.Insert(r, this.RutaDB);                        
                     }
+                    else return false;
                     userId = UsuarioId(userName);
                     Usuario user = new Usuario();
                     user.UserId = userId;
@@ -665,7 +666,7 @@ namespace EvvaRia
                         }
                     }
                     Log("Agregar nombres");
-                    persona.Nombre = this.Nombres;
+                    persona.Nombre = PersonNames;
                     persona.Credencial = PersonCredencials;
                     AgregaPersona(persona);
                     return true;

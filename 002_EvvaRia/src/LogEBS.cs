@@ -87,15 +87,15 @@ namespace EvvaRia
 
 
 				//	Verificar archivo en fecha de LOG
-				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log")))
+				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
 				{
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today + " ; " + DateTime.Today.TimeOfDay, true);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
 				}
 				else
 				{
 					//Si no existe el archivo LOG se crea uno con el mensaje
 
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today + " ; " + DateTime.Today.TimeOfDay, false);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
 				}
 
 
@@ -161,15 +161,15 @@ namespace EvvaRia
 
 
 				//	Verificar archivo en fecha de LOG
-				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log")))
+				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
 				{
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today + " ; " + DateTime.Today.TimeOfDay, true);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
 				}
 				else
 				{
 					//Si no existe el archivo LOG se crea uno con el mensaje
 
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Today.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today + " ; " + DateTime.Today.TimeOfDay, false);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
 				}
 
 
