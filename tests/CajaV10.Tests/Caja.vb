@@ -1,0 +1,142 @@
+Imports System.Collections.Generic
+Imports CajaV10
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Lo que hace el usuario con la caja en las pruebas: la carpeta del programa es la de las
+''' pruebas (Application.StartupPath); los cuadros se contestan como lo haría el usuario, en orden.
+''' </summary>
+Module Caja
+    Public ReadOnly Ruta As String = Application.StartupPath
+    Private ReadOnly Pendientes As New Queue(Of Object)
+    Private WithEvents Reloj As New Timer With {.Interval = 30}
+    Public Errores As New List(Of Exception)
+
+    ''' <summary>
+    ''' Cada respuesta contesta el siguiente cuadro: un MsgBoxResult para un MsgBox, un texto para un
+    ''' InputBox, o En(Of forma)(acción) para un formulario modal del programa.
+    ''' </summary>
+    Public Sub Responder(ByVal ParamArray Respuestas() As Object)
+        For Each R In Respuestas
+            Pendientes.Enqueue(R)
+        Next
+        Reloj.Start()
+    End Sub
+
+    Public Function SinResponder() As Integer
+        Return Pendientes.Count
+    End Function
+
+    ''' <summary>Respuesta para un formulario modal del programa de tipo T.</summary>
+    Public Function En(Of T As Form)(ByVal Accion As Action(Of T)) As Object
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(F) Accion(CType(F, T)))
+    End Function
+
+    Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
+        If Pendientes.Count = 0 Then Reloj.Stop() : Return
+        Dim R = Pendientes.Peek()
+        Dim F As Form = Nothing
+        For Each Abierta As Form In Application.OpenForms
+            If Abierta.Visible AndAlso Abierta.Modal Then F = Abierta
+        Next
+        If F Is Nothing Then Return
+        If TypeOf R Is KeyValuePair(Of Type, Action(Of Form)) Then
+            Dim P = CType(R, KeyValuePair(Of Type, Action(Of Form)))
+            If Not P.Key.IsInstanceOfType(F) Then Return
+            Pendientes.Dequeue()
+            F.BeginInvoke(P.Value, F)
+        ElseIf F.GetType().Assembly Is GetType(Form).Assembly OrElse F.GetType().Assembly Is GetType(Interaction).Assembly Then
+            Pendientes.Dequeue()
+            If TypeOf R Is String Then
+                Controles(F).OfType(Of TextBox).First().Text = R
+                F.BeginInvoke(New Action(AddressOf Controles(F).OfType(Of Button).First(Function(B) B.Text = "OK").PerformClick))
+            Else
+                F.DialogResult = CInt(R)
+            End If
+        End If
+    End Sub
+
+    Private Function Controles(ByVal C As Control) As IEnumerable(Of Control)
+        Dim Lista As New List(Of Control)
+        For Each H As Control In C.Controls
+            Lista.Add(H)
+            Lista.AddRange(Controles(H))
+        Next
+        Return Lista
+    End Function
+
+    ''' <summary>
+    ''' La carpeta como recién instalada: sin datos, configuración ni tickets; con el catálogo que
+    ''' guarda el programa de catálogo (dos productos).
+    ''' </summary>
+    Public Sub Instalar()
+        For Each D In {"Data", "Tickets", "Cortes", "Cierres", "FondosCaja", "RetirosCaja"}
+            If Directory.Exists(Ruta & "/" & D) Then Directory.Delete(Ruta & "/" & D, True)
+        Next
+        For Each A In Directory.GetFiles(Ruta, "*.txt").Concat(Directory.GetFiles(Ruta, "*.red"))
+            File.Delete(A)
+        Next
+        Directory.CreateDirectory(Ruta & "/Data")
+        Directory.CreateDirectory(Ruta & "/DataTemplate")
+        For Each A In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory & "/DataTemplate")
+            File.Copy(A, Ruta & "/DataTemplate/" & Path.GetFileName(A), True)
+        Next
+        Dim Dt As New DataTable("CATALOGO_PRECIOS")
+        For Each C In {"LISTA_PRECIOS_ID", "ORGANIZACION_ID", "PRODUCTO_ID", "ARTICULO_ID", "DESCRIPCION", "UNIDAD_CODE", "UNIDAD", "PRECIO", "CODIGO_BARRA", "DESCUENTO", "LOCALIZADOR"}
+            Dt.Columns.Add(C)
+        Next
+        Dt.Rows.Add("1", "1", "10", "100", "JABON", "PZA", "PIEZA", "10.00", "7501", "0", "A1")
+        Dt.Rows.Add("1", "1", "11", "101", "CREMA", "PZA", "PIEZA", "25.00", "7502", "0", "A2")
+        Dim Ds As New DataSet
+        Ds.Tables.Add(Dt)
+        Ds.WriteXml(Ruta & "/Data/CatArt.xml")
+        Ds.WriteXml(Ruta & "/Data/ProductosDetalle.xml")
+    End Sub
+
+    ''' <summary>
+    ''' El arranque del programa, como lo hace el usuario. El primero pasa por la configuración
+    ''' (sucursal 1, caja 1, impresora en archivo) y el registro de la caja; luego la fecha del
+    ''' negocio y el login de Admin.
+    ''' </summary>
+    Public Function Arrancar(Optional ByVal Primero As Boolean = True) As Fondo
+        If Primero Then
+            Responder(En(Of Configuracion)(Sub(C)
+                                               C.TEXTBOX_GrupoEmpresa.Text = "GRUPO"
+                                               C.TEXTBOX_Empresa.Text = "EMPRESA"
+                                               C.TEXTBOX_Sucursal.Text = "1"
+                                               C.TEXTBOX_Caja.Text = "1"
+                                               C.TEXTBOX_EncabezadoTicket.Text = "TIENDA DEMO"
+                                               C.TEXTBOX_PieTicket.Text = "GRACIAS"
+                                               C.CHECK_RutaPrinter.Checked = True
+                                               C.TEXTBOX_RutaPrinter.Text = Ruta & "/Impresora.prn"
+                                               C.BOTON_Aplicar.PerformClick()
+                                           End Sub),
+                      MsgBoxResult.Retry, "<ADMIN_PASSWORD>", "CAJA PRINCIPAL", MsgBoxResult.Ok)
+        End If
+        Responder(En(Of FechaSistemaPDV)(Sub(F) F.BOTON_Aceptar.PerformClick()), MsgBoxResult.Ok, Login("Admin", "Admin2014"))
+        AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
+        Global.CajaV10.My.MyProject.Forms.Fondo = Nothing
+        Dim Principal = Global.CajaV10.My.MyProject.Forms.Fondo
+        Principal.Show()
+        Esperar(Function() SinResponder() = 0)
+        Return Principal
+    End Function
+
+    Public Function Login(ByVal Usuario As String, ByVal Contraseña As String) As Object
+        Return En(Of Global.EvvaRia.FORM_Login)(Sub(L)
+                                                   L.TEXTBOX_Usuario.Text = Usuario
+                                                   L.TEXTBOX_Contraseña.Text = Contraseña
+                                                   L.BOTON_IniciarSesion.PerformClick()
+                                               End Sub)
+    End Function
+
+    ''' <summary>Deja correr la interfaz hasta que se cumpla la condición (o 20 s).</summary>
+    Public Sub Esperar(ByVal Condicion As Func(Of Boolean))
+        Dim Limite = Now.AddSeconds(20)
+        Do Until Condicion() OrElse Now > Limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+End Module
