@@ -97,7 +97,7 @@ Module Caja
     ''' <summary>
     ''' El arranque del programa, como lo hace el usuario. El primero pasa por la configuración
     ''' (sucursal 1, caja 1, impresora en archivo) y el registro de la caja; luego la fecha del
-    ''' negocio y el login de Admin.
+    ''' negocio y el login de Admin. Los siguientes contestan lo que pida el programa (Responder antes).
     ''' </summary>
     Public Function Arrancar(Optional ByVal Primero As Boolean = True) As Fondo
         If Primero Then
@@ -113,8 +113,8 @@ Module Caja
                                                C.BOTON_Aplicar.PerformClick()
                                            End Sub),
                       MsgBoxResult.Retry, "<ADMIN_PASSWORD>", "CAJA PRINCIPAL", MsgBoxResult.Ok)
+            Responder(En(Of FechaSistemaPDV)(Sub(F) F.BOTON_Aceptar.PerformClick()), MsgBoxResult.Ok, Login("Admin", "Admin2014"))
         End If
-        Responder(En(Of FechaSistemaPDV)(Sub(F) F.BOTON_Aceptar.PerformClick()), MsgBoxResult.Ok, Login("Admin", "Admin2014"))
         AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
         Global.CajaV10.My.MyProject.Forms.Fondo = Nothing
         Dim Principal = Global.CajaV10.My.MyProject.Forms.Fondo
