@@ -55,4 +55,14 @@ Public Class InicioTests
         AC.InsertInTabla(Cnx, "T", {"NOMBRE"}, {"CHAR(20)"}, {"C"})
         Assert.Equal(Of Object)(1, AC.QueryExe(Cnx, "SELECT * FROM T").Rows(0)("ID"))
     End Sub
+
+    <Fact>
+    Public Sub CadaFormaSeConstruyeConSusRecursos()
+        For Each T In GetType(Fondo).Assembly.GetTypes().Where(Function(X) X.IsSubclassOf(GetType(Form)))
+            Using F = CType(Activator.CreateInstance(T), Form)
+                Assert.NotNull(F)
+            End Using
+        Next
+        Assert.NotNull(Global.CajaV10.My.Resources.Resources.Crystal_Clear_action_find)
+    End Sub
 End Class
