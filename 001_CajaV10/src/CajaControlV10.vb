@@ -73,7 +73,7 @@ Module CajaControlV10
         CreaArchivo(Application.StartupPath + "\CopiasTicket.txt", CopiasTicket)
         CreaArchivo(Application.StartupPath + "\AbrirCajon.txt", AbrirCajon)
         CreaArchivo(Application.StartupPath + "\AplicarImpuesto.txt", AplicarImpuesto)
-        CreaArchivo(Application.StartupPath + "\PorcentajeIVA.txt", ImpuestoPorciento)
+        CreaArchivo(Application.StartupPath + "\ImpuestoPorciento.txt", ImpuestoPorciento)
         CreaArchivo(Application.StartupPath + "\RutaPrinter.txt", RutaPrinter)
         CreaArchivo(Application.StartupPath + "\Printer.txt", Printer)
         CreaArchivo(Application.StartupPath + "\AccionProductoNoEncontrado.txt", AccionProductoNoEncontrado)
