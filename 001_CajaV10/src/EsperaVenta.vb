@@ -88,8 +88,8 @@ Public Class EsperaVenta
         TIMER_ExeAplicaVenta.Enabled = False
         Try
             Dim TicketActual As Integer = 0
-            ' TotalPagado and TotalPagar are label text; TotalPagar is also the amount printed as
-            ' change at the end.
+            ' TotalPagado and TotalPagar are label text; TotalPagar is the sale total minus the amount
+            ' paid, so its negation is the change printed and shown at the end.
             Dim RegistroTicket As String = "", TotalPagado As String = CobrarVenta.LABEL_TotalPagado.Text, TotalPagar As String = CobrarVenta.LABEL_TotalPagar.Text, CambioTotal As String = "0"
             Dim DtPrecioAplicar As New DataTable, MontoTotalDeCompra As Double = 0
             DtPrecioAplicar = AC_TMP.QueryExe(ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
@@ -420,7 +420,7 @@ Public Class EsperaVenta
                         DsTickets.Tables("FORMAS_PAGO").AcceptChanges()
                     End If
                 Next
-                RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque("Su Cambio=$" & ContableControlV10.RedondearDecimales(TotalPagar, 2), 40, ImprimirControlV10.AlineacionText.Derecha) & vbNewLine
+                RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque("Su Cambio=$" & ContableControlV10.RedondearDecimales(-Val(TotalPagar), 2), 40, ImprimirControlV10.AlineacionText.Derecha) & vbNewLine
                 RegistroTicket = RegistroTicket & vbNewLine & PieDeTicket
                 ' The text copy is written before the XML; both carry the ticket number in their
                 ' names.
@@ -465,7 +465,7 @@ Public Class EsperaVenta
                     Next
                 End If
                 If TotalPagar <> 0 Then
-                    MsgBox("Favor de entregar el Cambio al cliente: $ " & TotalPagar)
+                    MsgBox("Favor de entregar el Cambio al cliente: $ " & ContableControlV10.RedondearDecimales(-Val(TotalPagar), 2))
                 End If
 
                 ' Close does not end this handler; the flag below is still set and Close is called
