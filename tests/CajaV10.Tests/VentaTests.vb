@@ -24,28 +24,18 @@ Public Class VentaTests
 
     ''' <summary>
     ''' La impresora: cada trabajo se copia a RutaPrinter y un archivo común guarda solo el último;
-    ''' una FIFO leída sin parar junta todo lo que llega, como lo recibe la impresora.
+    ''' una FIFO, abierta por otro proceso que pasa todo a un archivo, lo junta como la impresora.
+    ''' Devuelve lo impreso hasta el momento.
     ''' </summary>
-    Private Function Impresora() As Text.StringBuilder
-        Dim Recibido As New Text.StringBuilder
-        Dim Fifo = Ruta & "/Impresora.fifo"
+    Private Function Impresora() As Func(Of String)
+        Dim Fifo = Ruta & "/Impresora.fifo", Salida = Ruta & "/Impreso.prn"
         File.Delete(Fifo)
+        File.WriteAllText(Salida, "")
         Process.Start("mkfifo", Fifo).WaitForExit()
         CajaControlV10.RutaPrinter = Fifo
-        Dim Lector As New Threading.Thread(Sub()
-                                               Do
-                                                   Dim Bytes As New MemoryStream
-                                                   Using F = File.OpenRead(Fifo)
-                                                       F.CopyTo(Bytes)
-                                                   End Using
-                                                   Dim Texto = New String(Bytes.ToArray().Select(Function(B) ChrW(B)).ToArray())
-                                                   SyncLock Recibido
-                                                       Recibido.Append(Texto)
-                                                   End SyncLock
-                                               Loop
-                                           End Sub) With {.IsBackground = True}
-        Lector.Start()
-        Return Recibido
+        Dim Lector = Process.Start("sh", "-c ""exec cat 0<>'" & Fifo & "' >>'" & Salida & "'""")
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Lector.Kill()
+        Return Function() File.ReadAllText(Salida, Text.Encoding.GetEncoding(28591))
     End Function
 
     Private Function Pdv(ByVal Sql As String) As DataTable
@@ -71,9 +61,51 @@ Public Class VentaTests
         Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_VENTA").Rows.Count)
         Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1").Rows.Count)
         Assert.True(File.Exists(Ruta & "/Tickets/Ticket1.tck"))
-        Esperar(Function() Impreso.ToString().Contains("GRACIAS"))
-        Assert.Contains("Su Cambio=$15.00", Impreso.ToString())
+        Esperar(Function() Impreso().Contains("GRACIAS"))
+        Assert.Contains("Su Cambio=$15.00", Impreso())
         Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub CobroConTarjetaSinExcederElTotal()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F6)),
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_TotalRecibido.Text = "30"
+                                       Tecla(F, Keys.F4)
+                                   End Sub),
+                  MsgBoxResult.Ok,
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_Autorización.Text = "AUT77"
+                                       F.TEXTBOX_TotalRecibido.Text = "25"
+                                       Tecla(F, Keys.F4)
+                                   End Sub))
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Dim Pago = Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1")
+        Assert.Equal(1, Pago.Rows.Count)
+        Assert.Equal("TARJETA", Trim(Pago.Rows(0)("FORMA_PAGO")))
+        Assert.Equal(0, Directory.GetFiles(Ruta & "/Tickets", "Ticket1_*.xml").Length - 1)
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub EscapeRegresaAlLogin()
+        Dim C = AbrirCaja()
+        Dim Entro = False
+        Responder(MsgBoxResult.Yes, En(Of Global.EvvaRia.FORM_Login)(Sub(L)
+                                                                         Entro = True
+                                                                         L.TEXTBOX_Usuario.Text = "Admin"
+                                                                         L.TEXTBOX_Contraseña.Text = "Admin2014"
+                                                                         L.BOTON_IniciarSesion.PerformClick()
+                                                                     End Sub))
+        Tecla(C, Keys.Escape)
+        Esperar(Function() SinResponder() = 0)
+        Assert.False(C.Visible)
+        Assert.True(Entro)
         Assert.Empty(Errores)
     End Sub
 
