@@ -110,6 +110,25 @@ Public Class VentaTests
     End Sub
 
     <Fact>
+    Public Sub BusquedaAgregaElProductoElegido()
+        Dim C = AbrirCaja()
+        Responder(En(Of BuscarProducto)(Sub(B)
+                                            B.TEXTBOX_ClaveProducto.Text = "CREM"
+                                            Tecla(B.TEXTBOX_ClaveProducto, Keys.Enter)
+                                        End Sub),
+                  En(Of BuscarProducto)(Sub(B) Tecla(B.TEXTBOX_ClaveProducto, Keys.Escape)))
+        Tecla(C, Keys.F9)
+        CajaControlV10.AccionProductoNoEncontrado = "ABRIRBUSQUEDA"
+        Teclear(C, "9999")
+        Esperar(Function() SinResponder() = 0)
+        Dim Lineas = DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
+        Assert.Equal(1, Lineas.Rows.Count)
+        Assert.Equal("CREMA", Trim(Lineas.Rows(0)("DESCRIPCION")))
+        Assert.Equal("25.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
     Public Sub CodigoYEnterAgregaRenglon()
         Dim C = AbrirCaja()
         Teclear(C, "7501")
