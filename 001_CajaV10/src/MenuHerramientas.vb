@@ -69,6 +69,7 @@ Public Class MenuHerramientas
                     If EliminaRegistro_PREORDEN_TEMP(CajaV10.LABEL_Num.Text) Then
                         CajaV10.ActuTablaPreorden()
                         CajaV10.ActuTotalPagar()
+                        CajaV10.ActuTotalArticulos()
                         MsgBox("Registro Eliminado Correctamente", MsgBoxStyle.Information)
                     End If
 

@@ -128,6 +128,36 @@ Public Class VentaTests
         Assert.Empty(Errores)
     End Sub
 
+    Private Function Opcion(ByVal Indice As Integer) As Object
+        Return En(Of MenuHerramientas)(Sub(M)
+                                           M.LISTBOX_MenuHerramientas.SelectedIndex = Indice
+                                           Tecla(M.LISTBOX_MenuHerramientas, Keys.Enter)
+                                       End Sub)
+    End Function
+
+    <Fact>
+    Public Sub CantidadesYRenglonesConSusTotales()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder("3", MsgBoxResult.Ok)
+        Tecla(C, Keys.Down)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(1), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("75.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("3", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(2), "2", MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("50.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("2", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
     <Fact>
     Public Sub CodigoYEnterAgregaRenglon()
         Dim C = AbrirCaja()
