@@ -269,9 +269,10 @@ Public Class MenuOtrasFormasPago
             ' No schema is written. On reload ReadXml infers the columns from the elements, and
             ' every value comes back as text.
             DsListaOtrasFormaPago.WriteXml(Application.StartupPath + "\OtrasFormasPago.xml")
-        Else
+        End If
+        If True Then
             ' The designer's fixed entries are replaced, so the menu always matches the rows in
-            ' the file.
+            ' the file, also on the first run that has just written it.
             LISTBOX_MenuHerramientas.Items.Clear()
             ' A fresh data set is used so that ReadXml does not merge into an earlier table.
             DsListaOtrasFormaPago.Dispose()

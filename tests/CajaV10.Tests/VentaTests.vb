@@ -158,6 +158,33 @@ Public Class VentaTests
         Assert.Empty(Errores)
     End Sub
 
+    <Fact(Skip:="Inconcluso: el monedero sustituto no contesta cuando lo arranca FormaPago y la prueba queda esperando un cuadro")>
+    Public Sub CobroConSaldoAFavorDelMonedero()
+        Dim C = AbrirCaja()
+        File.Delete(Ruta & "/OtrasFormasPago.xml")
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/MonederoElectronicoV11.exe", Ruta & "/MonederoElectronicoV11.exe", True)
+        File.WriteAllText(Ruta & "/MonederoElectronicoV11.saldos", "T000007398|ANA RUIZ|150.00" & vbLf)
+        Teclear(C, "7502")
+        Dim Opciones = 0
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F7)),
+                  En(Of MenuOtrasFormasPago)(Sub(M)
+                                                 Opciones = M.LISTBOX_MenuHerramientas.Items.Count
+                                                 M.LISTBOX_MenuHerramientas.SelectedIndex = 0
+                                                 Tecla(M.LISTBOX_MenuHerramientas, Keys.Enter)
+                                             End Sub),
+                  En(Of FormaPago)(Sub(F)
+                                       Esperar(Function() F.TEXTBOX_TotalRecibido.Text = "150")
+                                       F.TEXTBOX_TotalRecibido.Text = "25"
+                                       Tecla(F, Keys.F4)
+                                   End Sub))
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Assert.Equal(2, Opciones)
+        Assert.Equal("SALDO", Trim(Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1").Rows(0)("FORMA_PAGO")))
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
     <Fact>
     Public Sub CodigoYEnterAgregaRenglon()
         Dim C = AbrirCaja()
