@@ -1,0 +1,171 @@
+Imports CajaV10
+
+Public Class VentaTests
+    ''' <summary>Arranca, abre Punto de Venta > Venta y espera la caja lista.</summary>
+    Private Function AbrirCaja() As Global.CajaV10.CajaV10
+        Instalar()
+        Dim Principal = Arrancar()
+        Principal.VentaToolStripMenuItem.PerformClick()
+        Dim C = Global.CajaV10.My.MyProject.Forms.CajaV10
+        Esperar(Function() C.Visible AndAlso C.LABEL_Cliente.Text <> "" AndAlso Not C.TIMER_FormLoad.Enabled)
+        Return C
+    End Function
+
+    Private Sub Teclear(ByVal C As Global.CajaV10.CajaV10, ByVal Texto As String)
+        For Each Ch In Texto & vbCr
+            C.GrabaDato(Ch)
+        Next
+    End Sub
+
+    ''' <summary>Una tecla a la forma, como la recibe su KeyDown.</summary>
+    Private Sub Tecla(ByVal F As Control, ByVal K As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyEventArgs(K)})
+    End Sub
+
+    ''' <summary>
+    ''' La impresora: cada trabajo se copia a RutaPrinter y un archivo común guarda solo el último;
+    ''' una FIFO, abierta por otro proceso que pasa todo a un archivo, lo junta como la impresora.
+    ''' Devuelve lo impreso hasta el momento.
+    ''' </summary>
+    Private Function Impresora() As Func(Of String)
+        Dim Fifo = Ruta & "/Impresora.fifo", Salida = Ruta & "/Impreso.prn"
+        File.Delete(Fifo)
+        File.WriteAllText(Salida, "")
+        Process.Start("mkfifo", Fifo).WaitForExit()
+        CajaControlV10.RutaPrinter = Fifo
+        Dim Lector = Process.Start("sh", "-c ""exec cat 0<>'" & Fifo & "' >>'" & Salida & "'""")
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Lector.Kill()
+        Return Function() File.ReadAllText(Salida, Text.Encoding.GetEncoding(28591))
+    End Function
+
+    Private Function Pdv(ByVal Sql As String) As DataTable
+        Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
+    End Function
+
+    <Fact>
+    Public Sub CobroEnEfectivoConCambio()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        CajaControlV10.CopiasTicket = 1
+        Dim Impreso = Impresora()
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)),
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_TotalRecibido.Text = "50"
+                                       Tecla(F, Keys.F4)
+                                   End Sub),
+                  MsgBoxResult.Ok)
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_TICKETS").Rows.Count)
+        Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_VENTA").Rows.Count)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1").Rows.Count)
+        Assert.True(File.Exists(Ruta & "/Tickets/Ticket1.tck"))
+        Esperar(Function() Impreso().Contains("GRACIAS"))
+        Assert.Contains("Su Cambio=$15.00", Impreso())
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub CobroConTarjetaSinExcederElTotal()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F6)),
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_TotalRecibido.Text = "30"
+                                       Tecla(F, Keys.F4)
+                                   End Sub),
+                  MsgBoxResult.Ok,
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_Autorización.Text = "AUT77"
+                                       F.TEXTBOX_TotalRecibido.Text = "25"
+                                       Tecla(F, Keys.F4)
+                                   End Sub))
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Dim Pago = Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1")
+        Assert.Equal(1, Pago.Rows.Count)
+        Assert.Equal("TARJETA", Trim(Pago.Rows(0)("FORMA_PAGO")))
+        Assert.Equal(0, Directory.GetFiles(Ruta & "/Tickets", "Ticket1_*.xml").Length - 1)
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub EscapeRegresaAlLogin()
+        Dim C = AbrirCaja()
+        Dim Entro = False
+        Responder(MsgBoxResult.Yes, En(Of Global.EvvaRia.FORM_Login)(Sub(L)
+                                                                         Entro = True
+                                                                         L.TEXTBOX_Usuario.Text = "Admin"
+                                                                         L.TEXTBOX_Contraseña.Text = "Admin2014"
+                                                                         L.BOTON_IniciarSesion.PerformClick()
+                                                                     End Sub))
+        Tecla(C, Keys.Escape)
+        Esperar(Function() SinResponder() = 0)
+        Assert.False(C.Visible)
+        Assert.True(Entro)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub BusquedaAgregaElProductoElegido()
+        Dim C = AbrirCaja()
+        Responder(En(Of BuscarProducto)(Sub(B)
+                                            B.TEXTBOX_ClaveProducto.Text = "CREM"
+                                            Tecla(B.TEXTBOX_ClaveProducto, Keys.Enter)
+                                        End Sub),
+                  En(Of BuscarProducto)(Sub(B) Tecla(B.TEXTBOX_ClaveProducto, Keys.Escape)))
+        Tecla(C, Keys.F9)
+        CajaControlV10.AccionProductoNoEncontrado = "ABRIRBUSQUEDA"
+        Teclear(C, "9999")
+        Esperar(Function() SinResponder() = 0)
+        Dim Lineas = DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
+        Assert.Equal(1, Lineas.Rows.Count)
+        Assert.Equal("CREMA", Trim(Lineas.Rows(0)("DESCRIPCION")))
+        Assert.Equal("25.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    Private Function Opcion(ByVal Indice As Integer) As Object
+        Return En(Of MenuHerramientas)(Sub(M)
+                                           M.LISTBOX_MenuHerramientas.SelectedIndex = Indice
+                                           Tecla(M.LISTBOX_MenuHerramientas, Keys.Enter)
+                                       End Sub)
+    End Function
+
+    <Fact>
+    Public Sub CantidadesYRenglonesConSusTotales()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder("3", MsgBoxResult.Ok)
+        Tecla(C, Keys.Down)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(1), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("75.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("3", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(2), "2", MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("50.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("2", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub CodigoYEnterAgregaRenglon()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Assert.Equal(2, DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP").Rows.Count)
+        Assert.Equal("35.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("2", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+End Class
