@@ -55,8 +55,8 @@ Public Class CorteCaja
     End Sub
 
     Private Sub CorteCaja_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Any nonzero number in the file opens the cash drawer when the form loads.
-        Dim AbrirCajon As Integer = (Val(ArchivosControl.AbrirFileTxt(Application.StartupPath & "\AbrirCajon.txt")))
+        ' The drawer opens when the form loads if the configuration asks for it.
+        Dim AbrirCajon As Boolean = CajaControlV10.AbrirCajon
         If AbrirCajon Then
             MiniPrinterControlV10.AbrirCajonMiniPrinterV10(CajaControlV10.RutaPrinter, "EPSON")
         End If
