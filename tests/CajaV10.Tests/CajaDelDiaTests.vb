@@ -16,7 +16,7 @@ Public Class CajaDelDiaTests
         For Each C In {"MOVIMIENTO_INVENTARIO_ID", "ES_DESCUENTO", "DESCUENTO", "DESCRIPCION", "MONTO", "CANTIDAD", "ESTATUS_INV", "ERROR_INV", "ESTATUS_INTER", "ERROR_INTER"}
             Ds.Tables("DETALLE").Columns.Add(C)
         Next
-        Ds.Tables("DETALLE").Rows.Add("1", "False", "0", "ARTICULO", Precio, "1")
+        Ds.Tables("DETALLE").Rows.Add("1", "False", "0", "ARTICULO", Precio, "1", "FALSE", "FALSE", "FALSE", "FALSE")
         Ds.WriteXml(Ruta & "/Tickets/Ticket" & Ticket & "_1_" & ELLEZA.MovFactura(Ticket) & "_0_0_1_1.xml")
         Return Ticket
     End Function
@@ -51,5 +51,54 @@ Public Class CajaDelDiaTests
         Assert.Contains("Total de Venta= $ 35.00", Reporte)
         Assert.Contains("Diferencia de Documentos= $ 0.00", Reporte)
         Assert.Equal(0.0, CajaControlV10.TotalCajaCorte(1))
+    End Sub
+
+    <Fact>
+    Public Sub CancelacionAnulaElTicketYMandaLaNotaDeCreditoALaRed()
+        Instalar()
+        Dim Principal = Arrancar()
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/SlaveRemoteService.exe", Ruta & "/SlaveRemoteService.exe", True)
+        Directory.CreateDirectory(Ruta & "/Red")
+        CajaControlV10.TicketsRed = Ruta & "\Red"
+        Dim Ticket = Vender("EFECTIVO", "7501", "10.00")
+        Principal.CancelacionTicketToolStripMenuItem.PerformClick()
+        Dim Cancela = Application.OpenForms.OfType(Of Cancelaciones).Single()
+        Cancela.TEXTBOX_NumTicket.Text = Ticket
+        Enter(Cancela.TEXTBOX_NumTicket)
+        Assert.Contains("Detalle:", Cancela.TEXTBOX_Ticket.Text)
+        Responder(MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Enter(Cancela.TEXTBOX_NumTicket)
+        Esperar(Function() File.Exists(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+        Assert.Empty(Errores)
+        Assert.Equal(0, SinResponder())
+        For Each Tabla In {"REGISTRO_PAGOS", "REGISTRO_VENTA", "REGISTRO_TICKETS"}
+            Assert.Equal(1, Filas("SELECT * FROM " & Tabla & " WHERE ENABLE=0").Rows.Count)
+        Next
+        Assert.Contains("-10", File.ReadAllText(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+    End Sub
+
+    <Fact>
+    Public Sub ReimpresionMuestraElTicketEImprimeLaCopia()
+        Instalar()
+        Dim Principal = Arrancar()
+        Dim Ticket = Vender("EFECTIVO", "7501", "10.00")
+        CajaControlV10.CopiasTicket = 1
+        Principal.ReimpresiónToolStripMenuItem.PerformClick()
+        Dim Reimprime = Application.OpenForms.OfType(Of Reimpresiones).Single()
+        Reimprime.TEXTBOX_NumTicket.Text = Ticket
+        Enter(Reimprime.TEXTBOX_NumTicket)
+        Assert.Contains("Ticket: " & Ticket, Reimprime.TEXTBOX_Ticket.Text)
+        Dim Impreso As String = Nothing
+        AddHandler Reimprime.TEXTBOX_Ticket.TextChanged, Sub() If Impreso Is Nothing Then Impreso = Reimprime.TEXTBOX_Ticket.Text
+        File.Delete(Ruta & "/Impresora.prn")
+        Enter(Reimprime.TEXTBOX_NumTicket)
+        Assert.Empty(Errores)
+        Assert.True(Reimprime.IsDisposed AndAlso File.Exists(Ruta & "/Impresora.prn"))
+        Assert.Contains("COPIA DEL ORIGINAL", Impreso.Substring(0, Impreso.IndexOf("Detalle:")))
+    End Sub
+
+    Private Sub Enter(ByVal Caja As TextBox)
+        Dim Metodo = Caja.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Metodo.Invoke(Caja, {New KeyPressEventArgs(Chr(13))})
     End Sub
 End Class
