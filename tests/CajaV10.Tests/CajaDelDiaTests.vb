@@ -97,6 +97,24 @@ Public Class CajaDelDiaTests
         Assert.Contains("COPIA DEL ORIGINAL", Impreso.Substring(0, Impreso.IndexOf("Detalle:")))
     End Sub
 
+    <Fact>
+    Public Sub CierreSinCortePideElCorteYElSiguienteArranquePoneElDiaSiguiente()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Responder(MsgBoxResult.Ok, En(Of CierreDiario)(Sub(C) C.BOTON_Cancelar.PerformClick()))
+        Principal.DiarioToolStripMenuItem.PerformClick()
+        Assert.Equal(0, SinResponder())
+        Assert.Equal(0, Filas("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
+        Dim Hoy = CDate(CajaControlV10.FechaSistema)
+        Assert.True(DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "35", "10", "25", "0", 1, Hoy, 1))
+        Assert.True(DataBaseControl.EditaTabla_REGISTRO_APERTURAS(Hoy, 2))
+        Arrancar(False)
+        Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
+        Assert.Equal(1, Filas("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Count)
+    End Sub
+
     Private Sub Enter(ByVal Caja As TextBox)
         Dim Metodo = Caja.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Metodo.Invoke(Caja, {New KeyPressEventArgs(Chr(13))})
