@@ -1,0 +1,122 @@
+Imports CajaV10
+
+''' <summary>Caja del día: fecha del negocio, fondo, retiro, corte, cancelación, reimpresión, reporte y cierre.</summary>
+Public Class CajaDelDiaTests
+    ''' <summary>Una venta como la registra el cobro: renglón en PREORDEN_TEMP, RegistrarVenta, y el ticket en Tickets\.</summary>
+    Private Function Vender(ByVal FormaPago As String, ByVal Codigo As String, ByVal Precio As String) As Integer
+        DataBaseControl.CrearTabla_PREORDEN_TEMP()
+        DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "DELETE FROM PREORDEN_TEMP")
+        DataBaseControl.InsertaTabla_PREORDEN_TEMP(If(Codigo = "7501", 10, 11), "10" & Codigo.Substring(3), Codigo, "A1", "1", "ARTICULO", "PIEZA", Precio, Precio, Precio)
+        DataBaseControl.DtPreordenTemp = DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
+        Dim Ticket = CajaControlV10.RegistrarVenta(FormaPago, "PESOS MEXICANOS", "PESOS MEXICANOS", "1", Precio)
+        Directory.CreateDirectory(Ruta & "/Tickets")
+        File.WriteAllText(Ruta & "/Tickets/Ticket" & Ticket & ".tck", "TIENDA DEMO" & vbNewLine & "Caja: 1     Ticket: " & Ticket & vbNewLine & "Detalle:" & vbNewLine & "ARTICULO  $ " & Precio)
+        Dim Ds As New DataSet
+        Ds.Tables.Add("DETALLE")
+        For Each C In {"MOVIMIENTO_INVENTARIO_ID", "ES_DESCUENTO", "DESCUENTO", "DESCRIPCION", "MONTO", "CANTIDAD", "ESTATUS_INV", "ERROR_INV", "ESTATUS_INTER", "ERROR_INTER"}
+            Ds.Tables("DETALLE").Columns.Add(C)
+        Next
+        Ds.Tables("DETALLE").Rows.Add("1", "False", "0", "ARTICULO", Precio, "1", "FALSE", "FALSE", "FALSE", "FALSE")
+        Ds.WriteXml(Ruta & "/Tickets/Ticket" & Ticket & "_1_" & ELLEZA.MovFactura(Ticket) & "_0_0_1_1.xml")
+        Return Ticket
+    End Function
+
+    Private Function Filas(ByVal Sql As String) As DataTable
+        Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
+    End Function
+
+    <Fact>
+    Public Sub CorteConCuadrePerfectoMarcaTicketsYDejaLaCajaEnCero()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        CajaControlV10.AbrirCajon = True
+        CajaControlV10.ActuConfig()
+        Principal.CorteToolStripMenuItem.PerformClick()
+        Dim Corte = Application.OpenForms.OfType(Of CorteCaja).Single()
+        Assert.Equal(Chr(27) & "p", File.ReadAllText(Ruta & "/Impresora.prn").Substring(0, 2))
+        Corte.TEXTBOX_10pesos.Text = "1"
+        Corte.TEXTBOX_TotalEnDocumentos.Text = "25"
+        Responder(MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Yes)
+        Corte.KeyDownPress(New KeyEventArgs(Keys.Enter))
+        Esperar(Function() SinResponder() = 0 AndAlso Not Application.OpenForms.OfType(Of CorteCaja).Any())
+        Assert.Empty(Errores)
+        Assert.Equal(1, Filas("SELECT * FROM REGISTRO_CORTES").Rows.Count)
+        Assert.Equal(2, Filas("SELECT * FROM CORTE_TICKET").Rows.Count)
+        Assert.Equal(2, Filas("SELECT * FROM REGISTRO_TICKETS WHERE ENABLE=2").Rows.Count)
+        Assert.Equal(2, Filas("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=2").Rows.Count)
+        Assert.Single(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt"))
+        Dim Reporte = File.ReadAllText(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt")(0))
+        Assert.Contains("Total de Venta= $ 35.00", Reporte)
+        Assert.Contains("Diferencia de Documentos= $ 0.00", Reporte)
+        Assert.Equal(0.0, CajaControlV10.TotalCajaCorte(1))
+    End Sub
+
+    <Fact>
+    Public Sub CancelacionAnulaElTicketYMandaLaNotaDeCreditoALaRed()
+        Instalar()
+        Dim Principal = Arrancar()
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/SlaveRemoteService.exe", Ruta & "/SlaveRemoteService.exe", True)
+        Directory.CreateDirectory(Ruta & "/Red")
+        CajaControlV10.TicketsRed = Ruta & "\Red"
+        Dim Ticket = Vender("EFECTIVO", "7501", "10.00")
+        Principal.CancelacionTicketToolStripMenuItem.PerformClick()
+        Dim Cancela = Application.OpenForms.OfType(Of Cancelaciones).Single()
+        Cancela.TEXTBOX_NumTicket.Text = Ticket
+        Enter(Cancela.TEXTBOX_NumTicket)
+        Assert.Contains("Detalle:", Cancela.TEXTBOX_Ticket.Text)
+        Responder(MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Enter(Cancela.TEXTBOX_NumTicket)
+        Esperar(Function() File.Exists(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+        Assert.Empty(Errores)
+        Assert.Equal(0, SinResponder())
+        For Each Tabla In {"REGISTRO_PAGOS", "REGISTRO_VENTA", "REGISTRO_TICKETS"}
+            Assert.Equal(1, Filas("SELECT * FROM " & Tabla & " WHERE ENABLE=0").Rows.Count)
+        Next
+        Assert.Contains("-10", File.ReadAllText(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+    End Sub
+
+    <Fact>
+    Public Sub ReimpresionMuestraElTicketEImprimeLaCopia()
+        Instalar()
+        Dim Principal = Arrancar()
+        Dim Ticket = Vender("EFECTIVO", "7501", "10.00")
+        CajaControlV10.CopiasTicket = 1
+        Principal.ReimpresiónToolStripMenuItem.PerformClick()
+        Dim Reimprime = Application.OpenForms.OfType(Of Reimpresiones).Single()
+        Reimprime.TEXTBOX_NumTicket.Text = Ticket
+        Enter(Reimprime.TEXTBOX_NumTicket)
+        Assert.Contains("Ticket: " & Ticket, Reimprime.TEXTBOX_Ticket.Text)
+        Dim Impreso As String = Nothing
+        AddHandler Reimprime.TEXTBOX_Ticket.TextChanged, Sub() If Impreso Is Nothing Then Impreso = Reimprime.TEXTBOX_Ticket.Text
+        File.Delete(Ruta & "/Impresora.prn")
+        Enter(Reimprime.TEXTBOX_NumTicket)
+        Assert.Empty(Errores)
+        Assert.True(Reimprime.IsDisposed AndAlso File.Exists(Ruta & "/Impresora.prn"))
+        Assert.Contains("COPIA DEL ORIGINAL", Impreso.Substring(0, Impreso.IndexOf("Detalle:")))
+    End Sub
+
+    <Fact>
+    Public Sub CierreSinCortePideElCorteYElSiguienteArranquePoneElDiaSiguiente()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Responder(MsgBoxResult.Ok, En(Of CierreDiario)(Sub(C) C.BOTON_Cancelar.PerformClick()))
+        Principal.DiarioToolStripMenuItem.PerformClick()
+        Assert.Equal(0, SinResponder())
+        Assert.Equal(0, Filas("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
+        Dim Hoy = CDate(CajaControlV10.FechaSistema)
+        Assert.True(DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "35", "10", "25", "0", 1, Hoy, 1))
+        Assert.True(DataBaseControl.EditaTabla_REGISTRO_APERTURAS(Hoy, 2))
+        Arrancar(False)
+        Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
+        Assert.Equal(1, Filas("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Count)
+    End Sub
+
+    Private Sub Enter(ByVal Caja As TextBox)
+        Dim Metodo = Caja.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Metodo.Invoke(Caja, {New KeyPressEventArgs(Chr(13))})
+    End Sub
+End Class
