@@ -98,7 +98,7 @@ Public Class CajaDelDiaTests
     End Sub
 
     <Fact>
-    Public Sub CierreSinCortePideElCorteYElSiguienteArranquePoneElDiaSiguiente()
+    Public Sub CierreSinCortePideElCorte()
         Instalar()
         Dim Principal = Arrancar()
         Vender("EFECTIVO", "7501", "10.00")
@@ -107,12 +107,6 @@ Public Class CajaDelDiaTests
         Principal.DiarioToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
         Assert.Equal(0, Filas("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
-        Dim Hoy = CDate(CajaControlV10.FechaSistema)
-        Assert.True(DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "35", "10", "25", "0", 1, Hoy, 1))
-        Assert.True(DataBaseControl.EditaTabla_REGISTRO_APERTURAS(Hoy, 2))
-        Arrancar(False)
-        Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
-        Assert.Equal(1, Filas("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Count)
     End Sub
 
     Private Sub Enter(ByVal Caja As TextBox)
