@@ -12,6 +12,7 @@ Module Caja
     Private ReadOnly Pendientes As New Queue(Of Object)
     Private WithEvents Reloj As New Timer With {.Interval = 30}
     Public Errores As New List(Of Exception)
+    Private Abierto As Form, AbiertoDesde As Date
 
     ''' <summary>
     ''' Cada respuesta contesta el siguiente cuadro: un MsgBoxResult para un MsgBox, un texto para un
@@ -34,13 +35,16 @@ Module Caja
     End Function
 
     Private Sub Reloj_Tick(sender As Object, e As EventArgs) Handles Reloj.Tick
-        If Pendientes.Count = 0 Then Reloj.Stop() : Return
-        Dim R = Pendientes.Peek()
         Dim F As Form = Nothing
         For Each Abierta As Form In Application.OpenForms
             If Abierta.Visible AndAlso Abierta.Modal Then F = Abierta
         Next
+        If F IsNot Abierto Then Abierto = F : AbiertoDesde = Now
         If F Is Nothing Then Return
+        ' Un cuadro que nadie contesta detendría las pruebas: pasado medio minuto se cierra como error.
+        If Now > AbiertoDesde.AddSeconds(30) Then Errores.Add(New TimeoutException("Sin respuesta: " & F.Text)) : F.Close() : Return
+        If Pendientes.Count = 0 Then Return
+        Dim R = Pendientes.Peek()
         If TypeOf R Is KeyValuePair(Of Type, Action(Of Form)) Then
             Dim P = CType(R, KeyValuePair(Of Type, Action(Of Form)))
             If Not P.Key.IsInstanceOfType(F) Then Return
@@ -76,6 +80,11 @@ Module Caja
         Next
         For Each A In Directory.GetFiles(Ruta, "*.txt").Concat(Directory.GetFiles(Ruta, "*.red"))
             File.Delete(A)
+        Next
+        ' Lo que los módulos de la caja leen de esos archivos en su primer uso sigue en memoria: se
+        ' vuelve a leer, como en un proceso nuevo.
+        For Each M In {GetType(CajaControlV10), GetType(ContableControlV10)}
+            M.TypeInitializer.Invoke(Nothing, Nothing)
         Next
         Directory.CreateDirectory(Ruta & "/Data")
         Directory.CreateDirectory(Ruta & "/DataTemplate")
