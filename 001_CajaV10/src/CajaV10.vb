@@ -653,13 +653,13 @@ TryAgain:
 
     Public Sub AbrirVenta()
         ' It is cleared before the dialog so that a value still at 0 afterwards means the cashier
-        ' closed the dialog without choosing a sale.
+        ' closed the dialog without choosing a sale; then the till is left as it was.
+        Dim PreventaAbierta As Integer = DatosPreventa
         DatosPreventa = Nothing
 
         BuscarPreVentas.ShowDialog()
         If DatosPreventa = Nothing Then
-            DATAGRID_Preorden.DataSource = Nothing
-            LABEL_TotalCapturados.Text = "0"
+            DatosPreventa = PreventaAbierta
 
             Exit Sub
         Else

@@ -8,6 +8,7 @@ Public Class PreVentasTests
     ''' <summary>Arranca, abre la caja desde el menú Venta y lee los códigos como el lector.</summary>
     Private Shared Function AbrirCajaConLineas(ByVal ParamArray Codigos() As String) As Global.CajaV10.CajaV10
         Instalar()
+        If Directory.Exists(Ruta & "/Preventas") Then Directory.Delete(Ruta & "/Preventas", True)
         Dim Principal = Arrancar()
         Principal.VentaToolStripMenuItem.PerformClick()
         Esperar(Function() Till().Visible AndAlso Not Till().LABEL_MENSAJE.Visible)
@@ -27,7 +28,6 @@ Public Class PreVentasTests
     Public Sub F7GuardaLaPreventa()
         Dim T = AbrirCajaConLineas("7501", "7502", "7501")
         Assert.Equal("45.00", T.LABEL_TotalPagar.Text)
-        If Directory.Exists(Ruta & "/Preventas") Then Directory.Delete(Ruta & "/Preventas", True)
         Directory.CreateDirectory(Ruta & "/Preventas")
         File.WriteAllText(Ruta & "/Preventas/ImprimirPreventa.txt", "1")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
@@ -40,6 +40,49 @@ Public Class PreVentasTests
         Dim Ds As New DataSet
         Ds.ReadXml(Ruta & "/Data/PreVentas/PreVenta" & Fila("PREVENTA_ID") & ".xml")
         Assert.Equal(3, Ds.Tables("PreVenta" & Fila("PREVENTA_ID")).Rows.Count)
+        Assert.Empty(Errores)
+    End Sub
+
+    ''' <summary>Una tecla en un control, por su evento KeyDown, como la recibe del teclado.</summary>
+    Private Shared Sub Pulsar(ByVal C As Control, ByVal K As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
+    End Sub
+
+    <Fact>
+    Public Sub F6RecuperaLaPreventaYCobrarlaLaBorra()
+        Dim T = AbrirCajaConLineas("7501", "7502")
+        Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.No)
+        Tecla(Keys.F7)
+        Tecla(Keys.F5)
+        For Each L In "7501" & vbCr
+            T.GrabaDato(L)
+        Next
+        ' Esc en la búsqueda deja la caja como estaba.
+        Responder(En(Of BuscarPreVentas)(Sub(B) Pulsar(B.TEXTBOX_ClavePreventa, Keys.Escape)))
+        Tecla(Keys.F6)
+        Assert.Equal(1, T.DATAGRID_Preorden.RowCount)
+        Assert.Equal("10.00", T.LABEL_TotalPagar.Text)
+        Assert.Equal("1", T.LABEL_TotalCapturados.Text)
+        Responder(En(Of BuscarPreVentas)(Sub(B)
+                                             B.TEXTBOX_ClavePreventa.Text = "GENERAL"
+                                             Pulsar(B.TEXTBOX_ClavePreventa, Keys.Enter)
+                                         End Sub))
+        Tecla(Keys.F6)
+        Assert.Equal(2, T.DATAGRID_Preorden.RowCount)
+        Assert.Equal("35.00", T.LABEL_TotalPagar.Text)
+        ' La cantidad de la última línea (CREMA) pasa a 3.
+        Responder("3", MsgBoxResult.Ok)
+        Tecla(Keys.Down)
+        Assert.Equal("85.00", T.LABEL_TotalPagar.Text)
+        Responder(En(Of CobrarVenta)(Sub(C) Pulsar(C, Keys.F5)),
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_TotalRecibido.Text = "85"
+                                       F.AplicarFormaPago()
+                                   End Sub),
+                  En(Of CobrarVenta)(Sub(C) Pulsar(C, Keys.Enter)))
+        Tecla(Keys.F4)
+        Assert.Equal(0, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows.Count)
+        Assert.False(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Empty(Errores)
     End Sub
 End Class
