@@ -160,7 +160,7 @@ TryAgain:
     End Sub
 
     Public Sub GuardarPedido()
-
+        GuardarVenta()
     End Sub
 
     Public Sub AbrirPedido()

@@ -85,4 +85,17 @@ Public Class PreVentasTests
         Assert.False(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Empty(Errores)
     End Sub
+
+    <Fact>
+    Public Sub F5GuardaLasLineasYEmpiezaOtraVenta()
+        Dim T = AbrirCajaConLineas("7501")
+        Responder(MsgBoxResult.Yes, MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok)
+        Tecla(Keys.F5)
+        Assert.Equal(0, SinResponder())
+        Assert.Equal("10.00", Trim(DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows(0)("TOTAL")))
+        Assert.True(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
+        Assert.Equal(0, T.DATAGRID_Preorden.RowCount)
+        Assert.Equal("0.00", T.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
 End Class
