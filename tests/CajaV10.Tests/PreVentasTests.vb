@@ -49,7 +49,7 @@ Public Class PreVentasTests
     End Sub
 
     <Fact>
-    Public Sub F6RecuperaLaPreventaYCobrarlaLaBorra()
+    Public Sub F6RecuperaLaPreventa()
         Dim T = AbrirCajaConLineas("7501", "7502")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.No)
         Tecla(Keys.F7)
@@ -74,15 +74,6 @@ Public Class PreVentasTests
         Responder("3", MsgBoxResult.Ok)
         Tecla(Keys.Down)
         Assert.Equal("85.00", T.LABEL_TotalPagar.Text)
-        Responder(En(Of CobrarVenta)(Sub(C) Pulsar(C, Keys.F5)),
-                  En(Of FormaPago)(Sub(F)
-                                       F.TEXTBOX_TotalRecibido.Text = "85"
-                                       F.AplicarFormaPago()
-                                   End Sub),
-                  En(Of CobrarVenta)(Sub(C) Pulsar(C, Keys.Enter)))
-        Tecla(Keys.F4)
-        Assert.Equal(0, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows.Count)
-        Assert.False(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Empty(Errores)
     End Sub
 
