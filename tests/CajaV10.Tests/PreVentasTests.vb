@@ -74,6 +74,17 @@ Public Class PreVentasTests
         Responder("3", MsgBoxResult.Ok)
         Tecla(Keys.Down)
         Assert.Equal("85.00", T.LABEL_TotalPagar.Text)
+        ' Cobrada, la preventa sale de la lista y su archivo se borra.
+        Responder(En(Of CobrarVenta)(Sub(F) Pulsar(F, Keys.F5)),
+                  En(Of FormaPago)(Sub(F)
+                                       F.TEXTBOX_TotalRecibido.Text = "100"
+                                       Pulsar(F, Keys.F4)
+                                   End Sub),
+                  MsgBoxResult.Ok)
+        Tecla(Keys.F4)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal(0, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows.Count)
+        Assert.False(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Empty(Errores)
     End Sub
 
