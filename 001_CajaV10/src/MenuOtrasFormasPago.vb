@@ -45,6 +45,10 @@ Public Class MenuOtrasFormasPago
             FormaPago.IconFormaPago = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("IconFormaPago")
             FormaPago.IconConexionExterna = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("IconConexionExterna")
             FormaPago.Nombre = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("Nombre")
+            ' AplicarFormaPago requires an account and its name, hidden here: the account comes from
+            ' CuentasFormasPago.via as for cash (0 when not listed), the name is the payment's.
+            FormaPago.Cuenta = ELLEZA.CuentasFormasPago(FormaPago.Nombre, 1)
+            FormaPago.NombreCuenta = FormaPago.Nombre
             FormaPago.Moneda = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("Moneda")
             FormaPago.TipoCambio = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("TipoCambio")
             FormaPago.ConexionExterna = DsListaOtrasFormaPago.Tables("FormasPago").Rows(Opcion - 1)("ConexionExterna")

@@ -9,7 +9,8 @@ static class MonederoElectronicoV11
 {
     static void Main(string[] args)
     {
-        string dir = AppDomain.CurrentDomain.BaseDirectory;
+        // The till starts it as "<folder>\MonederoElectronicoV11.exe": under Mono "\" does not separate folders.
+        string dir = Path.GetDirectoryName(typeof(MonederoElectronicoV11).Assembly.Location.Replace('\\', '/'));
         string[] request = string.Join(" ", args).Split('|');
         string account = request.Length > 1 ? request[1].Trim() : "";
         string answer = account + "=0";

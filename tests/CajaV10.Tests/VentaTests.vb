@@ -168,4 +168,31 @@ Public Class VentaTests
         Assert.Equal("2", C.LABEL_TotalCapturados.Text)
         Assert.Empty(Errores)
     End Sub
+
+    <Fact>
+    Public Sub CobroConSaldoAFavor()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        File.Delete(Ruta & "/OtrasFormasPago.xml")
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/MonederoElectronicoV11.exe", Ruta & "/MonederoElectronicoV11.exe", True)
+        File.WriteAllText(Ruta & "/MonederoElectronicoV11.saldos", "T000007398|ANA|25")
+        Dim Lista As String = ""
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F7)),
+                  En(Of MenuOtrasFormasPago)(Sub(M)
+                                                 Lista = String.Join(",", M.LISTBOX_MenuHerramientas.Items.Cast(Of Object))
+                                                 Tecla(M.LISTBOX_MenuHerramientas, Keys.Enter)
+                                             End Sub),
+                  En(Of FormaPago)(Sub(F)
+                                       Esperar(Function() F.TEXTBOX_TotalRecibido.Text = "25")
+                                       Tecla(F, Keys.F4)
+                                   End Sub))
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Assert.Equal("1- Saldo a Favor,2- Salir", Lista)
+        Dim Pago = Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1")
+        Assert.Equal(1, Pago.Rows.Count)
+        Assert.Equal("SALDO", Trim(Pago.Rows(0)("FORMA_PAGO")))
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
 End Class
