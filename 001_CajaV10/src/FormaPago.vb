@@ -199,7 +199,7 @@ Public Class FormaPago
 
         For t0 = 0 To DtFormasPagoCuenta.Rows.Count - 1
             If DtFormasPagoCuenta.Rows(t0)("FORMA_PAGO") = Nombre And _
-                DtFormasPagoCuenta.Rows(t0)("MONTO") = MontoEdit And _
+                Val(DtFormasPagoCuenta.Rows(t0)("MONTO")) = Val(MontoEdit) And _
                 DtFormasPagoCuenta.Rows(t0)("AUTORIZACION") = AutorizacionEdit And _
                 DtFormasPagoCuenta.Rows(t0)("REFERENCIA") = ReferenciaEdit And _
                 DtFormasPagoCuenta.Rows(t0)("BANCO") = BancoEdit Then
@@ -211,7 +211,7 @@ Public Class FormaPago
                 'encuentro la forma de pago para quitarle el total editado y dejar los todales como estaban
                 For t1 = 0 To DtFormasPagoDetalle.Rows.Count - 1
                     If DtFormasPagoDetalle.Rows(t1)("FORMA_PAGO") = Nombre Then
-                        If DtFormasPagoDetalle.Rows(t1)("MONTO") = MontoEdit Then
+                        If Val(DtFormasPagoDetalle.Rows(t1)("MONTO")) = Val(MontoEdit) Then
                             'encontre la forma de pago borro la fila de detalle de cuentas
                             DtFormasPagoDetalle.Rows(t1).Delete()
                             DtFormasPagoDetalle.AcceptChanges()
@@ -753,7 +753,7 @@ Public Class FormaPago
                     ' If two entries are identical, the first one is edited, and Exit For stops
                     ' after it.
                     If DtFormasPagoCuenta.Rows(t0)("FORMA_PAGO") = Nombre And _
-                        DtFormasPagoCuenta.Rows(t0)("MONTO") = MontoEdit And _
+                        Val(DtFormasPagoCuenta.Rows(t0)("MONTO")) = Val(MontoEdit) And _
                         DtFormasPagoCuenta.Rows(t0)("AUTORIZACION") = AutorizacionEdit And _
                         DtFormasPagoCuenta.Rows(t0)("REFERENCIA") = ReferenciaEdit And _
                         DtFormasPagoCuenta.Rows(t0)("BANCO") = BancoEdit Then

@@ -195,4 +195,28 @@ Public Class VentaTests
         Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
         Assert.Empty(Errores)
     End Sub
+
+    <Fact>
+    Public Sub PagoConCentavosSeBorraYSeEdita()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        Dim Pagar = Function(Monto As String) En(Of FormaPago)(Sub(F)
+                                                                  F.TEXTBOX_TotalRecibido.Text = Monto
+                                                                  Tecla(F, Keys.F4)
+                                                              End Sub)
+        Dim Efectivo = En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5))
+        Responder(Efectivo, Pagar("10.00"), Efectivo, Pagar("5.00"), Efectivo,
+                  En(Of FormaPago)(Sub(F)
+                                       Tecla(F.DATAGRID_Cuentas, Keys.Delete)
+                                       Tecla(F.DATAGRID_Cuentas, Keys.Enter)
+                                       F.TEXTBOX_TotalRecibido.Text = "25.00"
+                                       Tecla(F, Keys.F4)
+                                   End Sub), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Dim Ticket = File.ReadAllText(Ruta & "/Tickets/Ticket1.tck")
+        Assert.Contains("Pago con: EFECTIVO=$25.00", Ticket)
+        Assert.Contains("Su Cambio=$0.00", Ticket)
+        Assert.Empty(Errores)
+    End Sub
 End Class
