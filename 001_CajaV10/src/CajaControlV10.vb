@@ -536,8 +536,9 @@ Module CajaControlV10
             If IO.Directory.Exists(Application.StartupPath + "\Audio") = False Then
                 MkDir(Application.StartupPath + "\Audio")
             End If
-            ' BackgroundLoop repeats the sound until ErrorStop is called.
-            My.Computer.Audio.Play(Application.StartupPath + "\Audio\abort.wav", AudioPlayMode.BackgroundLoop)
+            ' BackgroundLoop repeats the sound until ErrorStop is called. Under Mono it loads the file
+            ' on another thread, where a missing file ends the program instead of reaching the Catch.
+            If IO.File.Exists(Application.StartupPath + "\Audio\abort.wav") Then My.Computer.Audio.Play(Application.StartupPath + "\Audio\abort.wav", AudioPlayMode.BackgroundLoop)
         Catch ex As Exception
 
         End Try

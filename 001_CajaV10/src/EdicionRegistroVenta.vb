@@ -8,6 +8,8 @@ Public Class EdicionRegistroVenta
             If EliminaRegistro_PREORDEN_TEMP(CajaV10.LABEL_Num.Text) Then
                 'Actualizo 
                 CajaV10.ActuTablaPreorden()
+                CajaV10.ActuTotalPagar()
+                CajaV10.ActuTotalArticulos()
                 MsgBox("Registro Eliminado Correctamente", MsgBoxStyle.Information)
 
             End If
@@ -23,9 +25,10 @@ Public Class EdicionRegistroVenta
         If EditaTabla_PREORDEN_TEMP(Val(Trim(CajaV10.LABEL_Num.Text)), Trim(TEXTBOX_Cantidad.Text), Trim(TEXTBOX_Precio.Text), Trim(TEXTBOX_PrecioFinal.Text), ContableControlV10.RedondearPrecio(Val(Trim(TEXTBOX_Cantidad.Text)) * Val(Trim(TEXTBOX_PrecioFinal.Text)), 2)) Then
             MsgBox("Producto Editado con éxito", MsgBoxStyle.Information)
         End If
-        ' The table and total are refreshed even when the edit returns False.
+        ' The table, total and item count are refreshed even when the edit returns False.
         CajaV10.ActuTablaPreorden()
         CajaV10.ActuTotalPagar()
+        CajaV10.ActuTotalArticulos()
     End Sub
 
     Public Sub KeyDownPress(ByVal e As System.Windows.Forms.KeyEventArgs)

@@ -219,4 +219,74 @@ Public Class VentaTests
         Assert.Contains("Su Cambio=$0.00", Ticket)
         Assert.Empty(Errores)
     End Sub
+
+    <Fact>
+    Public Sub FlechaArribaCambiaLaCantidadDelRenglonElegido()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder(En(Of EditaCantidadPersonalizada)(Sub(E)
+                                                        Tecla(E, Keys.Up)
+                                                        E.LIST_DescripcionesArticulos.SelectedIndex = 1
+                                                        Tecla(E, Keys.D3)
+                                                        Tecla(E, Keys.Enter)
+                                                    End Sub), MsgBoxResult.Ok)
+        Tecla(C, Keys.Up)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub HerramientasEditanDescuentanYAgreganUnProductoNuevo()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder(Opcion(0), En(Of EdicionRegistroVenta)(Sub(E) Tecla(E, Keys.Delete)), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("10.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("1", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(0), En(Of EdicionRegistroVenta)(Sub(E)
+                                                             Tecla(E, Keys.Oemplus)
+                                                             Tecla(E, Keys.Oemplus)
+                                                             Tecla(E, Keys.OemMinus)
+                                                             Tecla(E, Keys.F6)
+                                                             Tecla(E, Keys.Enter)
+                                                         End Sub), "3", MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("30.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("3", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(4), "10%")
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Responder(Opcion(6), En(Of ProductoNuevo)(Sub(P)
+                                                      P.TEXTBOX_Descripcion.Text = "PAN"
+                                                      P.TEXTBOX_UnidadMedida.Text = "PZA"
+                                                      P.TEXTBOX_Precio.Text = "5.00"
+                                                      P.BOTON_Aplicar.PerformClick()
+                                                  End Sub), "7600")
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("Descuento al cliente del 10%", C.LABEL_DescuentoCliente.Text)
+        Assert.Equal("34.50", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub CodigoDesconocidoSuenaElErrorYLaVentaSigue()
+        Dim C = AbrirCaja()
+        CajaControlV10.AccionProductoNoEncontrado = "ERRORPLAY"
+        File.Delete(Ruta & "/Audio/abort.wav")
+        Responder("")
+        Teclear(C, "9999")
+        CajaControlV10.AccionProductoNoEncontrado = ""
+        Teclear(C, "9999")
+        Teclear(C, "7501")
+        Assert.Equal("10.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
 End Class
