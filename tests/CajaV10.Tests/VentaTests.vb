@@ -168,4 +168,125 @@ Public Class VentaTests
         Assert.Equal("2", C.LABEL_TotalCapturados.Text)
         Assert.Empty(Errores)
     End Sub
+
+    <Fact>
+    Public Sub CobroConSaldoAFavor()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        File.Delete(Ruta & "/OtrasFormasPago.xml")
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/MonederoElectronicoV11.exe", Ruta & "/MonederoElectronicoV11.exe", True)
+        File.WriteAllText(Ruta & "/MonederoElectronicoV11.saldos", "T000007398|ANA|25")
+        Dim Lista As String = ""
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F7)),
+                  En(Of MenuOtrasFormasPago)(Sub(M)
+                                                 Lista = String.Join(",", M.LISTBOX_MenuHerramientas.Items.Cast(Of Object))
+                                                 Tecla(M.LISTBOX_MenuHerramientas, Keys.Enter)
+                                             End Sub),
+                  En(Of FormaPago)(Sub(F)
+                                       Esperar(Function() F.TEXTBOX_TotalRecibido.Text = "25")
+                                       Tecla(F, Keys.F4)
+                                   End Sub))
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Assert.Equal("1- Saldo a Favor,2- Salir", Lista)
+        Dim Pago = Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1")
+        Assert.Equal(1, Pago.Rows.Count)
+        Assert.Equal("SALDO", Trim(Pago.Rows(0)("FORMA_PAGO")))
+        Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub PagoConCentavosSeBorraYSeEdita()
+        Dim C = AbrirCaja()
+        Teclear(C, "7502")
+        Dim Pagar = Function(Monto As String) En(Of FormaPago)(Sub(F)
+                                                                  F.TEXTBOX_TotalRecibido.Text = Monto
+                                                                  Tecla(F, Keys.F4)
+                                                              End Sub)
+        Dim Efectivo = En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5))
+        Responder(Efectivo, Pagar("10.00"), Efectivo, Pagar("5.00"), Efectivo,
+                  En(Of FormaPago)(Sub(F)
+                                       Tecla(F.DATAGRID_Cuentas, Keys.Delete)
+                                       Tecla(F.DATAGRID_Cuentas, Keys.Enter)
+                                       F.TEXTBOX_TotalRecibido.Text = "25.00"
+                                       Tecla(F, Keys.F4)
+                                   End Sub), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F4)
+        Esperar(Function() SinResponder() = 0 AndAlso Not Global.CajaV10.My.MyProject.Forms.CobrarVenta.Visible)
+        Dim Ticket = File.ReadAllText(Ruta & "/Tickets/Ticket1.tck")
+        Assert.Contains("Pago con: EFECTIVO=$25.00", Ticket)
+        Assert.Contains("Su Cambio=$0.00", Ticket)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub FlechaArribaCambiaLaCantidadDelRenglonElegido()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder(En(Of EditaCantidadPersonalizada)(Sub(E)
+                                                        Tecla(E, Keys.Up)
+                                                        E.LIST_DescripcionesArticulos.SelectedIndex = 1
+                                                        Tecla(E, Keys.D3)
+                                                        Tecla(E, Keys.Enter)
+                                                    End Sub), MsgBoxResult.Ok)
+        Tecla(C, Keys.Up)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub HerramientasEditanDescuentanYAgreganUnProductoNuevo()
+        Dim C = AbrirCaja()
+        Teclear(C, "7501")
+        Teclear(C, "7502")
+        Responder(Opcion(0), En(Of EdicionRegistroVenta)(Sub(E) Tecla(E, Keys.Delete)), MsgBoxResult.Yes, MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("10.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("1", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(0), En(Of EdicionRegistroVenta)(Sub(E)
+                                                             Tecla(E, Keys.Oemplus)
+                                                             Tecla(E, Keys.Oemplus)
+                                                             Tecla(E, Keys.OemMinus)
+                                                             Tecla(E, Keys.F6)
+                                                             Tecla(E, Keys.Enter)
+                                                         End Sub), "3", MsgBoxResult.Ok)
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("30.00", C.LABEL_TotalPagar.Text)
+        Assert.Equal("3", C.LABEL_TotalCapturados.Text)
+        Responder(Opcion(4), "10%")
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Responder(Opcion(6), En(Of ProductoNuevo)(Sub(P)
+                                                      P.TEXTBOX_Descripcion.Text = "PAN"
+                                                      P.TEXTBOX_UnidadMedida.Text = "PZA"
+                                                      P.TEXTBOX_Precio.Text = "5.00"
+                                                      P.BOTON_Aplicar.PerformClick()
+                                                  End Sub), "7600")
+        Tecla(C, Keys.F8)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("Descuento al cliente del 10%", C.LABEL_DescuentoCliente.Text)
+        Assert.Equal("34.50", C.LABEL_TotalPagar.Text)
+        Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub CodigoDesconocidoSuenaElErrorYLaVentaSigue()
+        Dim C = AbrirCaja()
+        CajaControlV10.AccionProductoNoEncontrado = "ERRORPLAY"
+        File.Delete(Ruta & "/Audio/abort.wav")
+        Responder("")
+        Teclear(C, "9999")
+        CajaControlV10.AccionProductoNoEncontrado = ""
+        Teclear(C, "9999")
+        Teclear(C, "7501")
+        Assert.Equal("10.00", C.LABEL_TotalPagar.Text)
+        Assert.Empty(Errores)
+    End Sub
 End Class
