@@ -371,10 +371,8 @@ Public Class RetiroFondo
 
     Private Sub FondoCaja_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Si esta prendido abrir la gaveta
-        Dim AbrirCajon As Integer = CInt(Val(ArchivosControl.AbrirFileTxt(Application.StartupPath & "\AbrirCajon.txt")))
-        ' Any nonzero number in AbrirCajon.txt opens the drawer. Text that Val cannot read gives
-        ' 0, and the drawer stays shut.
-        If AbrirCajon <> 0 Then
+        Dim AbrirCajon As Boolean = CajaControlV10.AbrirCajon
+        If AbrirCajon Then
             MiniPrinterControlV10.AbrirCajonMiniPrinterV10(CajaControlV10.RutaPrinter, "EPSON")
         End If
 
