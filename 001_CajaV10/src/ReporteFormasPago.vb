@@ -71,7 +71,7 @@ Public Class ReporteFormasPago
             Caja = 1
         End If
         Ticked = Ticked & "Caja: " & Caja & vbCrLf
-        Ticked = Ticked & "Usuario: " & UserName & vbCrLf
+        Ticked = Ticked & "Usuario: " & UsuarioActivo.UserName & vbCrLf
         Ticked = Ticked & "Detalle:" & vbCrLf
         Ticked = Ticked & "****************************************"
         For Renglon = 0 To DATAGRID_Venta.RowCount - 1
