@@ -112,6 +112,7 @@ Public Class CierreDiario
         LABEL_TotalEfectivo.Text = "0"
         LABEL_TotalTarjeta.Text = "0"
         LABEL_Totalelectronico.Text = "0"
+        BOTON_Aceptar.Enabled = False
         Dim rs_ConsultaLogin As System.Data.DataTable = New DataTable
         Dim FechaAbrir As Date = Nothing
 
