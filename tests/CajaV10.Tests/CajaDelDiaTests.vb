@@ -1,4 +1,5 @@
 Imports CajaV10
+Imports System.Collections.Generic
 
 ''' <summary>Caja del día: fecha del negocio, fondo, retiro, corte, cancelación, reimpresión, reporte y cierre.</summary>
 Public Class CajaDelDiaTests
@@ -107,6 +108,144 @@ Public Class CajaDelDiaTests
         Principal.DiarioToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
         Assert.Equal(0, Filas("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TrasUnCierreElArranquePoneElDiaSiguienteYNoAbreUnDiaAnterior()
+        Instalar()
+        Arrancar()
+        ' El día queda cerrado como lo deja el cierre diario, que termina el programa.
+        Dim Hoy = CDate(CajaControlV10.FechaSistema)
+        Dim Propuesta, Regreso As Date
+        DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "0", "0", "0", "0", 1, Hoy, 1)
+        DataBaseControl.DtApertura = Filas("SELECT * FROM REGISTRO_APERTURAS")
+        DataBaseControl.EditaTabla_REGISTRO_APERTURAS(Hoy, 2)
+        Responder(En(Of FechaSistemaPDV)(Sub(F)
+                                             Propuesta = F.DATE_FechaSistema.Value
+                                             F.DATE_FechaSistema.Value = Hoy
+                                             F.BOTON_Aceptar.PerformClick()
+                                             Regreso = F.DATE_FechaSistema.Value
+                                             F.BOTON_Aceptar.PerformClick()
+                                         End Sub), MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok, Login("Admin", "Admin2014"))
+        Arrancar(False)
+        Assert.Equal({Hoy.AddDays(1), Hoy.AddDays(1)}, {Propuesta.Date, Regreso.Date})
+        Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
+        Assert.Equal(Of Object)(Hoy.AddDays(1), Filas("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Cast(Of DataRow).Single()("FECHA_APERTURA"))
+        ' El día abierto se toma sin preguntar.
+        Responder(Login("Admin", "Admin2014"))
+        Arrancar(False)
+        Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
+        Assert.Empty(Errores)
+    End Sub
+
+    <Fact>
+    Public Sub FondoDeCajaSumaLoContadoYLoGuardaEnLaCaja()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Principal.FondoDeCajaToolStripMenuItem.PerformClick()
+        Dim Fondo = Application.OpenForms.OfType(Of FondoCaja).Single()
+        Fondo.TEXTBOX_100pesos.Text = "4"
+        Fondo.TEXTBOX_50centavos.Text = "2"
+        Fondo.TEXTBOX_OtrosDocumentos.Text = "99"
+        Assert.Equal("500", Fondo.LABEL_TotalenCaja.Text)
+        Responder(MsgBoxResult.Ok, MsgBoxResult.Yes)
+        Fondo.KeyDownPress(New KeyEventArgs(Keys.Enter))
+        Assert.Equal(0, SinResponder())
+        Assert.True(Fondo.IsDisposed)
+        Assert.Equal(500.0, CajaControlV10.TotalCajaCorte(1))
+        Dim Recibo = File.ReadAllText(Directory.GetFiles(Ruta & "/FondosCaja", "FondosCaja1_*.crt").Single())
+        Assert.Contains("Total de Efectivo Recibido= $ 401", Recibo)
+        Assert.Contains("Cantidad Total en caja= $ 535", Recibo)
+        Assert.EndsWith(Chr(27) & "m", File.ReadAllText(Ruta & "/Impresora.prn"))
+    End Sub
+
+    <Fact>
+    Public Sub RetiroDeCajaAbreElCajonPideMotivoYAutorizaYBajaElFondo()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Principal.FondoDeCajaToolStripMenuItem.PerformClick()
+        Application.OpenForms.OfType(Of FondoCaja).Single().TEXTBOX_500pesos.Text = "1"
+        Responder(MsgBoxResult.Ok, MsgBoxResult.Yes)
+        Application.OpenForms.OfType(Of FondoCaja).Single().KeyDownPress(New KeyEventArgs(Keys.Enter))
+        CajaControlV10.AbrirCajon = True
+        CajaControlV10.ActuConfig()
+        File.Delete(Ruta & "/Impresora.prn")
+        Dim Cajon = False
+        Responder(En(Of RetiroFondo)(Sub(R)
+                                         Cajon = File.Exists(Ruta & "/Impresora.prn")
+                                         R.TEXTBOX_100pesos.Text = "2"
+                                         Clic(R.PICTURE_Aplicar)
+                                     End Sub), "PAGO A PROVEEDOR", "GERENTE", MsgBoxResult.Ok, MsgBoxResult.Yes)
+        Principal.RetiroDeCajaToolStripMenuItem.PerformClick()
+        Assert.Equal(0, SinResponder())
+        Assert.True(Cajon)
+        Assert.Equal(300.0, CajaControlV10.TotalCajaCorte(1))
+        Dim Recibo = File.ReadAllText(Directory.GetFiles(Ruta & "/RetirosCaja", "RetirosCaja1_*.crt").Single())
+        Assert.Contains("PAGO A PROVEEDOR", Recibo)
+        Assert.Contains("GERENTE", Recibo)
+        Assert.Contains("Fondo Entregado en este documento= $ 200", Recibo)
+        Assert.EndsWith(Chr(27) & "m", File.ReadAllText(Ruta & "/Impresora.prn"))
+    End Sub
+
+    <Fact>
+    Public Sub ReporteFormasDePagoDaLosTotalesDelDiaYElUsuario()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Dim Totales As String = Nothing, Listado As String = Nothing
+        Responder(En(Of ReporteFormasPago)(Sub(R)
+                                               Totales = R.LABEL_TotalEfectivo.Text & "+" & R.LABEL_TotalTarjeta.Text & "=" & R.LABEL_TotalVenta.Text
+                                               R.BOTON_Imprimir.PerformClick()
+                                               R.BOTON_Cancelar.PerformClick()
+                                           End Sub),
+                  En(Of Form)(Sub(M)
+                                  Listado = M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)
+                                  M.DialogResult = DialogResult.OK
+                              End Sub))
+        Principal.ReporteFormasDePagoToolStripMenuItem.PerformClick()
+        Assert.Equal(0, SinResponder())
+        Assert.Equal("10+25=35", Totales)
+        Assert.Contains("Usuario: Admin" & vbCrLf, Listado)
+        Assert.Contains("1 = EFECTIVO = 10", Listado)
+        Assert.Contains("2 = TARJETA = 25", Listado)
+    End Sub
+
+    <Fact>
+    Public Sub CierreTrasElCorteDaLosTotalesYUnSegundoCierrePidePermiso()
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Principal.CorteToolStripMenuItem.PerformClick()
+        Dim Corte = Application.OpenForms.OfType(Of CorteCaja).Single()
+        Corte.TEXTBOX_10pesos.Text = "1"
+        Corte.TEXTBOX_TotalEnDocumentos.Text = "25"
+        Responder(MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Yes)
+        Corte.KeyDownPress(New KeyEventArgs(Keys.Enter))
+        Esperar(Function() SinResponder() = 0 AndAlso Not Application.OpenForms.OfType(Of CorteCaja).Any())
+        Dim Vistos As New List(Of String)
+        Dim Ver = En(Of CierreDiario)(Sub(C)
+                                          Vistos.Add(C.LABEL_TotalEfectivo.Text & "+" & C.LABEL_TotalTarjeta.Text & "=" & C.LABEL_TotalVenta.Text & " " & C.BOTON_Aceptar.Enabled)
+                                          C.BOTON_Cancelar.PerformClick()
+                                      End Sub)
+        Responder(Ver)
+        Principal.DiarioToolStripMenuItem.PerformClick()
+        ' Un cierre ya registrado para el día (uno que no terminó) pide la palabra de permiso.
+        DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "35", "10", "25", "0", 1, CDate(CajaControlV10.FechaSistema), 1)
+        Responder("OTRA", MsgBoxResult.Ok, Ver, "PERMISO_PLACEHOLDER", Ver)
+        Principal.DiarioToolStripMenuItem.PerformClick()
+        Principal.DiarioToolStripMenuItem.PerformClick()
+        Assert.Equal(0, SinResponder())
+        Assert.Equal({"10+25=35 True", "0+0=0 False", "10+25=35 True"}, Vistos)
+        Assert.Empty(Errores)
+    End Sub
+
+    Private Sub Clic(ByVal C As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub
 
     Private Sub Enter(ByVal Caja As TextBox)
