@@ -203,6 +203,7 @@ Public Class CajaDelDiaTests
                                                R.BOTON_Cancelar.PerformClick()
                                            End Sub),
                   En(Of Form)(Sub(M)
+                                  ' El listado sale en un cuadro de mensaje; Mono guarda su texto en msgbox_text.
                                   Listado = M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)
                                   M.DialogResult = DialogResult.OK
                               End Sub))
