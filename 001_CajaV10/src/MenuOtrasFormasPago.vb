@@ -274,23 +274,21 @@ Public Class MenuOtrasFormasPago
             ' every value comes back as text.
             DsListaOtrasFormaPago.WriteXml(Application.StartupPath + "\OtrasFormasPago.xml")
         End If
-        If True Then
-            ' The designer's fixed entries are replaced, so the menu always matches the rows in
-            ' the file, also on the first run that has just written it.
-            LISTBOX_MenuHerramientas.Items.Clear()
-            ' A fresh data set is used so that ReadXml does not merge into an earlier table.
-            DsListaOtrasFormaPago.Dispose()
-            DsListaOtrasFormaPago = New DataSet
-            DsListaOtrasFormaPago.ReadXml(Application.StartupPath + "\OtrasFormasPago.xml")
-            ' Labels are numbered index + 1, so each position in the list lines up with the row
-            ' AplicaOpcion reads. For example, rows "Saldo a Favor" and "Monedero" give "1- Saldo
-            ' a Favor", "2- Monedero", "3- Salir".
-            For index = 0 To DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count - 1
-                LISTBOX_MenuHerramientas.Items.Add(Val(index + 1) & "- " & DsListaOtrasFormaPago.Tables("FormasPago").Rows(index)("FORMAPAGO"))
-            Next
-            ' "Salir" takes number Rows.Count + 1, the value AplicaOpcion treats as close.
-            LISTBOX_MenuHerramientas.Items.Add(Val(DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count + 1) & "- Salir")
-        End If
+        ' The designer's fixed entries are replaced, so the menu always matches the rows in
+        ' the file, also on the first run that has just written it.
+        LISTBOX_MenuHerramientas.Items.Clear()
+        ' A fresh data set is used so that ReadXml does not merge into an earlier table.
+        DsListaOtrasFormaPago.Dispose()
+        DsListaOtrasFormaPago = New DataSet
+        DsListaOtrasFormaPago.ReadXml(Application.StartupPath + "\OtrasFormasPago.xml")
+        ' Labels are numbered index + 1, so each position in the list lines up with the row
+        ' AplicaOpcion reads. For example, rows "Saldo a Favor" and "Monedero" give "1- Saldo
+        ' a Favor", "2- Monedero", "3- Salir".
+        For index = 0 To DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count - 1
+            LISTBOX_MenuHerramientas.Items.Add(Val(index + 1) & "- " & DsListaOtrasFormaPago.Tables("FormasPago").Rows(index)("FORMAPAGO"))
+        Next
+        ' "Salir" takes number Rows.Count + 1, the value AplicaOpcion treats as close.
+        LISTBOX_MenuHerramientas.Items.Add(Val(DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count + 1) & "- Salir")
     End Sub
 
 End Class

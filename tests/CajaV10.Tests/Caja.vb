@@ -132,6 +132,30 @@ Module Caja
         Return Principal
     End Function
 
+    ''' <summary>Arranca y abre Punto de Venta > Venta; espera la caja lista.</summary>
+    Public Function AbrirCaja() As Global.CajaV10.CajaV10
+        Arrancar().VentaToolStripMenuItem.PerformClick()
+        Dim C = Global.CajaV10.My.MyProject.Forms.CajaV10
+        Esperar(Function() C.Visible AndAlso C.LABEL_Cliente.Text <> "" AndAlso Not C.TIMER_FormLoad.Enabled)
+        Return C
+    End Function
+
+    ''' <summary>Un código como lo lee el lector: sus caracteres y Enter.</summary>
+    Public Sub Teclear(ByVal C As Global.CajaV10.CajaV10, ByVal Texto As String)
+        For Each Ch In Texto & vbCr
+            C.GrabaDato(Ch)
+        Next
+    End Sub
+
+    ''' <summary>Una tecla a un control, como la recibe su KeyDown.</summary>
+    Public Sub Tecla(ByVal F As Control, ByVal K As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyEventArgs(K)})
+    End Sub
+
+    Public Function Pdv(ByVal Sql As String) As DataTable
+        Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
+    End Function
+
     Public Function Login(ByVal Usuario As String, ByVal Contraseña As String) As Object
         Return En(Of Global.EvvaRia.FORM_Login)(Sub(L)
                                                    L.TEXTBOX_Usuario.Text = Usuario

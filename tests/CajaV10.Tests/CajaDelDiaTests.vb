@@ -22,10 +22,6 @@ Public Class CajaDelDiaTests
         Return Ticket
     End Function
 
-    Private Function Filas(ByVal Sql As String) As DataTable
-        Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
-    End Function
-
     <Fact>
     Public Sub CorteConCuadrePerfectoMarcaTicketsYDejaLaCajaEnCero()
         Instalar()
@@ -43,10 +39,10 @@ Public Class CajaDelDiaTests
         Corte.KeyDownPress(New KeyEventArgs(Keys.Enter))
         Esperar(Function() SinResponder() = 0 AndAlso Not Application.OpenForms.OfType(Of CorteCaja).Any())
         Assert.Empty(Errores)
-        Assert.Equal(1, Filas("SELECT * FROM REGISTRO_CORTES").Rows.Count)
-        Assert.Equal(2, Filas("SELECT * FROM CORTE_TICKET").Rows.Count)
-        Assert.Equal(2, Filas("SELECT * FROM REGISTRO_TICKETS WHERE ENABLE=2").Rows.Count)
-        Assert.Equal(2, Filas("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=2").Rows.Count)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_CORTES").Rows.Count)
+        Assert.Equal(2, Pdv("SELECT * FROM CORTE_TICKET").Rows.Count)
+        Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_TICKETS WHERE ENABLE=2").Rows.Count)
+        Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=2").Rows.Count)
         Assert.Single(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt"))
         Dim Reporte = File.ReadAllText(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt")(0))
         Assert.Contains("Total de Venta= $ 35.00", Reporte)
@@ -73,7 +69,7 @@ Public Class CajaDelDiaTests
         Assert.Empty(Errores)
         Assert.Equal(0, SinResponder())
         For Each Tabla In {"REGISTRO_PAGOS", "REGISTRO_VENTA", "REGISTRO_TICKETS"}
-            Assert.Equal(1, Filas("SELECT * FROM " & Tabla & " WHERE ENABLE=0").Rows.Count)
+            Assert.Equal(1, Pdv("SELECT * FROM " & Tabla & " WHERE ENABLE=0").Rows.Count)
         Next
         Assert.Contains("-10", File.ReadAllText(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
     End Sub
@@ -107,7 +103,7 @@ Public Class CajaDelDiaTests
         Responder(MsgBoxResult.Ok, En(Of CierreDiario)(Sub(C) C.BOTON_Cancelar.PerformClick()))
         Principal.DiarioToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
-        Assert.Equal(0, Filas("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
+        Assert.Equal(0, Pdv("SELECT * FROM REGISTRO_CIERRES").Rows.Count)
     End Sub
 
     <Fact>
@@ -118,7 +114,7 @@ Public Class CajaDelDiaTests
         Dim Hoy = CDate(CajaControlV10.FechaSistema)
         Dim Propuesta, Regreso As Date
         DataBaseControl.InsertaTabla_REGISTRO_CIERRES(1, "0", "0", "0", "0", 1, Hoy, 1)
-        DataBaseControl.DtApertura = Filas("SELECT * FROM REGISTRO_APERTURAS")
+        DataBaseControl.DtApertura = Pdv("SELECT * FROM REGISTRO_APERTURAS")
         DataBaseControl.EditaTabla_REGISTRO_APERTURAS(Hoy, 2)
         Responder(En(Of FechaSistemaPDV)(Sub(F)
                                              Propuesta = F.DATE_FechaSistema.Value
@@ -130,7 +126,7 @@ Public Class CajaDelDiaTests
         Arrancar(False)
         Assert.Equal({Hoy.AddDays(1), Hoy.AddDays(1)}, {Propuesta.Date, Regreso.Date})
         Assert.Equal(Hoy.AddDays(1), CDate(CajaControlV10.FechaSistema))
-        Assert.Equal(Of Object)(Hoy.AddDays(1), Filas("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Cast(Of DataRow).Single()("FECHA_APERTURA"))
+        Assert.Equal(Of Object)(Hoy.AddDays(1), Pdv("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Cast(Of DataRow).Single()("FECHA_APERTURA"))
         ' El día abierto se toma sin preguntar.
         Responder(Login("Admin", "Admin2014"))
         Arrancar(False)

@@ -15,18 +15,6 @@ Public Class ClientesTests
         File.Delete(Ruta & "/AltaTitularELLEZA.log")
     End Sub
 
-    Private Function AbrirCaja() As Global.CajaV10.CajaV10
-        Dim Principal = Arrancar()
-        Principal.VentaToolStripMenuItem.PerformClick()
-        Dim C = Global.CajaV10.My.MyProject.Forms.CajaV10
-        Esperar(Function() C.Visible AndAlso C.LABEL_Cliente.Text <> "" AndAlso Not C.TIMER_FormLoad.Enabled)
-        Return C
-    End Function
-
-    Private Sub Tecla(ByVal F As Control, ByVal K As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyEventArgs(K)})
-    End Sub
-
     ''' <summary>La instalación con dos clientes; Ana (1005) tiene 10% de descuento este mes.</summary>
     Private Sub InstalarConClientes()
         Instalar()
@@ -83,9 +71,7 @@ Public Class ClientesTests
         Assert.Contains("ANA RUIZ", C.LABEL_Cliente.Text)
         Assert.Equal("1005", CajaControlV10.ClienteId)
         Assert.Equal("Descuento al cliente del 10%", C.LABEL_DescuentoCliente.Text)
-        For Each Ch In "7502" & vbCr
-            C.GrabaDato(Ch)
-        Next
+        Teclear(C, "7502")
         Dim Linea = DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP").Rows(0)
         Assert.Equal(25.0, Val(Linea("PRECIO_NORMAL")))
         Assert.Equal(22.5, Val(Linea("PRECIO_FINAL")))

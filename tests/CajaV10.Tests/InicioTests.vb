@@ -10,8 +10,8 @@ Public Class InicioTests
         For Each Db In {"DB_PDV", "DB_TMP", "DB_CTG", "DB_CFG"}
             Assert.True(File.Exists(Ruta & "/Data/" & Db & ".mdb"))
         Next
-        Assert.Equal(1, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM REGISTRO_CAJAS WHERE CAJA_ID=1").Rows.Count)
-        Assert.Equal(1, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Count)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_CAJAS WHERE CAJA_ID=1").Rows.Count)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_APERTURAS WHERE ENABLE=1").Rows.Count)
         Assert.True(File.Exists(Ruta & "/Data/UV.ebsdb"))
         Assert.Equal("TIENDA DEMO", File.ReadAllText(Ruta & "/EncabezadoTicket.txt"))
 
@@ -22,7 +22,7 @@ Public Class InicioTests
         Esperar(Function() Principal.VentaToolStripMenuItem.Enabled)
         Assert.Equal(0, SinResponder())
         Assert.True(Principal.VentaToolStripMenuItem.Enabled)
-        Assert.Equal(1, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM REGISTRO_APERTURAS").Rows.Count)
+        Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_APERTURAS").Rows.Count)
         Assert.Empty(Errores)
     End Sub
 

@@ -1,28 +1,16 @@
 Imports CajaV10
 
 Public Class PreVentasTests
-    Private Shared Function Till() As Global.CajaV10.CajaV10
-        Return Global.CajaV10.My.MyProject.Forms.CajaV10
-    End Function
-
-    ''' <summary>Arranca, abre la caja desde el menú Venta y lee los códigos como el lector.</summary>
+    ''' <summary>Arranca, abre la caja y lee los códigos como el lector.</summary>
     Private Shared Function AbrirCajaConLineas(ByVal ParamArray Codigos() As String) As Global.CajaV10.CajaV10
         Instalar()
         If Directory.Exists(Ruta & "/Preventas") Then Directory.Delete(Ruta & "/Preventas", True)
-        Dim Principal = Arrancar()
-        Principal.VentaToolStripMenuItem.PerformClick()
-        Esperar(Function() Till().Visible AndAlso Not Till().LABEL_MENSAJE.Visible)
+        Dim T = AbrirCaja()
         For Each C In Codigos
-            For Each L In C & vbCr
-                Till().GrabaDato(L)
-            Next
+            Teclear(T, C)
         Next
-        Return Till()
+        Return T
     End Function
-
-    Private Shared Sub Tecla(ByVal K As Keys)
-        Till().KeyDownPress(New KeyEventArgs(K))
-    End Sub
 
     <Fact>
     Public Sub F7GuardaLaPreventa()
@@ -31,10 +19,10 @@ Public Class PreVentasTests
         Directory.CreateDirectory(Ruta & "/Preventas")
         File.WriteAllText(Ruta & "/Preventas/ImprimirPreventa.txt", "1")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
-        Tecla(Keys.F7)
+        Tecla(T, Keys.F7)
         Assert.Equal(0, SinResponder())
         Assert.Contains("CREMA", File.ReadAllText(Ruta & "/Preventas/Preventa1.prv"))
-        Dim Fila = DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows(0)
+        Dim Fila = Pdv("SELECT * FROM PREVENTA_CONTROL").Rows(0)
         Assert.Equal("VENTA PUBLICO EN GENERAL", Trim(Fila("NOMBRE")))
         Assert.Equal("45.00", Trim(Fila("TOTAL")))
         Dim Ds As New DataSet
@@ -43,47 +31,40 @@ Public Class PreVentasTests
         Assert.Empty(Errores)
     End Sub
 
-    ''' <summary>Una tecla en un control, por su evento KeyDown, como la recibe del teclado.</summary>
-    Private Shared Sub Pulsar(ByVal C As Control, ByVal K As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
-    End Sub
-
     <Fact>
     Public Sub F6RecuperaLaPreventa()
         Dim T = AbrirCajaConLineas("7501", "7502")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.No)
-        Tecla(Keys.F7)
-        Tecla(Keys.F5)
-        For Each L In "7501" & vbCr
-            T.GrabaDato(L)
-        Next
+        Tecla(T, Keys.F7)
+        Tecla(T, Keys.F5)
+        Teclear(T, "7501")
         ' Esc en la búsqueda deja la caja como estaba.
-        Responder(En(Of BuscarPreVentas)(Sub(B) Pulsar(B.TEXTBOX_ClavePreventa, Keys.Escape)))
-        Tecla(Keys.F6)
+        Responder(En(Of BuscarPreVentas)(Sub(B) Tecla(B.TEXTBOX_ClavePreventa, Keys.Escape)))
+        Tecla(T, Keys.F6)
         Assert.Equal(1, T.DATAGRID_Preorden.RowCount)
         Assert.Equal("10.00", T.LABEL_TotalPagar.Text)
         Assert.Equal("1", T.LABEL_TotalCapturados.Text)
         Responder(En(Of BuscarPreVentas)(Sub(B)
                                              B.TEXTBOX_ClavePreventa.Text = "GENERAL"
-                                             Pulsar(B.TEXTBOX_ClavePreventa, Keys.Enter)
+                                             Tecla(B.TEXTBOX_ClavePreventa, Keys.Enter)
                                          End Sub))
-        Tecla(Keys.F6)
+        Tecla(T, Keys.F6)
         Assert.Equal(2, T.DATAGRID_Preorden.RowCount)
         Assert.Equal("35.00", T.LABEL_TotalPagar.Text)
         ' La cantidad de la última línea (CREMA) pasa a 3.
         Responder("3", MsgBoxResult.Ok)
-        Tecla(Keys.Down)
+        Tecla(T, Keys.Down)
         Assert.Equal("85.00", T.LABEL_TotalPagar.Text)
         ' Cobrada, la preventa sale de la lista y su archivo se borra.
-        Responder(En(Of CobrarVenta)(Sub(F) Pulsar(F, Keys.F5)),
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)),
                   En(Of FormaPago)(Sub(F)
                                        F.TEXTBOX_TotalRecibido.Text = "100"
-                                       Pulsar(F, Keys.F4)
+                                       Tecla(F, Keys.F4)
                                    End Sub),
                   MsgBoxResult.Ok)
-        Tecla(Keys.F4)
+        Tecla(T, Keys.F4)
         Esperar(Function() SinResponder() = 0)
-        Assert.Equal(0, DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows.Count)
+        Assert.Equal(0, Pdv("SELECT * FROM PREVENTA_CONTROL").Rows.Count)
         Assert.False(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Empty(Errores)
     End Sub
@@ -92,9 +73,9 @@ Public Class PreVentasTests
     Public Sub F5GuardaLasLineasYEmpiezaOtraVenta()
         Dim T = AbrirCajaConLineas("7501")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok)
-        Tecla(Keys.F5)
+        Tecla(T, Keys.F5)
         Assert.Equal(0, SinResponder())
-        Assert.Equal("10.00", Trim(DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL").Rows(0)("TOTAL")))
+        Assert.Equal("10.00", Trim(Pdv("SELECT * FROM PREVENTA_CONTROL").Rows(0)("TOTAL")))
         Assert.True(File.Exists(Ruta & "/Data/PreVentas/PreVenta1.xml"))
         Assert.Equal(0, T.DATAGRID_Preorden.RowCount)
         Assert.Equal("0.00", T.LABEL_TotalPagar.Text)

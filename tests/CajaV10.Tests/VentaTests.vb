@@ -1,25 +1,8 @@
 Imports CajaV10
 
 Public Class VentaTests
-    ''' <summary>Arranca, abre Punto de Venta > Venta y espera la caja lista.</summary>
-    Private Function AbrirCaja() As Global.CajaV10.CajaV10
+    Public Sub New()
         Instalar()
-        Dim Principal = Arrancar()
-        Principal.VentaToolStripMenuItem.PerformClick()
-        Dim C = Global.CajaV10.My.MyProject.Forms.CajaV10
-        Esperar(Function() C.Visible AndAlso C.LABEL_Cliente.Text <> "" AndAlso Not C.TIMER_FormLoad.Enabled)
-        Return C
-    End Function
-
-    Private Sub Teclear(ByVal C As Global.CajaV10.CajaV10, ByVal Texto As String)
-        For Each Ch In Texto & vbCr
-            C.GrabaDato(Ch)
-        Next
-    End Sub
-
-    ''' <summary>Una tecla a la forma, como la recibe su KeyDown.</summary>
-    Private Sub Tecla(ByVal F As Control, ByVal K As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {New KeyEventArgs(K)})
     End Sub
 
     ''' <summary>
@@ -36,10 +19,6 @@ Public Class VentaTests
         Dim Lector = Process.Start("sh", "-c ""exec cat 0<>'" & Fifo & "' >>'" & Salida & "'""")
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Lector.Kill()
         Return Function() File.ReadAllText(Salida, Text.Encoding.GetEncoding(28591))
-    End Function
-
-    Private Function Pdv(ByVal Sql As String) As DataTable
-        Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
     End Function
 
     <Fact>
