@@ -48,6 +48,9 @@ Module Caja
         If TypeOf R Is KeyValuePair(Of Type, Action(Of Form)) Then
             Dim P = CType(R, KeyValuePair(Of Type, Action(Of Form)))
             If Not P.Key.IsInstanceOfType(F) Then Return
+            ' Mientras corre el código de una forma del programa (su Load abre otros cuadros) aún no se le contesta.
+            Dim Ocupada = F.GetType().Assembly IsNot GetType(Form).Assembly AndAlso New StackTrace().GetFrames().Any(Function(M) M.GetMethod().DeclaringType Is F.GetType())
+            If Ocupada Then Return
             Pendientes.Dequeue()
             F.BeginInvoke(P.Value, F)
         ElseIf F.GetType().Assembly Is GetType(Form).Assembly OrElse F.GetType().Assembly Is GetType(Interaction).Assembly Then
@@ -75,6 +78,9 @@ Module Caja
     ''' guarda el programa de catálogo (dos productos).
     ''' </summary>
     Public Sub Instalar()
+        ' Lo que quedó de una prueba anterior (errores, respuestas sin usar) no pasa a la siguiente.
+        Errores.Clear()
+        Pendientes.Clear()
         For Each D In {"Data", "Tickets", "Cortes", "Cierres", "FondosCaja", "RetirosCaja"}
             If Directory.Exists(Ruta & "/" & D) Then Directory.Delete(Ruta & "/" & D, True)
         Next

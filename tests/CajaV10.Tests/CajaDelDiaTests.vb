@@ -65,13 +65,15 @@ Public Class CajaDelDiaTests
         Assert.Contains("Detalle:", Cancela.TEXTBOX_Ticket.Text)
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok)
         Enter(Cancela.TEXTBOX_NumTicket)
-        Esperar(Function() File.Exists(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+        ' La copia a la red la hace otro proceso: se espera a que el archivo tenga su contenido.
+        Dim Nota = Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"
+        Esperar(Function() File.Exists(Nota) AndAlso FileLen(Nota) > 0)
         Assert.Empty(Errores)
         Assert.Equal(0, SinResponder())
         For Each Tabla In {"REGISTRO_PAGOS", "REGISTRO_VENTA", "REGISTRO_TICKETS"}
             Assert.Equal(1, Pdv("SELECT * FROM " & Tabla & " WHERE ENABLE=0").Rows.Count)
         Next
-        Assert.Contains("-10", File.ReadAllText(Ruta & "/Red/Ticket" & Ticket & "_2_1_0_0_1_1.xml"))
+        Assert.Contains("-10", File.ReadAllText(Nota))
     End Sub
 
     <Fact>
