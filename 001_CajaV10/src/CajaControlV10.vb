@@ -84,6 +84,10 @@ Module CajaControlV10
         Dim _Printer As String
 
         DtConfiguracion = AC_CFG.QueryExe(ConexionAccessCFG, "SELECT * FROM CONFIGURACION")
+        ' The files hold what ActuConfig last wrote; the module fields read them only at first use.
+        _AbrirCajon = AbrirFileTxt(Application.StartupPath + "\AbrirCajon.txt")
+        _AplicarImpuesto = AbrirFileTxt(Application.StartupPath + "\AplicarImpuesto.txt")
+        _ImpuestoPorciento = AbrirFileTxt(Application.StartupPath + "\ImpuestoPorciento.txt")
 
         ' Convert.ToBoolean accepts only True or False text, ignoring case. Any other content
         ' throws.

@@ -264,14 +264,14 @@ Public Class CorteCaja
             Dim SubTotal As String = ""
 
             ' The three checks nest, so cash is compared only when the grand total matches, and
-            ' documents only when cash matches too. All comparisons are exact, on Doubles parsed
-            ' back from the label text. Whatever the result, only a message is shown and the
-            ' report is still built.
-            If CType(LABEL_TotalenCaja.Text, Double) = TotalEnCaja - TotalDevolucionEfectivo Then
-                If (TotalEnEfectivo + TotalDeEfectivoEnCaja - TotalDevolucionEfectivo = CType(LABEL_TotalEnEfectivo.Text, Double)) Then
+            ' documents only when cash matches too. The amounts are compared at cents, as the report
+            ' prints them, on Doubles parsed back from the label text. Whatever the result, only a
+            ' message is shown and the report is still built.
+            If Math.Round(CType(LABEL_TotalenCaja.Text, Double), 2) = Math.Round(TotalEnCaja - TotalDevolucionEfectivo, 2) Then
+                If (Math.Round(TotalEnEfectivo + TotalDeEfectivoEnCaja - TotalDevolucionEfectivo, 2) = Math.Round(CType(LABEL_TotalEnEfectivo.Text, Double), 2)) Then
                     ' Expected documents are sales minus cash sales; refunds in electronic balance
                     ' do not enter this check.
-                    If CType(LABEL_TotalEnDocumentos.Text, Double) = TotalEnVentas - TotalEnEfectivo Then
+                    If Math.Round(CType(LABEL_TotalEnDocumentos.Text, Double), 2) = Math.Round(TotalEnVentas - TotalEnEfectivo, 2) Then
                         MsgBox("Cuadre Perfecto. Retire todo el efectivo para que la caja quede en $ 0.00", MsgBoxStyle.Information)
                     Else
                         MsgBox("Existen Diferencias. El total de la venta es correcto. Sin embargo la cantidad en documentos capturado no coincide con la cantidad reportada en Sistema (Diferencia=" & (TotalEnVentas - TotalEnEfectivo - CType(LABEL_TotalEnDocumentos.Text, Double)) & "). Le recomendamos verificar la informacion.", MsgBoxStyle.Exclamation)

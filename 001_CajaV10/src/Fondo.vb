@@ -449,8 +449,7 @@ Public Class Fondo
     ''' there.
     ''' </summary>
     Private Sub ConfiguraciónToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfiguraciónToolStripMenuItem.Click
-        Configuracion.ShowDialog()
-        CajaControlV10.ActuConfig()
+        CajaControlV10.ActualizaConfiguracion()
     End Sub
 
     Private Sub ActualizarSistemaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActualizarSistemaToolStripMenuItem.Click

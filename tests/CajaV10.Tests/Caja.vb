@@ -87,11 +87,6 @@ Module Caja
         For Each A In Directory.GetFiles(Ruta, "*.txt").Concat(Directory.GetFiles(Ruta, "*.red"))
             File.Delete(A)
         Next
-        ' Lo que los módulos de la caja leen de esos archivos en su primer uso sigue en memoria: se
-        ' vuelve a leer, como en un proceso nuevo.
-        For Each M In {GetType(CajaControlV10), GetType(ContableControlV10)}
-            M.TypeInitializer.Invoke(Nothing, Nothing)
-        Next
         Directory.CreateDirectory(Ruta & "/Data")
         Directory.CreateDirectory(Ruta & "/DataTemplate")
         For Each A In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory & "/DataTemplate")
@@ -130,6 +125,11 @@ Module Caja
                       MsgBoxResult.Retry, "<ADMIN_PASSWORD>", "CAJA PRINCIPAL", MsgBoxResult.Ok)
             Responder(En(Of FechaSistemaPDV)(Sub(F) F.BOTON_Aceptar.PerformClick()), MsgBoxResult.Ok, Login("Admin", "Admin2014"))
         End If
+        ' Lo que los módulos de la caja leen de sus archivos en su primer uso sigue en memoria: se
+        ' vuelve a leer, como en un proceso nuevo.
+        For Each M In {GetType(CajaControlV10), GetType(ContableControlV10)}
+            M.TypeInitializer.Invoke(Nothing, Nothing)
+        Next
         AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
         Global.CajaV10.My.MyProject.Forms.Fondo = Nothing
         Dim Principal = Global.CajaV10.My.MyProject.Forms.Fondo
@@ -160,6 +160,14 @@ Module Caja
 
     Public Function Pdv(ByVal Sql As String) As DataTable
         Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
+    End Function
+
+    ''' <summary>Respuesta Aceptar para un MsgBox que guarda su texto (Mono lo tiene en msgbox_text).</summary>
+    Public Function Leer(ByVal Texto As Action(Of String)) As Object
+        Return En(Of Form)(Sub(M)
+                               Texto(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                               M.DialogResult = DialogResult.OK
+                           End Sub)
     End Function
 
     Public Function Login(ByVal Usuario As String, ByVal Contraseña As String) As Object

@@ -26,26 +26,32 @@ Public Class CajaDelDiaTests
     Public Sub CorteConCuadrePerfectoMarcaTicketsYDejaLaCajaEnCero()
         Instalar()
         Dim Principal = Arrancar()
-        Vender("EFECTIVO", "7501", "10.00")
-        Vender("TARJETA", "7502", "25.00")
+        Vender("EFECTIVO", "7501", "81.78")
+        Vender("TARJETA", "7502", "67.28")
+        DataBaseControl.EditaTabla_REGISTRO_CAJAS(1, "569.32", 1)
         CajaControlV10.AbrirCajon = True
         CajaControlV10.ActuConfig()
         Principal.CorteToolStripMenuItem.PerformClick()
         Dim Corte = Application.OpenForms.OfType(Of CorteCaja).Single()
         Assert.Equal(Chr(27) & "p", File.ReadAllText(Ruta & "/Impresora.prn").Substring(0, 2))
-        Corte.TEXTBOX_10pesos.Text = "1"
-        Corte.TEXTBOX_TotalEnDocumentos.Text = "25"
-        Responder(MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Yes)
+        ' 651.10 en efectivo (fondo y venta en efectivo) y 67.28 en documentos: lo exacto al centavo.
+        For Each Moneda In {Corte.TEXTBOX_500pesos, Corte.TEXTBOX_100pesos, Corte.TEXTBOX_50pesos, Corte.TEXTBOX_1pesos, Corte.TEXTBOX_10centavos}
+            Moneda.Text = "1"
+        Next
+        Corte.TEXTBOX_TotalEnDocumentos.Text = "67.28"
+        Dim Cuadre As String = Nothing
+        Responder(Leer(Sub(T) Cuadre = T), MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Yes)
         Corte.KeyDownPress(New KeyEventArgs(Keys.Enter))
         Esperar(Function() SinResponder() = 0 AndAlso Not Application.OpenForms.OfType(Of CorteCaja).Any())
         Assert.Empty(Errores)
+        Assert.StartsWith("Cuadre Perfecto", Cuadre)
         Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_CORTES").Rows.Count)
         Assert.Equal(2, Pdv("SELECT * FROM CORTE_TICKET").Rows.Count)
         Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_TICKETS WHERE ENABLE=2").Rows.Count)
         Assert.Equal(2, Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=2").Rows.Count)
         Assert.Single(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt"))
         Dim Reporte = File.ReadAllText(Directory.GetFiles(Ruta & "/Cortes", "Corte_*.crt")(0))
-        Assert.Contains("Total de Venta= $ 35.00", Reporte)
+        Assert.Contains("Total de Venta= $ 149.06", Reporte)
         Assert.Contains("Diferencia de Documentos= $ 0.00", Reporte)
         Assert.Equal(0.0, CajaControlV10.TotalCajaCorte(1))
     End Sub
@@ -200,11 +206,7 @@ Public Class CajaDelDiaTests
                                                R.BOTON_Imprimir.PerformClick()
                                                R.BOTON_Cancelar.PerformClick()
                                            End Sub),
-                  En(Of Form)(Sub(M)
-                                  ' El listado sale en un cuadro de mensaje; Mono guarda su texto en msgbox_text.
-                                  Listado = M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M)
-                                  M.DialogResult = DialogResult.OK
-                              End Sub))
+                  Leer(Sub(T) Listado = T))
         Principal.ReporteFormasDePagoToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
         Assert.Equal("10+25=35", Totales)

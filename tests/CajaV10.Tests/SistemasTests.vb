@@ -4,8 +4,13 @@ Public Class SistemasTests
     <Fact>
     Public Sub ConfiguracionGuardaYUsaCadaValor()
         Instalar()
-        Dim Principal = Arrancar()
+        Arrancar()
+        ' Otro arranque: los módulos leen lo que dejó la primera configuración.
+        Responder(Login("Admin", "Admin2014"))
+        Dim Principal = Arrancar(False)
         Responder(En(Of Configuracion)(Sub(C)
+                                           C.TEXTBOX_Empresa.Text = "OTRA EMPRESA"
+                                           C.TEXTBOX_Sucursal.Text = "5"
                                            C.TEXTBOX_EncabezadoTicket.Text = "MI TIENDA"
                                            C.TEXTBOX_PieTicket.Text = "VUELVA PRONTO"
                                            C.TEXTBOX_CopiasTicket.Text = "2"
@@ -23,6 +28,13 @@ Public Class SistemasTests
                      {"EncabezadoTicket.txt", "PieDeTicket.txt", "CopiasTicket.txt", "AbrirCajon.txt", "AplicarImpuesto.txt", "ImpuestoPorciento.txt", "RutaPreventa.txt", "MoveTickets.red", "AccionProductoNoEncontrado.txt", "RutaPrinter.txt", "Printer.txt"}.Select(Function(A) ArchivosControl.AbrirFileTxt(Ruta & "/" & A)))
         Assert.Equal(2, CajaControlV10.CopiasTicket)
         Assert.Equal("8", ContableControlV10.ImpuestoPorciento)
+        Assert.True(CajaControlV10.AbrirCajon AndAlso CajaControlV10.AplicarImpuesto)
+        ' La empresa y la sucursal quedan en la base y siguen al volver a arrancar.
+        Responder(Login("Admin", "Admin2014"))
+        Arrancar(False)
+        Assert.Equal("1|GRUPO|OTRA EMPRESA|||5|1", String.Join("|", DataBaseControl.AC_CFG.QueryExe(DataBaseControl.ConexionAccessCFG, "SELECT * FROM CONFIGURACION").Rows(0).ItemArray))
+        Assert.Equal({"OTRA EMPRESA", "5"}, {CajaControlV10.Empresa, CajaControlV10.Sucursal})
+        Assert.Empty(Errores)
     End Sub
 
     <Fact>
