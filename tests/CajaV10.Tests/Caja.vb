@@ -81,7 +81,7 @@ Module Caja
         ' Lo que quedó de una prueba anterior (errores, respuestas sin usar) no pasa a la siguiente.
         Errores.Clear()
         Pendientes.Clear()
-        For Each D In {"Data", "Tickets", "Cortes", "Cierres", "FondosCaja", "RetirosCaja"}
+        For Each D In {"Data", "Tickets", "Cortes", "Cierres", "FondosCaja", "RetirosCaja", "Red"}
             If Directory.Exists(Ruta & "/" & D) Then Directory.Delete(Ruta & "/" & D, True)
         Next
         For Each A In Directory.GetFiles(Ruta, "*.txt").Concat(Directory.GetFiles(Ruta, "*.red"))
@@ -131,7 +131,11 @@ Module Caja
             M.TypeInitializer.Invoke(Nothing, Nothing)
         Next
         AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
-        Global.CajaV10.My.MyProject.Forms.Fondo = Nothing
+        ' Ninguna forma de un arranque anterior sigue abierta: cada una se crea de nuevo.
+        Dim Formas = Global.CajaV10.My.MyProject.Forms
+        For Each Forma In Formas.GetType().GetProperties()
+            Forma.SetValue(Formas, Nothing)
+        Next
         Dim Principal = Global.CajaV10.My.MyProject.Forms.Fondo
         Principal.Show()
         Esperar(Function() SinResponder() = 0)
