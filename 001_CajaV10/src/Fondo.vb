@@ -445,8 +445,8 @@ Public Class Fondo
     End Sub
 
     ''' <summary>
-    ''' ActuConfig runs only after the modal dialog has closed, so it picks up whatever was saved
-    ''' there.
+    ''' ActualizaConfiguracion saves only after the modal dialog has closed, so it picks up whatever
+    ''' was applied there: the company, branch and till in the CONFIGURACION row, the rest in the files.
     ''' </summary>
     Private Sub ConfiguraciónToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfiguraciónToolStripMenuItem.Click
         CajaControlV10.ActualizaConfiguracion()
