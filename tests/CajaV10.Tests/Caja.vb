@@ -166,6 +166,14 @@ Module Caja
         Return DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, Sql)
     End Function
 
+    ''' <summary>Respuesta para la forma de pago: el monto recibido y F4.</summary>
+    Public Function Pagar(ByVal Monto As String) As Object
+        Return En(Of FormaPago)(Sub(F)
+                                    F.TEXTBOX_TotalRecibido.Text = Monto
+                                    Tecla(F, Keys.F4)
+                                End Sub)
+    End Function
+
     ''' <summary>Respuesta Aceptar para un MsgBox que guarda su texto (Mono lo tiene en msgbox_text).</summary>
     Public Function Leer(ByVal Texto As Action(Of String)) As Object
         Return En(Of Form)(Sub(M)

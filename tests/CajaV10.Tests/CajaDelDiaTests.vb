@@ -22,6 +22,15 @@ Public Class CajaDelDiaTests
         Return Ticket
     End Function
 
+    ''' <summary>Instalada y arrancada, con una venta de 10 en efectivo y una de 25 con tarjeta.</summary>
+    Private Function DiaConDosVentas() As Fondo
+        Instalar()
+        Dim Principal = Arrancar()
+        Vender("EFECTIVO", "7501", "10.00")
+        Vender("TARJETA", "7502", "25.00")
+        Return Principal
+    End Function
+
     <Fact>
     Public Sub CorteConCuadrePerfectoMarcaTicketsYDejaLaCajaEnCero()
         Instalar()
@@ -104,10 +113,7 @@ Public Class CajaDelDiaTests
 
     <Fact>
     Public Sub CierreSinCortePideElCorte()
-        Instalar()
-        Dim Principal = Arrancar()
-        Vender("EFECTIVO", "7501", "10.00")
-        Vender("TARJETA", "7502", "25.00")
+        Dim Principal = DiaConDosVentas()
         Responder(MsgBoxResult.Ok, En(Of CierreDiario)(Sub(C) C.BOTON_Cancelar.PerformClick()))
         Principal.DiarioToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
@@ -144,10 +150,7 @@ Public Class CajaDelDiaTests
 
     <Fact>
     Public Sub FondoDeCajaSumaLoContadoYLoGuardaEnLaCaja()
-        Instalar()
-        Dim Principal = Arrancar()
-        Vender("EFECTIVO", "7501", "10.00")
-        Vender("TARJETA", "7502", "25.00")
+        Dim Principal = DiaConDosVentas()
         Principal.FondoDeCajaToolStripMenuItem.PerformClick()
         Dim Fondo = Application.OpenForms.OfType(Of FondoCaja).Single()
         Fondo.TEXTBOX_100pesos.Text = "4"
@@ -196,10 +199,7 @@ Public Class CajaDelDiaTests
 
     <Fact>
     Public Sub ReporteFormasDePagoDaLosTotalesDelDiaYElUsuario()
-        Instalar()
-        Dim Principal = Arrancar()
-        Vender("EFECTIVO", "7501", "10.00")
-        Vender("TARJETA", "7502", "25.00")
+        Dim Principal = DiaConDosVentas()
         Dim Totales As String = Nothing, Listado As String = Nothing
         Responder(En(Of ReporteFormasPago)(Sub(R)
                                                Totales = R.LABEL_TotalEfectivo.Text & "+" & R.LABEL_TotalTarjeta.Text & "=" & R.LABEL_TotalVenta.Text
@@ -217,10 +217,7 @@ Public Class CajaDelDiaTests
 
     <Fact>
     Public Sub CierreTrasElCorteDaLosTotalesYUnSegundoCierrePidePermiso()
-        Instalar()
-        Dim Principal = Arrancar()
-        Vender("EFECTIVO", "7501", "10.00")
-        Vender("TARJETA", "7502", "25.00")
+        Dim Principal = DiaConDosVentas()
         Principal.CorteToolStripMenuItem.PerformClick()
         Dim Corte = Application.OpenForms.OfType(Of CorteCaja).Single()
         Corte.TEXTBOX_10pesos.Text = "1"

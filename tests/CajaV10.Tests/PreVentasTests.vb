@@ -56,12 +56,7 @@ Public Class PreVentasTests
         Tecla(T, Keys.Down)
         Assert.Equal("85.00", T.LABEL_TotalPagar.Text)
         ' Cobrada, la preventa sale de la lista y su archivo se borra.
-        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)),
-                  En(Of FormaPago)(Sub(F)
-                                       F.TEXTBOX_TotalRecibido.Text = "100"
-                                       Tecla(F, Keys.F4)
-                                   End Sub),
-                  MsgBoxResult.Ok)
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)), Pagar("100"), MsgBoxResult.Ok)
         Tecla(T, Keys.F4)
         Esperar(Function() SinResponder() = 0)
         Assert.Equal(0, Pdv("SELECT * FROM PREVENTA_CONTROL").Rows.Count)

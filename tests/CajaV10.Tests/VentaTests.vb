@@ -28,12 +28,7 @@ Public Class VentaTests
         Teclear(C, "7502")
         CajaControlV10.CopiasTicket = 1
         Dim Impreso = Impresora()
-        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)),
-                  En(Of FormaPago)(Sub(F)
-                                       F.TEXTBOX_TotalRecibido.Text = "50"
-                                       Tecla(F, Keys.F4)
-                                   End Sub),
-                  MsgBoxResult.Ok)
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5)), Pagar("50"), MsgBoxResult.Ok)
         Tecla(C, Keys.F4)
         Esperar(Function() SinResponder() = 0)
         Assert.Equal(1, Pdv("SELECT * FROM REGISTRO_TICKETS").Rows.Count)
@@ -50,12 +45,7 @@ Public Class VentaTests
     Public Sub CobroConTarjetaSinExcederElTotal()
         Dim C = AbrirCaja()
         Teclear(C, "7502")
-        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F6)),
-                  En(Of FormaPago)(Sub(F)
-                                       F.TEXTBOX_TotalRecibido.Text = "30"
-                                       Tecla(F, Keys.F4)
-                                   End Sub),
-                  MsgBoxResult.Ok,
+        Responder(En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F6)), Pagar("30"), MsgBoxResult.Ok,
                   En(Of FormaPago)(Sub(F)
                                        F.TEXTBOX_Autorización.Text = "AUT77"
                                        F.TEXTBOX_TotalRecibido.Text = "25"
@@ -179,10 +169,6 @@ Public Class VentaTests
     Public Sub PagoConCentavosSeBorraYSeEdita()
         Dim C = AbrirCaja()
         Teclear(C, "7502")
-        Dim Pagar = Function(Monto As String) En(Of FormaPago)(Sub(F)
-                                                                  F.TEXTBOX_TotalRecibido.Text = Monto
-                                                                  Tecla(F, Keys.F4)
-                                                              End Sub)
         Dim Efectivo = En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5))
         Responder(Efectivo, Pagar("10.00"), Efectivo, Pagar("5.00"), Efectivo,
                   En(Of FormaPago)(Sub(F)
