@@ -150,7 +150,7 @@ namespace EvvaRia
                         if (!Access_EsEntero(Valores[x]))
                             return false;
                     }
-                    else if (Tipo[x].ToUpper().Substring(0, 4) == "DATE")
+                    else if (Tipo[x].ToUpper().StartsWith("DATE", StringComparison.Ordinal))
                     {
                         Valores[x] = "'" + (Valores[x] ?? "").Replace("'", "''") + "'";
                         Valores[x] = Valores[x].Replace("p. m.", "pm");
@@ -195,7 +195,7 @@ namespace EvvaRia
                         if (!Access_EsEntero(Valores[x]))
                             return false;
                     }
-                    else if (Tipo[x].ToUpper().Substring(0, 4) == "DATE")
+                    else if (Tipo[x].ToUpper().StartsWith("DATE", StringComparison.Ordinal))
                     {
                         Valores[x] = "'" + (Valores[x] ?? "").Replace("'", "''") + "'";
                         Valores[x] = Valores[x].Replace("p. m.", "pm");
@@ -566,7 +566,7 @@ namespace EvvaRia
         /// <returns></returns>
         public object Access_Password(string Conexion)
         {
-            return BusPalyDevPalSigcomTopeAccess(Conexion, "Password=", ';');
+            return BusPalyDevPalSigcomTopeAccess(Conexion + ";", "Password=", ';');
         }
         #endregion FUNCIONES ACCESS
 
