@@ -44,7 +44,7 @@ namespace EvvaRia
                 {
                     get
                     {
-                        switch (Tipos[index].ToUpper())
+                        switch ((index > 0 ? Tipos[index - 1] : "").ToUpper())
                         {
                             case "CHAR":
                                 return Convert.ToString(Dr[index]);
@@ -74,7 +74,8 @@ namespace EvvaRia
                 {
                     get
                     {
-                        switch (Tipos[IndexType(CampoName)].ToUpper())
+                        int indexCampo = IndexType(CampoName);
+                        switch ((indexCampo > 0 ? Tipos[indexCampo - 1] : "").ToUpper())
                         {
                             case "CHAR":
                                 return Convert.ToString(Dr[CampoName]);
