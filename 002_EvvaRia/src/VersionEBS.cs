@@ -4,6 +4,7 @@ using System.Diagnostics;
 using System.Net;
 using System.Text;
 using System.IO;
+using System.Globalization;
 
 
 namespace EvvaRia
@@ -14,6 +15,12 @@ namespace EvvaRia
         
         
         public string ErrorMjActualizaSistema;
+
+        private static bool TryParseVersion(string texto, out double valor)
+        {
+            return double.TryParse(texto, NumberStyles.Float, CultureInfo.CurrentCulture, out valor)
+                || double.TryParse(texto, NumberStyles.Float, CultureInfo.InvariantCulture, out valor);
+        }
 
 
         /// <summary>
@@ -85,7 +92,8 @@ namespace EvvaRia
 
                 if (verWeb != "" & verAct != "")
                 {
-                    if (Convert.ToDouble(verWeb) > Convert.ToDouble(verAct))
+                    double numWeb, numAct;
+                    if (TryParseVersion(verWeb, out numWeb) && TryParseVersion(verAct, out numAct) && numWeb > numAct)
                     {
                         DialogResult ruta = MessageBox.Show("Existe una nueva version del programa, ¿Desea descargar la actualización?. (El programa se cerrará y se perderan datos no guardados.)", "Nueva Version", MessageBoxButtons.YesNo);
 

@@ -77,6 +77,10 @@ Public Class SistemasTests
         Assert.Equal("2.6", File.ReadAllText(Ruta & "/CajaV10.vrs"))
         Principal.ActualizarSistemaToolStripMenuItem.PerformClick()
         Assert.False(File.Exists(Ruta & "/versiondisponiblecajav10.vrs"))
+        ' La misma versión escrita por un servidor con coma decimal no ofrece actualizar.
+        File.WriteAllText(Ruta & "/versiondisponiblecajav10.vrs", "2,6")
+        Principal.ActualizarSistemaToolStripMenuItem.PerformClick()
+        File.Delete(Ruta & "/versiondisponiblecajav10.vrs")
         Assert.True(Principal.Visible)
         Assert.Empty(Errores)
     End Sub
