@@ -713,7 +713,7 @@ Class AccessControl
         Return AccessHerramientas.BusPalyDevPalSigcomTopeAccess(Conexion, "User Id=", ";"c)
     End Function
     Public Function Password(ByVal Conexion As String)
-        Return AccessHerramientas.BusPalyDevPalSigcomTopeAccess(Conexion, "Password=", ";"c)
+        Return AccessHerramientas.BusPalyDevPalSigcomTopeAccess(Conexion & ";", "Password=", ";"c)
     End Function
     Public Function Conexion(ByVal DataBaseDataSource As String, ByVal Usuario As String, ByVal Password As String) As String
         Dim Cnx As String
