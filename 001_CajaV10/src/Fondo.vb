@@ -36,8 +36,8 @@ Public Class Fondo
     ''' </summary>
     Private Sub Fondo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CajaControlV10.FechaSistema = Date.Today
-        Dim oToday = New EvvaRia.VersionEBS
-        CajaControlV10.VersionSistema = oToday.VersionApp(version:=2.6, AppId:=Application.ProductName)
+        Dim oVersion = New EvvaRia.VersionEBS
+        CajaControlV10.VersionSistema = oVersion.VersionApp(version:=2.6, AppId:=Application.ProductName)
 
         ' When started with the argument VERSION, the program quits here, after the version has
         ' been computed and before any dialog or configuration step.
