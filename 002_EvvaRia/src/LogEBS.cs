@@ -60,7 +60,7 @@ namespace EvvaRia
 			{
 				//texto final para agregar al log
 
-				string localKittyFile2 = null;
+				string carpetaFecha = null;
 				//Archivo compuesto de Nombre+_+Nombre Actividad
 
 				TextoLogMultiLine = "{-----\r\n\r\n" + "****************************************************************" + "\r\n" + TextoLogMultiLine + "\r\n" + "****************************************************************" + "\r\n\r\n" + "-----}";
@@ -68,7 +68,7 @@ namespace EvvaRia
 				//Ruta principal + nombre de carpeta de log
 
 				//	OBTENER FECHA 6 DIGITOS
-				localKittyFile2 = GeneraFecha6DigLogControl(DateTime.Today);
+				carpetaFecha = GeneraFecha6DigLogControl(DateTime.Today);
 
 				//	Validar Carpeta principal
 
@@ -80,22 +80,22 @@ namespace EvvaRia
 
 				//	Crear carpeta de fecha
 
-				if (!Directory.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2)))
+				if (!Directory.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha)))
 				{
-					Directory.CreateDirectory((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2));
+					Directory.CreateDirectory((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha));
 				}
 
 
 				//	Verificar archivo en fecha de LOG
-				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
+				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
 				{
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
 				}
 				else
 				{
 					//Si no existe el archivo LOG se crea uno con el mensaje
 
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextoLogMultiLine + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
 				}
 
 
@@ -104,14 +104,12 @@ namespace EvvaRia
 				{
 
 					//SE CREA ARCHIVO LOG
-					CreaArchivoLogControl("C:\\SERVICE\\" + SystemInformation.ComputerName + "_" + NombreFileLog + "_" + localKittyFile2 + ".err", NombreFileLog + "\r\n" + TextoLogMultiLine, false);
+					CreaArchivoLogControl("C:\\SERVICE\\" + SystemInformation.ComputerName + "_" + NombreFileLog + "_" + carpetaFecha + ".err", NombreFileLog + "\r\n" + TextoLogMultiLine, false);
 
 					//VERIFICA QUE SE EXISTA EL SERVICE Y SI SI PARA CREAR EL ARCHIVO SRV PARA SUBIR LA INFO
 					if (File.Exists("C:\\SERVICE\\ServiceV10.exe"))
 					{
-						string localGenerarAS = "C:\\SERVICE\\exeservice.srv";
-
-						CreaArchivoLogControl(localGenerarAS, "SUBIR ARCHIVO , 203.0.113.10 , C:\\SERVICE\\" + SystemInformation.ComputerName + ".err , /actualizatiendas/SERVICE/IPS/" + SystemInformation.ComputerName + ".err , USUARIO_PLACEHOLDER , PASSWORD_PLACEHOLDER , FALSE", true);
+						CreaArchivoLogControl("C:\\SERVICE\\exeservice.srv", "SUBIR ARCHIVO , 203.0.113.10 , C:\\SERVICE\\" + SystemInformation.ComputerName + ".err , /actualizatiendas/SERVICE/IPS/" + SystemInformation.ComputerName + ".err , USUARIO_PLACEHOLDER , PASSWORD_PLACEHOLDER , FALSE", true);
 					}
 				}
 
@@ -137,14 +135,14 @@ namespace EvvaRia
 			{
 				//texto final para agregar al log
 
-				string localKittyFile2 = null;
+				string carpetaFecha = null;
 				//Archivo compuesto de Nombre+_+Nombre Actividad
 
 				//Ruta principal + nombre de carpeta de log
 
 
 				//	OBTENER FECHA 6 DIGITOS
-				localKittyFile2 = GeneraFecha6DigLogControl(DateTime.Today);
+				carpetaFecha = GeneraFecha6DigLogControl(DateTime.Today);
 
 				//	Validar Carpeta principal
 				if (!Directory.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log")))
@@ -154,22 +152,22 @@ namespace EvvaRia
 
 
 				//	Crear carpeta de fecha
-				if (!Directory.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2)))
+				if (!Directory.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha)))
 				{
-					Directory.CreateDirectory((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2));
+					Directory.CreateDirectory((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha));
 				}
 
 
 				//	Verificar archivo en fecha de LOG
-				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
+				if (File.Exists((Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log")))
 				{
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, true);
 				}
 				else
 				{
 					//Si no existe el archivo LOG se crea uno con el mensaje
 
-					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + localKittyFile2 + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
+					CreaArchivoLogControl(Application.StartupPath + "\\" + NombreFileLog + "_Log\\" + carpetaFecha + "\\" + NombreFileLog + "_" + TipoLog + DateTime.Now.Hour + ".log", TipoLog + ": " + TextLog + " ; " + DateTime.Today.ToShortDateString() + " ; " + DateTime.Now.TimeOfDay, false);
 				}
 
 
@@ -178,14 +176,12 @@ namespace EvvaRia
 				{
 
 					//SE CREA ARCHIVO LOG
-					CreaArchivoLogControl("C:\\SERVICE\\" + SystemInformation.ComputerName + "_" + NombreFileLog + "_" + localKittyFile2 + ".err", NombreFileLog + "\r\n" + TextLog, false);
+					CreaArchivoLogControl("C:\\SERVICE\\" + SystemInformation.ComputerName + "_" + NombreFileLog + "_" + carpetaFecha + ".err", NombreFileLog + "\r\n" + TextLog, false);
 
 					//VERIFICA QUE SE EXISTA EL SERVICE Y SI SI PARA CREAR EL ARCHIVO SRV PARA SUBIR LA INFO
 					if (File.Exists("C:\\SERVICE\\ServiceV10.exe"))
 					{
-						string localGenerarAS = "C:\\SERVICE\\exeservice.srv";
-
-						CreaArchivoLogControl(localGenerarAS, "SUBIR ARCHIVO , 203.0.113.10 , C:\\SERVICE\\" + SystemInformation.ComputerName + ".err , /actualizatiendas/SERVICE/IPS/" + SystemInformation.ComputerName + ".err , USUARIO_PLACEHOLDER , PASSWORD_PLACEHOLDER , FALSE", true);
+						CreaArchivoLogControl("C:\\SERVICE\\exeservice.srv", "SUBIR ARCHIVO , 203.0.113.10 , C:\\SERVICE\\" + SystemInformation.ComputerName + ".err , /actualizatiendas/SERVICE/IPS/" + SystemInformation.ComputerName + ".err , USUARIO_PLACEHOLDER , PASSWORD_PLACEHOLDER , FALSE", true);
 					}
 				}
 
@@ -282,7 +278,7 @@ namespace EvvaRia
 
 			if (Espacios)
 			{
-				Texto = Trim(Texto.ToString());
+				Texto = Trim(Texto);
 			}
 
 			resultado = Texto;
@@ -297,37 +293,34 @@ namespace EvvaRia
 		public bool CreaArchivoLogControl(string RutaArchivo, string Contenido, bool AñadirLinea)
 		{
 
-			bool Ecofig = false;
-			//Variable que controla creación de archivo o error
+			string textoArchivo = null;
 
-			string auxText3 = null;
-
-			auxText3 = AbrirFileTxtLogControl(RutaArchivo);
+			textoArchivo = AbrirFileTxtLogControl(RutaArchivo);
 
 			//Lo recorta
-			auxText3 = RecortaTXTLogControl(auxText3, true, true);
+			textoArchivo = RecortaTXTLogControl(textoArchivo, true, true);
 
 			//Se inicializa instancia de StreamWriter para generar archivo
 			StreamWriter tw = new StreamWriter(RutaArchivo, false);
 
 
-			if (!string.IsNullOrEmpty(auxText3))
+			if (!string.IsNullOrEmpty(textoArchivo))
 			{
-				auxText3 = auxText3 + "\r\n" + Contenido;
+				textoArchivo = textoArchivo + "\r\n" + Contenido;
 			}
 			else
 			{
 
-				auxText3 = Contenido;
+				textoArchivo = Contenido;
 			}
 
 
 			//recorta salto y espacios
-			auxText3 = Trim(auxText3);
+			textoArchivo = Trim(textoArchivo);
 
 			if (AñadirLinea == true)
 			{
-				tw.Write(auxText3);
+				tw.Write(textoArchivo);
 			}
 			else
 			{
