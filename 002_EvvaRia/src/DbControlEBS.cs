@@ -286,17 +286,17 @@ namespace EvvaRia
                     Tipos = new string[Dr.Table.Columns.Count];
                     Valores = new string[Dr.Table.Columns.Count];
 
-                    int indexTipos = -1;
+                    int indexUpdate = -1;
                     for (int c = 0; c < Tabla.Campos.Length; c++)
                     {
                         Campos[c] = Dr.Table.Columns[c].ColumnName;
                         Tipos[c] = Tabla.Campos[c].Tipo.TipoDato;
 
-                        indexTipos = IndexTypeUpdate(Dr.Table.Columns[c].ColumnName);
-                        if (indexTipos > -1)
+                        indexUpdate = IndexTypeUpdate(Dr.Table.Columns[c].ColumnName);
+                        if (indexUpdate > -1)
                         {
-                            CamposUpdate[indexTipos] = Dr.Table.Columns[c].ColumnName;
-                            TiposUpdate[indexTipos] = Tabla.Campos[c].Tipo.TipoDato;
+                            CamposUpdate[indexUpdate] = Dr.Table.Columns[c].ColumnName;
+                            TiposUpdate[indexUpdate] = Tabla.Campos[c].Tipo.TipoDato;
                         }
                     }
 
@@ -616,7 +616,7 @@ namespace EvvaRia
                             }
                             set
                             {
-                                string val = Convert.ToString(value);
+                                string val = value;
                                 val = val.Substring(0, 3);
                                 switch (val.ToUpper())
                                 {
@@ -634,7 +634,7 @@ namespace EvvaRia
                                         break;
                                     case "CHA":
                                         Tipo = TipoCampo.Char;
-                                        string TipoVal = Convert.ToString(value).ToUpper();                                        
+                                        string TipoVal = value.ToUpper();                                        
                                         if (Tamaño == 0)
                                         {
                                             TipoVal = TipoVal.Replace("CHAR(", "");

@@ -109,7 +109,7 @@ namespace EvvaRia
                     if (!File.Exists(this.RutaDB))
                     {
                         CreateTablesEBS ct = new CreateTablesEBS(this.AppId, this.User);
-                        ct.CrearTablas(this.RutaData + "\\UV.ebsdb", this.TablasUsuarios);
+                        ct.CrearTablas(this.RutaDB, this.TablasUsuarios);
                     }
                 }
                 CargaUsuarios();
@@ -606,8 +606,8 @@ namespace EvvaRia
             {
                 try
                 {
-                    string grupoPeronaId = GrupoPersonaId(grupoName, tipoPersonaId, tipoGrupoId);
-                    if (grupoPeronaId == null)
+                    string grupoPersonaId = GrupoPersonaId(grupoName, tipoPersonaId, tipoGrupoId);
+                    if (grupoPersonaId == null)
                     {
                         CreateTablesEBS.Registro r = new CreateTablesEBS.Registro(this.Tablas["GRUPO_PERSONA_EBS"]);
                         CreateTablesEBS ct = new CreateTablesEBS("Core", "Admin");
@@ -615,8 +615,8 @@ namespace EvvaRia
                         r["TIPO_PERSONA_ID"] = tipoPersonaId;
                         r["TIPO_GRUPO_ID"] = tipoGrupoId;
                         ct.Insert(r, this.RutaDB);
-                        grupoPeronaId = GrupoPersonaId(grupoName, tipoPersonaId, tipoGrupoId);
-                        AgregaGrupoPersona(ConsultaGrupo(grupoPeronaId));                        
+                        grupoPersonaId = GrupoPersonaId(grupoName, tipoPersonaId, tipoGrupoId);
+                        AgregaGrupoPersona(ConsultaGrupo(grupoPersonaId));                        
                     }
                     return true;
                 }

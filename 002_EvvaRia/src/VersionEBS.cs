@@ -95,10 +95,10 @@ namespace EvvaRia
                     double numWeb, numAct;
                     if (TryParseVersion(verWeb, out numWeb) && TryParseVersion(verAct, out numAct) && numWeb > numAct)
                     {
-                        DialogResult ruta = MessageBox.Show("Existe una nueva version del programa, ¿Desea descargar la actualización?. (El programa se cerrará y se perderan datos no guardados.)", "Nueva Version", MessageBoxButtons.YesNo);
+                        DialogResult respuesta = MessageBox.Show("Existe una nueva version del programa, ¿Desea descargar la actualización?. (El programa se cerrará y se perderan datos no guardados.)", "Nueva Version", MessageBoxButtons.YesNo);
 
 
-                        if (ruta == System.Windows.Forms.DialogResult.Yes)
+                        if (respuesta == System.Windows.Forms.DialogResult.Yes)
                         {
                             try
                             {
