@@ -175,9 +175,9 @@ Module Caja
     End Function
 
     ''' <summary>Respuesta Aceptar para un MsgBox que guarda su texto (Mono lo tiene en msgbox_text).</summary>
-    Public Function Leer(ByVal Texto As Action(Of String)) As Object
+    Public Function Leer(ByVal Recibir As Action(Of String)) As Object
         Return En(Of Form)(Sub(M)
-                               Texto(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
+                               Recibir(M.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(M))
                                M.DialogResult = DialogResult.OK
                            End Sub)
     End Function

@@ -246,8 +246,7 @@ Public Class CajaDelDiaTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub
 
-    Private Sub Enter(ByVal Caja As TextBox)
-        Dim Metodo = Caja.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Metodo.Invoke(Caja, {New KeyPressEventArgs(Chr(13))})
+    Private Sub Enter(ByVal Campo As TextBox)
+        Campo.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Campo, {New KeyPressEventArgs(ControlChars.Cr)})
     End Sub
 End Class

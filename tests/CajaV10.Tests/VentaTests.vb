@@ -56,7 +56,7 @@ Public Class VentaTests
         Dim Pago = Pdv("SELECT * FROM REGISTRO_PAGOS WHERE ENABLE=1")
         Assert.Equal(1, Pago.Rows.Count)
         Assert.Equal("TARJETA", Trim(Pago.Rows(0)("FORMA_PAGO")))
-        Assert.Equal(0, Directory.GetFiles(Ruta & "/Tickets", "Ticket1_*.xml").Length - 1)
+        Assert.Single(Directory.GetFiles(Ruta & "/Tickets", "Ticket1_*.xml"))
         Assert.Equal("0.00", C.LABEL_TotalPagar.Text)
         Assert.Empty(Errores)
     End Sub

@@ -84,7 +84,7 @@ namespace EvvaRia.Tests
         [Fact]
         public void TableListHoldsTheProgramsTablesOnly()
         {
-            Assert.Empty(ac.Access_ListaTablas(cnx).Cast<object>());
+            Assert.Empty(ac.Access_ListaTablas(cnx));
             Assert.True(ac.Access_CrearTabla(cnx, "VENTAS", Campos, "NOMBRE"));
             Assert.True(Inserta("Pan", 1, 1, DateTime.Today));
             Assert.True(ac.Access_CopiarTabla(cnx, "VENTAS", "VENTAS_COPIA"));

@@ -59,14 +59,14 @@ namespace EvvaRia.Tests
             timer.Tick += (s, e) =>
             {
                 FORM_Login login = Application.OpenForms.OfType<FORM_Login>().FirstOrDefault();
-                Form caja = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Acceso Denegado");
+                Form cuadro = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Acceso Denegado");
                 if (login == null) return;
                 if (++vueltas > 100) login.Close();
-                else if (caja != null)
+                else if (cuadro != null)
                 {
                     // Mono draws the message box text itself and keeps it in msgbox_text
-                    aviso = (string)caja.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(caja);
-                    caja.Close();
+                    aviso = (string)cuadro.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(cuadro);
+                    cuadro.Close();
                 }
                 else if (paso < 2 && (paso == 0 || aviso != null))
                 {
