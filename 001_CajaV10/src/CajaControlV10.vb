@@ -489,7 +489,7 @@ Module CajaControlV10
     Public Function Bus_DatosProductoId(ByVal PRODUCTO_ID As Integer, ByVal CODIGO_BARRA As String)
 
         ' The slots are positional and read by index in RegistrarVenta: 0 ARTICULO_ID, 1 barcode,
-        ' 2 description, 3 price rounded to 2 places, 4 discount key, 8 currency, and zero in the
+        ' 2 description, 3 price rounded to 2 places, 4 discount percent, 8 currency, and zero in the
         ' rest.
         Dim DatosInventarios(9) As String
 
@@ -559,11 +559,11 @@ Module CajaControlV10
     Public Function RegistrarVenta(ByVal FORMA_PAGO As String, ByVal MONEDA_HOME As String, ByVal MONEDA_CLIENTE As String, ByVal TIPO_CAMBIO As String, ByVal IMPORTE As String) As Integer
 
         Try
-            Dim ARTICULO_ID As Integer = 0
-            Dim CodigoArticulo As String() = Nothing
+            Dim ProductoId As Integer = 0
+            Dim DatosArticulo As String() = Nothing
             Dim NumTicket As Integer = 0
             Dim Importe_Precio As String
-            Dim Clave As String
+            Dim DescuentoPorciento As String
             Dim Importe_PrecioFinal As String
             Dim Importe_Descuento As String = "0"
             Dim Importe_PrecioSinImpuesto As String
@@ -579,19 +579,19 @@ Module CajaControlV10
             ' inserted are not removed here, and the payment is never recorded.
             For i As Integer = 0 To DtPreordenTemp.Rows.Count - 1
                 Importe_Descuento = "0"
-                ARTICULO_ID = CInt(DtPreordenTemp.Rows(i).Item("PRODUCTO_ID"))
-                CodigoArticulo = Bus_DatosProductoId(ARTICULO_ID, DtPreordenTemp.Rows(i).Item("CODIGO_BARRA"))
+                ProductoId = CInt(DtPreordenTemp.Rows(i).Item("PRODUCTO_ID"))
+                DatosArticulo = Bus_DatosProductoId(ProductoId, DtPreordenTemp.Rows(i).Item("CODIGO_BARRA"))
 
                 If AplicarImpuesto = True Then
-                    CodigoArticulo(3) = AplicaImpuesto(CodigoArticulo(3))
+                    DatosArticulo(3) = AplicaImpuesto(DatosArticulo(3))
                 End If
-                Importe_Precio = CodigoArticulo(3)
-                Clave = CodigoArticulo(4)
+                Importe_Precio = DatosArticulo(3)
+                DescuentoPorciento = DatosArticulo(4)
 
-                ' The price goes through tax (when enabled), then the discount key, then six-place
+                ' The price goes through tax (when enabled), then the discount percent, then six-place
                 ' rounding, then two-place price rounding. Changing this order changes the stored
                 ' cents.
-                Importe_PrecioFinal = AplicaDescuento(Importe_Precio, Clave)
+                Importe_PrecioFinal = AplicaDescuento(Importe_Precio, DescuentoPorciento)
                 Importe_PrecioFinal = RedondearDecimales(Importe_PrecioFinal, 6)
                 Importe_Precio = RedondearPrecio(Importe_Precio, 2)
                 Importe_PrecioFinal = RedondearPrecio(Importe_PrecioFinal, 2)
@@ -609,12 +609,12 @@ Module CajaControlV10
                 Importe_PrecioSinImpuesto = RedondearDecimales(Importe_PrecioSinImpuesto, 2)
                 Importe_Impuesto = ImpuestoPrecio(Importe_PrecioFinal)
                 Importe_Impuesto = RedondearDecimales(Importe_Impuesto, 2)
-                Clave = RedondearDecimales(Clave, 6)
+                DescuentoPorciento = RedondearDecimales(DescuentoPorciento, 6)
 
-                If (InsertaTabla_REGISTRO_VENTA(NumOrden, ARTICULO_ID, CodigoArticulo(0), CodigoArticulo(1), "X", "X", CodigoArticulo(2), Trim(DtPreordenTemp.Rows(i).Item("CANTIDAD")), _
-                                                Trim(DtPreordenTemp.Rows(i).Item("UNIDAD")), Importe_Precio, Clave, "0", Importe_Descuento, "0", Importe_PrecioFinal, Importe_PrecioSinImpuesto, Importe_Impuesto)) = True Then
+                If (InsertaTabla_REGISTRO_VENTA(NumOrden, ProductoId, DatosArticulo(0), DatosArticulo(1), "X", "X", DatosArticulo(2), Trim(DtPreordenTemp.Rows(i).Item("CANTIDAD")), _
+                                                Trim(DtPreordenTemp.Rows(i).Item("UNIDAD")), Importe_Precio, DescuentoPorciento, "0", Importe_Descuento, "0", Importe_PrecioFinal, Importe_PrecioSinImpuesto, Importe_Impuesto)) = True Then
 
-                    If ARTICULO_ID <> 0 Then
+                    If ProductoId <> 0 Then
 
                     End If
                 Else
