@@ -90,7 +90,7 @@ Public Class EsperaVenta
             Dim TicketActual As Integer = 0
             ' TotalPagado and TotalPagar are label text; TotalPagar is the sale total minus the amount
             ' paid, so its negation is the change printed and shown at the end.
-            Dim RegistroTicket As String = "", TotalPagado As String = CobrarVenta.LABEL_TotalPagado.Text, TotalPagar As String = CobrarVenta.LABEL_TotalPagar.Text, CambioTotal As String = "0"
+            Dim RegistroTicket As String = "", TotalPagado As String = CobrarVenta.LABEL_TotalPagado.Text, TotalPagar As String = CobrarVenta.LABEL_TotalPagar.Text, DescuentoTotal As String = "0"
             Dim DtPrecioAplicar As New DataTable, MontoTotalDeCompra As Double = 0
             DtPrecioAplicar = AC_TMP.QueryExe(ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
 
@@ -341,19 +341,19 @@ Public Class EsperaVenta
                             MsgBox(ex.Message)
                         End Try
                     End If
-                    ' Adds the gross amount of each line. CambioTotal is a String, and VB converts
+                    ' Adds the gross amount of each line. DescuentoTotal is a String, and VB converts
                     ' it to a number on each addition.
-                    CambioTotal = CambioTotal + (Val(CDbl(Trim(DtPrecioAplicar.Rows(index).Item("PRECIO_NORMAL")))) * Val(Trim(DtPrecioAplicar.Rows(index).Item("CANTIDAD"))))
+                    DescuentoTotal = DescuentoTotal + (CDbl(Trim(DtPrecioAplicar.Rows(index).Item("PRECIO_NORMAL"))) * Val(Trim(DtPrecioAplicar.Rows(index).Item("CANTIDAD"))))
 
                 Next
 
                 ' Gross minus the amount charged is the total discount: gross 400 with TotalVenta
                 ' 300 prints "Descuento Total=$100".
-                CambioTotal = CambioTotal - TotalVenta
-                CambioTotal = ContableControlV10.RedondearDecimales(CambioTotal, 2)
+                DescuentoTotal = DescuentoTotal - TotalVenta
+                DescuentoTotal = ContableControlV10.RedondearDecimales(DescuentoTotal, 2)
                 RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque("Total=$" & ContableControlV10.RedondearDecimales(TotalVenta, 2), 40, ImprimirControlV10.AlineacionText.Derecha) & vbNewLine
-                If CambioTotal <> 0 Then
-                    RegistroTicket = RegistroTicket & "Descuento Total=$" & CambioTotal & " (Incluido)" & vbNewLine
+                If DescuentoTotal <> 0 Then
+                    RegistroTicket = RegistroTicket & "Descuento Total=$" & DescuentoTotal & " (Incluido)" & vbNewLine
                 End If
                 RegistroTicket = RegistroTicket & "****************************************" & vbNewLine
 
@@ -769,11 +769,11 @@ Public Class EsperaVenta
     ''' cleared.
     ''' </summary>
     Sub CargaEstados()
-        Dim DtMunicipios As New DataTable
-        DtMunicipios = AC_PDV.QueryExe(AltaPaso4.ConexionSepomex, "SELECT * FROM ESTADOS")
+        Dim DtEstados As New DataTable
+        DtEstados = AC_PDV.QueryExe(AltaPaso4.ConexionSepomex, "SELECT * FROM ESTADOS")
         AltaPaso4.COMBO_LugNac.Items.Clear()
-        For index = 0 To DtMunicipios.Rows.Count - 1
-            AltaPaso4.COMBO_LugNac.Items.Add(Trim(DtMunicipios.Rows(index).Item("ESTADO")))
+        For index = 0 To DtEstados.Rows.Count - 1
+            AltaPaso4.COMBO_LugNac.Items.Add(Trim(DtEstados.Rows(index).Item("ESTADO")))
         Next
         AltaPaso4.COMBO_LugNac.Text = AltaPaso4.COMBO_LugNac.Items(0)
         AltaPaso4.COMBO_LugNac.Refresh()
@@ -1007,7 +1007,7 @@ Public Class EsperaVenta
         TIMER_AplicaPreorden.Enabled = False
         Try
             Dim TicketActual As Integer = 0
-            Dim RegistroTicket As String = "", CambioTotal As String = "0"
+            Dim RegistroTicket As String = "", DescuentoTotal As String = "0"
             Dim DtPrecioAplicar As New DataTable, MontoTotalDeCompra As Double = 0
             Dim NumeroDePreventa As Integer = Val(EsperaValorId)
             DtPrecioAplicar = AC_TMP.QueryExe(ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
@@ -1174,15 +1174,15 @@ Public Class EsperaVenta
                             MsgBox(ex.Message)
                         End Try
                     End If
-                    CambioTotal = CambioTotal + (Val(CDbl(Trim(DtPrecioAplicar.Rows(index).Item("PRECIO_NORMAL")))) * Val(Trim(DtPrecioAplicar.Rows(index).Item("CANTIDAD"))))
+                    DescuentoTotal = DescuentoTotal + (CDbl(Trim(DtPrecioAplicar.Rows(index).Item("PRECIO_NORMAL"))) * Val(Trim(DtPrecioAplicar.Rows(index).Item("CANTIDAD"))))
 
                 Next
 
-                CambioTotal = CambioTotal - MontoTotal
-                CambioTotal = ContableControlV10.RedondearDecimales(CambioTotal, 2)
+                DescuentoTotal = DescuentoTotal - MontoTotal
+                DescuentoTotal = ContableControlV10.RedondearDecimales(DescuentoTotal, 2)
                 RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque("Total=$" & ContableControlV10.RedondearDecimales(MontoTotal, 2), 40, ImprimirControlV10.AlineacionText.Derecha) & vbNewLine
-                If CambioTotal <> 0 Then
-                    RegistroTicket = RegistroTicket & "Descuento Total=$" & CambioTotal & " (Incluido)" & vbNewLine
+                If DescuentoTotal <> 0 Then
+                    RegistroTicket = RegistroTicket & "Descuento Total=$" & DescuentoTotal & " (Incluido)" & vbNewLine
                 End If
                 RegistroTicket = RegistroTicket & "****************************************" & vbNewLine
 
