@@ -1245,15 +1245,15 @@ Module DataBaseControl
     ''' otherwise; a message appears only with MsgBoxesCajaV10.
     ''' </summary>
     Public Function InsertaTabla_TIPO_MOVIMIENTO(ByVal MOVIMIENTO As String, ByVal TABLA As String, ByVal CAMPO_CLAVE As String, ByVal ENABLE As Integer) As Boolean
-        Const cNombresColumnas = 7
-        Dim cNomColum(cNombresColumnas) As String
+        Const cNumColumns = 7
+        Dim cNomColum(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         ' TimeString gives 24-hour HH:mm:ss, for example "14:05:09", which is eight characters and
         ' fits CHAR(10). Replace turns any "-" into ":" so the stored time keeps colon separators.
         ' Every routine below builds its time stamp the same way.
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNomColum(0) = "MOVIMIENTO"
         cTiposColumnas(0) = "CHAR(100)"
@@ -1596,15 +1596,15 @@ Module DataBaseControl
         ' 11 is the last index, giving 12 values against the table's 13 columns. CIERRE_ID is left
         ' out because the database fills the AUTOINCREMENT. The insert routines below follow the
         ' same rule: the value count is the column count minus any AUTOINCREMENT key.
-        Const cNombresColumnas = 11
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 11
+        Dim cNameColumnas(cNumColumns) As String
         ' Date.Today becomes text in the machine's short-date format, so FECHA_REGISTRO and
         ' FECHA_MODIFICADO for a closing follow regional settings. InsertaTabla_REGISTRO_APERTURAS
         ' uses FechaSistema() for the same columns.
         Dim cFecha As String = Date.Today
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "TIENDA_ID"
         cTiposColumnas(0) = "INT"
@@ -1660,16 +1660,16 @@ Module DataBaseControl
         'Si se cierra la venta se da por hecha por lo tanto es una compra, proceder a cambiar el estatus de la venta esto implica
         'cambio en tablas
         'REGISTRO_PAGOS
-        Const cNombresColumnas = 2
+        Const cNumColumns = 2
         ' 2 is the last index: three columns are set, which are both modification stamps and
         ' ENABLE.
-        Dim cNameColumnas(cNombresColumnas) As String
+        Dim cNameColumnas(cNumColumns) As String
         ' Assigning Date.Today to a String uses the machine's short-date format rather than
         ' FechaSistema(), so the FECHA_MODIFICADO written here follows regional settings.
         Dim cFecha As String = Date.Today
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "FECHA_MODIFICADO"
         cTiposColumnas(0) = "CHAR(10)"
@@ -1699,12 +1699,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_APERTURAS(ByVal TIENDA_ID As Integer, ByVal VENTA As String, ByVal EFECTIVO As String, ByVal TARJETA As String, ByVal DOCUMENTOS As String, ByVal USUARIO As Integer, ByVal FECHA_APERTURA As String, ByVal ENABLE As Integer) As Boolean
         ' Same 12 values as InsertaTabla_REGISTRO_CIERRES, but the registration date comes from
         ' FechaSistema() instead of Date.Today.
-        Const cNombresColumnas = 11
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 11
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "TIENDA_ID"
         cTiposColumnas(0) = "INT"
@@ -1864,12 +1864,12 @@ Module DataBaseControl
         ' 8 is the last index: nine values, with PRODUCTO_ID left to AUTOINCREMENT. Returns the
         ' new PRODUCTO_ID on success and 0 on failure. Access counters start at 1, so 0 never
         ' matches a real ID.
-        Const cNombresColumnas = 8
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 8
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "DESCRIPCION"
         cTiposColumnas(0) = "CHAR(250)"
@@ -1960,12 +1960,12 @@ Module DataBaseControl
         ' 15 is the last index, so all 16 PRODUCTOS_DETALLE columns are written, PRODUCTO_ID
         ' included, because it is a plain INT in this table. ENABLE is always 1 for a new detail
         ' row.
-        Const cNombresColumnas = 15
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 15
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "PRODUCTO_ID"
         cTiposColumnas(0) = "INT"
@@ -2070,12 +2070,12 @@ Module DataBaseControl
     ''' new PREVENTA_ID, or 0 if the insert fails.
     ''' </summary>
     Public Function InsertaTabla_PREVENTA_CONTROL(ByVal CLAVE As String, ByVal NOMBRE As String, ByVal TOTAL As String) As Integer
-        Const cNombresColumnas = 2
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 2
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CLAVE"
         cTiposColumnas(0) = "CHAR(0)"
@@ -2116,12 +2116,12 @@ Module DataBaseControl
     Public Function InsertaTabla_TEMP_CLIENTE(ByVal CLIENTE_ID As Integer, ByVal CLAVE As String, ByVal NOMBRE As String, ByVal DIRECCION As String) As Boolean
         ' TEMP_CLIENTE has no date or ENABLE columns, so only these four fields are written.
         ' CLIENTE_ID is supplied by the caller.
-        Const cNombresColumnas = 3
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 3
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CLIENTE_ID"
         cTiposColumnas(0) = "INT"
@@ -2148,12 +2148,12 @@ Module DataBaseControl
     Public Function InsertaTabla_TEMP_FACTURACION(ByVal CLIENTE_ID As Integer, ByVal RAZON_SOCIAL As String, ByVal RFC As String, ByVal DIRECCION_FACTURA As String) As Boolean
         ' Four fields only, matching the four columns of TEMP_FACTURACION, with CLIENTE_ID
         ' supplied by the caller.
-        Const cNombresColumnas = 3
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 3
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CLIENTE_ID"
         cTiposColumnas(0) = "INT"
@@ -2180,12 +2180,12 @@ Module DataBaseControl
     Public Function InsertaTabla_TEMP_DIRECCION_ENVIO(ByVal CLIENTE_ID As Integer, ByVal DIRECCION As String) As Boolean
         ' 1 is the last index: two values, CLIENTE_ID and DIRECCION, which are all of
         ' TEMP_DIRECCION_ENVIO's columns.
-        Const cNombresColumnas = 1
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 1
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CLIENTE_ID"
         cTiposColumnas(0) = "INT"
@@ -2206,12 +2206,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_CLIENTES(ByVal NOMBRE As String, ByVal CLAVE As String, ByVal DIRECCION As String) As Boolean
         ' Three values are sent. NUM is AUTOINCREMENT, and the remaining REGISTRO_CLIENTES columns
         ' are not set by this insert.
-        Const cNombresColumnas = 2
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 2
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CLAVE_CLIENTE"
         cTiposColumnas(0) = "CHAR(0)"
@@ -2234,12 +2234,12 @@ Module DataBaseControl
     End Function
     Public Function InsertaTabla_REGISTRO_AGENTES(ByVal NOMBRE As String) As Boolean
         ' 0 is the last index: one value, NOMBRE. AGENTE_ID comes from AUTOINCREMENT.
-        Const cNombresColumnas = 0
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 0
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "NOMBRE"
         cTiposColumnas(0) = "CHAR(0)"
@@ -2261,12 +2261,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_CAJAS(ByVal CAJA_ID As Integer, ByVal TIENDA_ID As Integer, ByVal DESCRIPCION As String, ByVal MONTO As String, ByVal ENABLE As Integer) As Boolean
         ' All nine REGISTRO_CAJAS columns are written, CAJA_ID included, because it is
         ' caller-supplied rather than generated.
-        Const cNombresColumnas = 8
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 8
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CAJA_ID"
         cTiposColumnas(0) = "INT"
@@ -2308,12 +2308,12 @@ Module DataBaseControl
     Public Function InsertaTabla_CORTE_TICKET(ByVal CORTE_ID As Integer, ByVal TICKET_ID As Integer, ByVal ENABLE As Integer) As Boolean
         ' TICKET_ID is an Integer parameter written into a CHAR(250) column, so it is stored as
         ' its text form, for example 57 becomes "57".
-        Const cNombresColumnas = 6
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 6
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CORTE_ID"
         cTiposColumnas(0) = "INT"
@@ -2349,14 +2349,14 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_CORTES(ByVal TIENDA_ID As Integer, ByVal CAJA_ID As Integer, ByVal MONTO_CAJA As String, ByVal VENTA As String, ByVal EFECTIVO As String, ByVal TARJETA As String, ByVal DOCUMENTOS As String, ByVal USUARIO As Integer, ByVal ENABLE As Integer) As Integer
         ' 12 is the last index: 13 values, with CORTE_ID left to AUTOINCREMENT. Returns the new
         ' CORTE_ID, or 0 when the insert fails or the row cannot be found again.
-        Const cNombresColumnas = 12
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 12
+        Dim cNameColumnas(cNumColumns) As String
         ' cFecha and cHoraMinuto are computed once and reused both in the insert and in the lookup
         ' below; recomputing them between the two steps would break the match.
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "TIENDA_ID"
         cTiposColumnas(0) = "INT"
@@ -2399,7 +2399,6 @@ Module DataBaseControl
         cDatosColumnas(12) = ENABLE
 
         If AC_PDV.InsertInTabla(ConexionAccessPDV, "REGISTRO_CORTES", cNameColumnas, cTiposColumnas, cDatosColumnas, 0) Then
-            Dim CorteID As Integer = 0
             Dim dtCortes As New DataTable
             ' The new CORTE_ID is found by matching the date and time this call just wrote, not by
             ' taking the highest ID. Two cuts saved in the same second on the same date share both
@@ -2411,8 +2410,7 @@ Module DataBaseControl
                 ' Trim removes any trailing padding on the stored text before comparing with
                 ' cFecha and cHoraMinuto, so spaces do not break the match.
                 If Trim(dtCortes.Rows(i)("FECHA_REGISTRO")) = cFecha And Trim(dtCortes.Rows(i)("HORA_REGISTRO")) = cHoraMinuto Then
-                    CorteID = dtCortes.Rows(i)("CORTE_ID")
-                    Return CorteID
+                    Return dtCortes.Rows(i)("CORTE_ID")
                 End If
             Next
             Return 0
@@ -2427,12 +2425,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_DOCUMENTOS(ByVal CORTE_ID As Integer, ByVal DOCUMENTO As String, ByVal FOLIO_DOC As String, ByVal FECHA_DOC As String, ByVal HORA_DOC As String, ByVal DESCRIPCION As String, ByVal USUARIO As Integer, ByVal ENABLE As Integer) As Boolean
         ' FECHA_DOC and HORA_DOC are stored as the caller gives them. The registration stamps
         ' alongside them come from the clock at insert time.
-        Const cNombresColumnas = 11
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 11
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "CORTE_ID"
         cTiposColumnas(0) = "INT"
@@ -2483,12 +2481,12 @@ Module DataBaseControl
     Public Function InsertaTabla_AUTORIZACIONES_TARJETA(ByVal ORDEN_ID As Integer, ByVal FORMA_PAGO As String, ByVal AUTORIZACION As String, ByVal MONTO As String, ByVal ENABLE As Integer) As Boolean
         ' Nine values, one per AUTORIZACIONES_TARJETA column. The authorization is tied to
         ' ORDEN_ID, so it can be written before any ticket exists.
-        Const cNombresColumnas = 8
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 8
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "ORDEN_ID"
         cTiposColumnas(0) = "INT"
@@ -2531,12 +2529,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_ORDENES(ByVal TIENDA_ID As Integer, ByVal CAJA_ID As Integer, ByVal USUARIO As Integer, ByVal CLAVE_CLIENTE As String, ByVal ORDEN_ESTATUS As Integer, ByVal ENABLE As Integer) As Integer
         ' 9 is the last index: ten values, with ORDEN_ID left to AUTOINCREMENT. Returns the new
         ' ORDEN_ID, or 0 on failure.
-        Const cNombresColumnas = 9
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 9
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "TIENDA_ID"
         cTiposColumnas(0) = "INT"
@@ -2593,12 +2591,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_TICKETS(ByVal ORDEN_ID As Integer, ByVal USUARIO As Integer, ByVal ENABLE As Integer) As Integer
         ' Seven values, with TICKET_ID left to AUTOINCREMENT. Returns the new TICKET_ID, or 0 on
         ' failure.
-        Const cNombresColumnas = 6
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 6
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "ORDEN_ID"
         cTiposColumnas(0) = "INT"
@@ -2623,16 +2621,16 @@ Module DataBaseControl
         cDatosColumnas(6) = ENABLE
 
         If AC_PDV.InsertInTabla(ConexionAccessPDV, "REGISTRO_TICKETS", cNameColumnas, cTiposColumnas, cDatosColumnas, 0) Then
-            Dim DtOrden As New DataTable
+            Dim DtTickets As New DataTable
             ' TICKET_ID is read back the same way as ORDEN_ID in InsertaTabla_REGISTRO_ORDENES:
             ' one row is returned as is, otherwise the last row after ORDER BY TICKET_ID, which is
             ' the highest ID.
-            DtOrden = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_TICKETS")
-            If DtOrden.Rows.Count = 1 Then
-                Return DtOrden.Rows(0)("TICKET_ID")
+            DtTickets = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_TICKETS")
+            If DtTickets.Rows.Count = 1 Then
+                Return DtTickets.Rows(0)("TICKET_ID")
             Else
-                DtOrden = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_TICKETS ORDER BY TICKET_ID")
-                Return DtOrden.Rows(DtOrden.Rows.Count - 1)("TICKET_ID")
+                DtTickets = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_TICKETS ORDER BY TICKET_ID")
+                Return DtTickets.Rows(DtTickets.Rows.Count - 1)("TICKET_ID")
             End If
         Else
             If MsgBoxesCajaV10 Then
@@ -2646,12 +2644,12 @@ Module DataBaseControl
         ' 21 is the last index: 22 values, with NUM left to AUTOINCREMENT. ENABLE is always 1 for
         ' a new line, and EditaEnable_REGISTRO_VENTA changes it later. Unlike most inserts here,
         ' no message is shown on failure; only the return value, boxed as Object, reports it.
-        Const cNombresColumnas = 21
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 21
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "ORDEN_ID"
         cTiposColumnas(0) = "INT"
@@ -2729,12 +2727,12 @@ Module DataBaseControl
     Public Function InsertaTabla_PREORDEN_TEMP(ByVal PRODUCTO_ID As Integer, ByVal ARTICULO_ID As String, ByVal CODIGO_BARRA As String, ByVal LOCALIZADOR As String, ByVal CANTIDAD As String, ByVal DESCRIPCION As String, ByVal UNIDAD As String, ByVal PRECIO_NORMAL As String, ByVal PRECIO_FINAL As String, ByVal IMPORTE As String) As Boolean
         ' Ten values, with NUM left to AUTOINCREMENT. PREORDEN_TEMP has no date columns, so no
         ' stamps are written.
-        Const cNombresColumnas = 9
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 9
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         cNameColumnas(0) = "PRODUCTO_ID"
         cTiposColumnas(0) = "INT"
@@ -2779,12 +2777,12 @@ Module DataBaseControl
     Public Function InsertaTabla_REGISTRO_PAGOS(ByVal TICKED_ID As Integer, ByVal FORMA_PAGO As String, ByVal MONEDA_HOME As String, ByVal MONEDA_CLIENTE As String, ByVal TIPO_CAMBIO As String, ByVal IMPORTE As String, ByVal ENABLE As Integer) As Boolean
         ' 10 is the last index, so all 11 REGISTRO_PAGOS columns are written. TICKED_ID is
         ' caller-supplied, and one ticket may receive several payment rows.
-        Const cNombresColumnas = 10
-        Dim cNameColumnas(cNombresColumnas) As String
+        Const cNumColumns = 10
+        Dim cNameColumnas(cNumColumns) As String
         Dim cFecha As String = FechaSistema()
         Dim cHoraMinuto As String = Replace(TimeString, "-", ":")
-        Dim cTiposColumnas(cNombresColumnas) As String
-        Dim cDatosColumnas(cNombresColumnas) As String
+        Dim cTiposColumnas(cNumColumns) As String
+        Dim cDatosColumnas(cNumColumns) As String
 
         '(TICKED_ID, FORMA_PAGO, MONEDA_HOME, MONEDA_CLIENTE, TIPO_CAMBIO, IMPORTE, FECHA_REGISTRO, HORA_REGISTRO, FECHA_MODIFICADO, HORA_MODIFICADO, ENABLE)
         cNameColumnas(0) = "TICKED_ID"
