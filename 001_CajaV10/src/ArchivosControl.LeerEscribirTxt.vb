@@ -32,15 +32,15 @@ Partial Module ArchivosControl
             Try
                 ' The True argument lets the reader pick the encoding from a byte order mark when
                 ' the file has one.
-                Dim FW As New IO.StreamReader(Ruta, True)
-                leer = FW.ReadToEnd()
+                Dim Lector As New IO.StreamReader(Ruta, True)
+                leer = Lector.ReadToEnd()
                 ' Lines ended by LF alone become CRLF-ended, so callers that split on vbCrLf get
                 ' one entry per line.
                 leer = leer.Replace(vbLf, vbCrLf)
                 ' Trim removes leading and trailing whitespace, including blank lines at either
                 ' end.
                 leer = leer.Trim()
-                FW.Close()
+                Lector.Close()
             Catch ex As Exception
                 leer = ex.Message
             End Try

@@ -21,8 +21,7 @@ Module ContableControlV10
     Function PrecioSinImpuesto(ByVal Precio As String)
         Dim Porciento As Double = CDbl(ImpuestoPorciento) / 100
         ' This is the inverse of AplicaImpuesto: 116 / 1.16 = 100.
-        Porciento = CDbl(Precio) / (1 + Porciento)
-        Return Porciento
+        Return CDbl(Precio) / (1 + Porciento)
     End Function
 
     ''' <summary>
@@ -31,8 +30,7 @@ Module ContableControlV10
     Function ImpuestoPrecio(ByVal Precio As String)
         Dim Porciento As Double = CDbl(ImpuestoPorciento) / 100
         ' This is the tax part of a tax-included price: 116 gives 100 * 0.16 = 16.
-        Porciento = CDbl(PrecioSinImpuesto(Precio)) * Porciento
-        Return Porciento
+        Return CDbl(PrecioSinImpuesto(Precio)) * Porciento
     End Function
 
     ''' <summary>

@@ -424,7 +424,7 @@ Module Control_CURP
     Public Function CorrijeCURP(ByVal CURP As String) As String
         Dim Res As String
         ' Cancelling the box returns an empty string.
-        Res = InputBox("Verifique y Corríja", "Digito Erróneo", CURP).ToString.ToUpper
+        Res = InputBox("Verifique y Corríja", "Digito Erróneo", CURP).ToUpper
         CorrijeCURP = Res
     End Function
     Public Function ValidaDigVerifCURP(ByVal CURP As String) As Boolean
@@ -565,7 +565,7 @@ Module Control_CURP
     Public Function HomoclaveCURV(ByVal Fecha As Date) As Char
         ' Years before 2000 get "0" and years from 2000 on get "A". This is the same rule
         ' ValidaCURP enforces on position 17.
-        If Val(Fecha.Year) < 2000 Then
+        If Fecha.Year < 2000 Then
             HomoclaveCURV = "0"
         Else
             HomoclaveCURV = "A"
@@ -700,8 +700,8 @@ Module Control_CURP
         ' every later letter's value and changes the check digit.
         Cadena = "0123456789ABCDEFGHIJKLMNÑOPQRSTUVWXYZ"
 
-        For Index = 0 To CInt(Val(Len(Cadena) - 1))
-            Cad = Mid(Cadena, CInt(Val(Index + 1)), 1)
+        For Index = 0 To Len(Cadena) - 1
+            Cad = Mid(Cadena, Index + 1, 1)
             If Cad = Caracter Then
                 Exit For
             End If

@@ -41,9 +41,9 @@ Module Control_Fechas
             Case 1
                 ReturnVar = Fecha.Year.ToString
             Case 2
-                ReturnVar = Mid(Fecha.Year.ToString, Val(Len(Fecha.Year.ToString) - 1), 2)
+                ReturnVar = Mid(Fecha.Year.ToString, Len(Fecha.Year.ToString) - 1, 2)
             Case 3
-                ReturnVar = Mid(Fecha.Year.ToString, Val(Len(Fecha.Year.ToString) - 1), 2)
+                ReturnVar = Mid(Fecha.Year.ToString, Len(Fecha.Year.ToString) - 1, 2)
         End Select
         Year2Dig = ReturnVar
     End Function

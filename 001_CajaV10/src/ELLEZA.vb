@@ -31,7 +31,7 @@ Ini:
         For y = 1 To Len(Cadena)
             ' Weights alternate 2, 1, 2, 1, starting from the rightmost character.
             If Exponente = 0 Then Exponente = 2
-            Numero = Val(Val(Mid(Cadena, y, 1)) * Exponente)
+            Numero = Val(Mid(Cadena, y, 1)) * Exponente
             ' Two-digit products are replaced by their digit sum, e.g. 7*2=14 gives 1+4=5.
             If Numero > 9 Then
                 Numero = Val(Mid(Numero, 1, 1)) + Val(Mid(Numero, 2, 1))
@@ -39,11 +39,9 @@ Ini:
             Res = Res + Numero
             Exponente = Exponente - 1
         Next y
-        Dim temp As Integer
-        temp = Res Mod 10
         ' Example: "12" reversed is "21", and 2*2+1*1=5, so the digit is 10-5=5. A sum ending in 0
         ' gives 0, not 10.
-        Numero = 10 - temp
+        Numero = 10 - (Res Mod 10)
         If Numero = 10 Then
             Numero = 0
         End If
@@ -70,9 +68,7 @@ Ini:
         Dim Texto As String
         ' A missing file is created holding the single entry EFECTIVO=0000001.
         If Not IO.File.Exists(Application.StartupPath & "\CuentasFormasPago.via") Then
-            Dim Linea As String = ""
-            Linea = "EFECTIVO=0000001"
-            CreaArchivo(Application.StartupPath & "\CuentasFormasPago.via", Linea, False)
+            CreaArchivo(Application.StartupPath & "\CuentasFormasPago.via", "EFECTIVO=0000001", False)
         End If
         Texto = AbrirFileTxt(Application.StartupPath & "\CuentasFormasPago.via")
         Dim Lineas() As String

@@ -30,13 +30,13 @@ Friend Class FormaPagoArchivosControl
     End Function
 
     Public Function CreaArchivo(ByVal RutaArchivo As String, ByVal Contenido As String, ByVal AñadirLinea As Boolean) As Boolean
-        Dim CalenStreamWriter As IO.StreamWriter
+        Dim Escritor As IO.StreamWriter
         Dim ContenidoOriginal As String
         ' The old text must be read before the writer opens, since opening with append False
         ' empties the file. A missing file reads as empty, so no leading line break is added.
         ContenidoOriginal = AbrirFileTxt(RutaArchivo)
         ContenidoOriginal = RecortaTXT(ContenidoOriginal, True, True)
-        CalenStreamWriter = New IO.StreamWriter(RutaArchivo, False)
+        Escritor = New IO.StreamWriter(RutaArchivo, False)
         If ContenidoOriginal <> "" Then
             ContenidoOriginal = ContenidoOriginal + vbCrLf + Contenido
         Else
@@ -46,11 +46,11 @@ Friend Class FormaPagoArchivosControl
         ' When True, the old text plus a CRLF and Contenido is written. When False, the file holds
         ' only Contenido.
         If AñadirLinea Then
-            CalenStreamWriter.Write(ContenidoOriginal)
+            Escritor.Write(ContenidoOriginal)
         Else
-            CalenStreamWriter.Write(Contenido)
+            Escritor.Write(Contenido)
         End If
-        CalenStreamWriter.Close()
+        Escritor.Close()
         Return True
     End Function
 
@@ -60,11 +60,11 @@ Friend Class FormaPagoArchivosControl
     Public Function TEXT_to_Byte(ByVal Texto As String) As Array
         ' Each character becomes the byte of its Asc code. An empty string gives a zero-length
         ' array.
-        Dim Variable(Len(Texto) - 1) As Byte
+        Dim ArrByte(Len(Texto) - 1) As Byte
         For n = 0 To Len(Texto) - 1
-            Variable(n) = CByte(Asc(Mid(Texto, n + 1, 1)))
+            ArrByte(n) = CByte(Asc(Mid(Texto, n + 1, 1)))
         Next
-        Return Variable
+        Return ArrByte
     End Function
     Public Function FileNameExt(ByVal RutaFile As String) As String
         Try
@@ -166,20 +166,20 @@ Friend Class FormaPagoArchivosControl
         End Select
     End Sub
     Private Sub Asignar(ByVal Linea As String)
-        Dim Dimens As Integer = 0
+        Dim Pos As Integer = 0
         Dim Campo As String = ""
         Dim Valor As String = ""
         ' The loop keeps going after a match, so the last "=" splits the line. "a=b=c" gives field
         ' "a=b" and value "c".
         For x = 1 To Len(Linea)
             If Mid(Linea, x, 1) = "=" Then
-                Dimens = x
-                Campo = Trim(Mid(Linea, 1, Dimens - 1))
-                Valor = Trim(Mid(Linea, Dimens + 1, Len(Linea) - Dimens))
+                Pos = x
+                Campo = Trim(Mid(Linea, 1, Pos - 1))
+                Valor = Trim(Mid(Linea, Pos + 1, Len(Linea) - Pos))
             End If
         Next
         MsgBox(Campo)
-        MsgBox(Dimens)
+        MsgBox(Pos)
         MsgBox(Valor)
     End Sub
     Public Function ListUnidades()

@@ -2,7 +2,7 @@ Imports System.Drawing.Printing
 
 Module ImprimirControlV10
 
-    Private IndexLinea As Integer = 0
+    Private IndexHoja As Integer = 0
     Private Lineas() As String = Nothing
     Private Hojas() As String = Nothing
 
@@ -19,7 +19,7 @@ Module ImprimirControlV10
             PreparandoImpresion(Texto)
             ' The page index is module-level state shared across calls, so it must restart at zero
             ' before Print raises PrintPage.
-            IndexLinea = 0
+            IndexHoja = 0
 
             AddHandler PResultado.PrintPage, AddressOf ImprimirTexto
             PResultado.PrinterSettings.PrinterName = Impresora
@@ -33,11 +33,11 @@ Module ImprimirControlV10
     Private Sub ImprimirTexto(sender As Object, ePrint As PrintPageEventArgs)
         ' A fixed-width font keeps columns padded by AjustaBloque aligned. Each page is drawn from
         ' the top-left corner.
-        ePrint.Graphics.DrawString(Hojas(IndexLinea), New Font("Lucida Console", 8, FontStyle.Regular), Brushes.Black, 0, 0)
-        If IndexLinea = Hojas.Count - 1 Then
+        ePrint.Graphics.DrawString(Hojas(IndexHoja), New Font("Lucida Console", 8, FontStyle.Regular), Brushes.Black, 0, 0)
+        If IndexHoja = Hojas.Count - 1 Then
             ePrint.HasMorePages = False
         Else
-            IndexLinea += 1
+            IndexHoja += 1
             ePrint.HasMorePages = True
         End If
     End Sub
@@ -79,7 +79,7 @@ Module ImprimirControlV10
 
     End Sub
 
-    Public Function AjustaBloque(ByVal Texto As String, ByVal TamaCampo As Integer, Optional ByVal Alineacion As AlineacionText = 1)
+    Public Function AjustaBloque(ByVal Texto As String, ByVal TamaCampo As Integer, Optional ByVal Alineacion As AlineacionText = AlineacionText.Izquierda)
         If Len(Texto) > TamaCampo Then
             ' Text longer than the field is cut, whatever the alignment.
             Return Mid(Texto, 1, TamaCampo)
