@@ -69,8 +69,8 @@ Public Class BuscarCliente
         AplicarProductoEncontrado()
     End Sub
     Private Sub AplicarProductoEncontrado()
-        Dim CurrencyCodeDescuento() As String
-        Dim SeparadorDeCodigoDescuento() As String
+        Dim LineasDescuento() As String
+        Dim ValoresLinea() As String
         ' DatosLectura holds the row index as text, and Val turns it back into a number.
         CajaV10.LABEL_Cliente.Text = DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("PARTY_NAME").Value & vbCrLf & DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("NOMBRE").Value
         ClienteId = DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("numero_cliente").Value
@@ -80,14 +80,14 @@ Public Class BuscarCliente
         DtClienteDetalle = SelectDataTable(DtCliente, "CUSTOMER_ID=" & Val(Trim(DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("CUSTOMER_ID").Value)), "")
         If DtClienteDetalle.Rows.Count <> 0 Then
         End If
-        CurrencyCodeDescuento = Split(ReglaDescuentosClientes, vbCrLf)
+        LineasDescuento = Split(ReglaDescuentosClientes, vbCrLf)
         ' Starts at 1, so the first line of the rule text is skipped. Each later line reads
         ' "id=percent", so "1234=5" gives 5 to customer 1234. If two lines match, the later one
         ' wins.
-        For I = 1 To CurrencyCodeDescuento.Count - 1
-            SeparadorDeCodigoDescuento = Split(CurrencyCodeDescuento(I), "=")
-            If ClienteId = Trim(SeparadorDeCodigoDescuento(0)) Then
-                DescuentoClienteId = Val(Trim(SeparadorDeCodigoDescuento(1)))
+        For I = 1 To LineasDescuento.Count - 1
+            ValoresLinea = Split(LineasDescuento(I), "=")
+            If ClienteId = Trim(ValoresLinea(0)) Then
+                DescuentoClienteId = Val(Trim(ValoresLinea(1)))
             End If
         Next
         ' DescuentoClienteId is not reset in this method, so when no line matches, the label shows

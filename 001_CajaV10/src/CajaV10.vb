@@ -717,19 +717,19 @@ TryAgain:
             MkDir(Application.StartupPath & "\Data\" & "PreVentas")
         End If
 
-        Dim IdArticulo As Integer
-        IdArticulo = DatosPreventa
+        Dim IdPreventa As Integer
+        IdPreventa = DatosPreventa
 
         ' Id 0 means a new sale, and InsertaTabla_PREVENTA_CONTROL supplies the new folio.
         ' Choosing to replace keeps the old id, so its XML file is overwritten.
-        If IdArticulo = Nothing Then
-            IdArticulo = InsertaTabla_PREVENTA_CONTROL("0", LABEL_Cliente.Text, LABEL_TotalPagar.Text)
+        If IdPreventa = Nothing Then
+            IdPreventa = InsertaTabla_PREVENTA_CONTROL("0", LABEL_Cliente.Text, LABEL_TotalPagar.Text)
         Else
             If MsgBox("Esta venta pertenece a una venta guradada anteriormente, ¿Desea reemplazarla?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                 If MsgBox("Desea Guardar Como Otra Venta", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     Exit Sub
                 Else
-                    IdArticulo = InsertaTabla_PREVENTA_CONTROL("0", LABEL_Cliente.Text, LABEL_TotalPagar.Text)
+                    IdPreventa = InsertaTabla_PREVENTA_CONTROL("0", LABEL_Cliente.Text, LABEL_TotalPagar.Text)
                 End If
             End If
         End If
@@ -738,9 +738,9 @@ TryAgain:
         Try
             ' The table name is written into the XML, and AbrirVenta looks the table up by this
             ' exact name.
-            DtPreordenTemp.TableName = "PreVenta" & IdArticulo
+            DtPreordenTemp.TableName = "PreVenta" & IdPreventa
 
-            DtPreordenTemp.WriteXml(RutaPreventa & IdArticulo & ".xml")
+            DtPreordenTemp.WriteXml(RutaPreventa & IdPreventa & ".xml")
             MsgBox("Venta Grabada con éxito", MsgBoxStyle.Information)
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -750,14 +750,14 @@ TryAgain:
         If Val(AbrirFileTxt(Application.StartupPath & "\Preventas\ImprimirPreventa.txt")) > 0 Then
             If MsgBox("¿Desea imprimir la preventa?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
-                EsperaVenta.EsperaValorId = IdArticulo
+                EsperaVenta.EsperaValorId = IdPreventa
                 EsperaVenta.ExeTimer = "APLICA PREORDEN"
 
                 EsperaVenta.ShowDialog()
             End If
         End If
 
-        MsgBox("El folio para esta preventa es el " & IdArticulo)
+        MsgBox("El folio para esta preventa es el " & IdPreventa)
     End Sub
 
     Private Sub PICTURE_AbrirVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PICTURE_AbrirVenta.Click

@@ -113,18 +113,18 @@ Public Class CierreDiario
         LABEL_TotalTarjeta.Text = "0"
         LABEL_Totalelectronico.Text = "0"
         BOTON_Aceptar.Enabled = False
-        Dim rs_ConsultaLogin As System.Data.DataTable = New DataTable
-        Dim FechaAbrir As Date = Nothing
+        Dim rs_Cierres As System.Data.DataTable = New DataTable
+        Dim FechaCierre As Date = Nothing
 
-        rs_ConsultaLogin = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_CIERRES")
+        rs_Cierres = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM REGISTRO_CIERRES")
         EsperaVenta.ExeTimer = "CARGAR CIERRES Y APERTURAS"
         EsperaVenta.ShowDialog()
 
         ' A closing already recorded for the system date needs the permission word. A wrong answer
         ' exits before RegistrarCierre, so the totals stay at zero.
-        If rs_ConsultaLogin.Rows.Count = 1 Then
-            FechaAbrir = CDate(rs_ConsultaLogin.Rows(0)("FECHA_CIERRE"))
-            If FechaAbrir.Date = DATE_FechaSistema.Value.Date Then
+        If rs_Cierres.Rows.Count = 1 Then
+            FechaCierre = CDate(rs_Cierres.Rows(0)("FECHA_CIERRE"))
+            If FechaCierre.Date = DATE_FechaSistema.Value.Date Then
                 If InputBox("Requiere permisos para Cerrar este día", "Requiere Permisos") <> "PERMISO_PLACEHOLDER" Then
                     MsgBox("Esta Fecha ya tiene un Cierre, no puede cerrar 2 veces un día", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
                     Exit Sub
@@ -132,11 +132,11 @@ Public Class CierreDiario
             End If
             RegistrarCierre()
             Exit Sub
-        ElseIf rs_ConsultaLogin.Rows.Count > 1 Then
+        ElseIf rs_Cierres.Rows.Count > 1 Then
             ' Each closing that matches the system date asks for the permission word again.
-            For i As Integer = 0 To rs_ConsultaLogin.Rows.Count - 1
-                FechaAbrir = CDate(rs_ConsultaLogin.Rows(i)("FECHA_CIERRE"))
-                If FechaAbrir.Date = DATE_FechaSistema.Value.Date Then
+            For i As Integer = 0 To rs_Cierres.Rows.Count - 1
+                FechaCierre = CDate(rs_Cierres.Rows(i)("FECHA_CIERRE"))
+                If FechaCierre.Date = DATE_FechaSistema.Value.Date Then
                     If InputBox("Requiere permisos para Cerrar este día", "Requiere Permisos") <> "PERMISO_PLACEHOLDER" Then
                         MsgBox("Esta Fecha ya tiene un Cierre, no puede cerrar 2 veces un día", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
                         Exit Sub

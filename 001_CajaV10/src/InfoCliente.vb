@@ -13,8 +13,8 @@ Public Class InfoCliente
                 Me.Close()
             Case Keys.F2
 
-                Dim Id As Integer
-                Id = 0
+                Dim DigitoVerificador As Integer
+                DigitoVerificador = 0
                 Dim ReferenciaBancaria As String
 
                 ReferenciaBancaria = InputBox("Si tiene a la mano la ReferenciaBancaria del Cliente, escribala a continuación:", _
@@ -30,10 +30,10 @@ Public Class InfoCliente
 
                         ' The check digit is computed from the first 11 characters only. Val
                         ' yields 0 for non-numeric text.
-                        Id = CInt(Val(DigVerReferencia(Mid(ReferenciaBancaria, 1, 11))))
+                        DigitoVerificador = CInt(Val(DigVerReferencia(Mid(ReferenciaBancaria, 1, 11))))
                         ' The twelfth character must equal the computed digit. Val reads a
                         ' non-digit there as 0.
-                        If Id = Val(Mid(ReferenciaBancaria, 12, 1)) Then
+                        If DigitoVerificador = Val(Mid(ReferenciaBancaria, 12, 1)) Then
                             ' The tool gets one argument, "ClienteId|BILL_TO|Reference". Shell
                             ' returns without waiting, so the grids here are not reloaded after
                             ' registration.

@@ -17,7 +17,7 @@ Public Class PagoTarjeta
             Dim TextEncabezado As String = AbrirFileTxt(Application.StartupPath & "\EncabezadoTicket.txt")
             Dim TextPiedeTicket As String = AbrirFileTxt(Application.StartupPath & "\PieDeTicket.txt")
             Dim Ticket As String = ""
-            Dim CambioTotal As String = TEXTBOX_TotalRecibido.Text
+            Dim TotalRecibido As String = TEXTBOX_TotalRecibido.Text
             Dim CanTotalPagar As String = LABEL_TotalPagar.Text
             Dim DescuentoTotal As String = "0"
             dtPreordenLocal = New DataTable
@@ -84,7 +84,7 @@ Public Class PagoTarjeta
                         Ticket = Ticket & "Descuento Total=$" & DescuentoTotal & " (Incluido)" & vbNewLine
                     End If
                     Ticket = Ticket & "******************************************" & vbNewLine
-                    Ticket = Ticket & "                 Pago con Tarjeta=$" & CambioTotal & vbNewLine
+                    Ticket = Ticket & "                 Pago con Tarjeta=$" & TotalRecibido & vbNewLine
                     Ticket = Ticket & "                        Su Cambio=$" & CanTotalPagar & vbNewLine
                     Ticket = Ticket & vbNewLine & TextPiedeTicket
 
