@@ -89,7 +89,7 @@ Public Class AltaPaso2
     ''' from the text is not checked and leaves the result unchanged.
     ''' </summary>
     Public Function DatosCompare_to_TEXTBOX(ByVal CodigoWeb As String) As Boolean
-        Dim bPreguntaSiNo As Boolean
+        Dim DatosCoinciden As Boolean
         Dim comilla As String
         Dim lngTamaño As Long
         Dim SpBus As String
@@ -99,7 +99,7 @@ Public Class AltaPaso2
         Dim J As Integer
 
         comilla = Chr(34)
-        bPreguntaSiNo = True
+        DatosCoinciden = True
 
         lngTamaño = Len(CodigoWeb)
         For I = 1 To lngTamaño
@@ -110,11 +110,11 @@ Public Class AltaPaso2
             If Mid(CodigoWeb, I, 17) = "strNombre" & comilla & " value=" Then
                 intFIndex = I + 18
                 ' Exit For leaves only this inner loop and the outer scan goes on. Once
-                ' bPreguntaSiNo is False, no later field sets it back to True.
+                ' DatosCoinciden is False, no later field sets it back to True.
                 For IIndex = intFIndex To Len(CodigoWeb)
                     If Mid(CodigoWeb, IIndex, 1) = comilla Then
                         If TEXTBOX_Nombres.Text <> Mid(CodigoWeb, I + 18, IIndex - I - 18) Then
-                            bPreguntaSiNo = False
+                            DatosCoinciden = False
                             Exit For
                         End If
                         Exit For
@@ -125,7 +125,7 @@ Public Class AltaPaso2
                 For IIndex = intFIndex To Len(CodigoWeb)
                     If Mid(CodigoWeb, IIndex, 1) = comilla Then
                         If TEXTBOX_PrimApe.Text <> Mid(CodigoWeb, I + 26, IIndex - I - 26) Then
-                            bPreguntaSiNo = False
+                            DatosCoinciden = False
                             Exit For
                         End If
                         Exit For
@@ -136,7 +136,7 @@ Public Class AltaPaso2
                 For IIndex = intFIndex To Len(CodigoWeb)
                     If Mid(CodigoWeb, IIndex, 1) = comilla Then
                         If TEXTBOX_SegApe.Text <> Mid(CodigoWeb, I + 25, IIndex - I - 25) Then
-                            bPreguntaSiNo = False
+                            DatosCoinciden = False
                             Exit For
                         End If
                         Exit For
@@ -147,7 +147,7 @@ Public Class AltaPaso2
                 For IIndex = intFIndex To Len(CodigoWeb)
                     If Mid(CodigoWeb, IIndex, 1) = comilla Then
                         If COMBO_Sexo.Text <> Mid(CodigoWeb, I + 16, IIndex - I - 16) Then
-                            bPreguntaSiNo = False
+                            DatosCoinciden = False
                             Exit For
                         End If
                         Exit For
@@ -164,7 +164,7 @@ Public Class AltaPaso2
                         For J = 0 To COMBO_LugNac.Items.Count - 1
                             If SpBus = Mid(COMBO_LugNac.Items.Item(J), 4) Then
                                 If COMBO_LugNac.Text <> COMBO_LugNac.Items.Item(J) Then
-                                    bPreguntaSiNo = False
+                                    DatosCoinciden = False
                                     Exit For
                                 End If
 
@@ -184,7 +184,7 @@ Public Class AltaPaso2
                         ' CDate parses with the current culture and throws if the text is not a
                         ' date.
                         If DateTime_FecNac.Value <> CDate(Mid(CodigoWeb, I + 27, IIndex - I - 27)) Then
-                            bPreguntaSiNo = False
+                            DatosCoinciden = False
                             Exit For
                         End If
                         Exit For
@@ -201,7 +201,7 @@ Public Class AltaPaso2
         Next
 
 
-        Return bPreguntaSiNo
+        Return DatosCoinciden
     End Function
 
     Public Sub LlenaDatosCliente()

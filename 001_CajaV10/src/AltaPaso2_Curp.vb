@@ -1,14 +1,14 @@
 Public Class AltaPaso2_Curp
     Sub Aplicar()
-        Dim FooValidaFecha As Boolean = False
-        Dim FooFechaRFC As Date = Nothing
+        Dim FechaRFCValida As Boolean = False
+        Dim FechaRFC As Date = Nothing
         ' Both fields are optional. A blank RFC skips this check, and with both fields blank the
         ' form simply closes.
         If TEXTBOX_RFC.Text <> "" Then
             Select Case Len(TEXTBOX_RFC.Text)
                 ' A person's RFC has 13 characters (four letters, then six digits). A company's
                 ' has 12 (three letters, then six digits). Any other length, or a length that
-                ' doesn't match AltaPaso2.Paso1, leaves FooValidaFecha False and shows the
+                ' doesn't match AltaPaso2.Paso1, leaves FechaRFCValida False and shows the
                 ' warning.
                 Case 13
                     If AltaPaso2.Paso1 = "Mexicano" Or AltaPaso2.Paso1 = "Extranjero" Then
@@ -19,36 +19,36 @@ Public Class AltaPaso2_Curp
                                     ' "ABCD850312XYZ" gives "12/03/85", which CDate reads in the
                                     ' current culture's date order. A date that won't parse
                                     ' throws, and the RFC is rejected.
-                                    FooFechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 9, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 7, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 5, 2)))
-                                    FooValidaFecha = True
+                                    FechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 9, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 7, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 5, 2)))
+                                    FechaRFCValida = True
                                 Catch ex As Exception
-                                    FooValidaFecha = False
+                                    FechaRFCValida = False
                                 End Try
                             End If
                         End If
                     Else
-                        FooValidaFecha = False
+                        FechaRFCValida = False
                     End If
                 Case 12
                     If AltaPaso2.Paso1 = "Empresa" Then
                         If ValidaSoloLetras(Mid(TEXTBOX_RFC.Text, 1, 3), "") Then
                             If ValidaSoloNumeros(Mid(TEXTBOX_RFC.Text, 4, 6), "") Then
                                 Try
-                                    FooFechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 8, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 6, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 4, 2)))
-                                    FooValidaFecha = True
+                                    FechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 8, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 6, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 4, 2)))
+                                    FechaRFCValida = True
                                     ' RFC_Fiscal is set only after the embedded date parses.
                                     RFC_Fiscal = Trim(TEXTBOX_RFC.Text)
                                 Catch ex As Exception
-                                    FooValidaFecha = False
+                                    FechaRFCValida = False
                                 End Try
                             End If
                         End If
                     Else
-                        FooValidaFecha = False
+                        FechaRFCValida = False
                     End If
             End Select
             ' Only a parsed date passes. Every other path warns and keeps the form open.
-            If FooValidaFecha = True Then
+            If FechaRFCValida = True Then
 
             Else
                 MsgBox("Este RFC no es válido. Verifique nuevamente o deje en blanco", MsgBoxStyle.Exclamation)

@@ -111,26 +111,26 @@ Public Class FechaSistemaPDV
     End Sub
 
     Private Sub BOTON_Aceptar_Click(sender As System.Object, e As System.EventArgs) Handles BOTON_Aceptar.Click
-        Dim DIASABIERTO, FECHAPROPUESTADIA As Date
-        Dim CANTIDADDIASBEFORE As Long
+        Dim FechaElegida, FECHAPROPUESTADIA As Date
+        Dim DiasDespuesPropuesta As Long
 
-        DIASABIERTO = DATE_FechaSistema.Value
+        FechaElegida = DATE_FechaSistema.Value
         ' If a day is already open, this call also sets FechaSistema and closes the form.
         FECHAPROPUESTADIA = FechaDisponible()
         ' A positive count is the number of days past the proposal: proposed day 10 and picked day
         ' 13 give 3.
-        CANTIDADDIASBEFORE = DateDiff(DateInterval.Day, FECHAPROPUESTADIA, DIASABIERTO)
+        DiasDespuesPropuesta = DateDiff(DateInterval.Day, FECHAPROPUESTADIA, FechaElegida)
 
-        If CANTIDADDIASBEFORE < 0 Then
+        If DiasDespuesPropuesta < 0 Then
             MsgBox("No puede Abrir una fecha anterior a la que propone el sistema.", MsgBoxStyle.Exclamation)
             If MsgBox("¿Desea regresar a la fecha propuesta?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 DATE_FechaSistema.Value = FechaDisponible()
             End If
         Else
             ' Nothing for Long is zero, so the warning appears only when days are skipped.
-            If CANTIDADDIASBEFORE <> Nothing Then
+            If DiasDespuesPropuesta <> Nothing Then
                 ' Answering Yes aborts the opening.
-                If MsgBox("El día seleccionado cerrará las aperturas de los días anteriores. ¿Desea cancelar la apertura de " & CANTIDADDIASBEFORE & " dia(s) despues de la última apertura?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                If MsgBox("El día seleccionado cerrará las aperturas de los días anteriores. ¿Desea cancelar la apertura de " & DiasDespuesPropuesta & " dia(s) despues de la última apertura?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Exit Sub
                 End If
             End If

@@ -15,40 +15,40 @@ Public Class ProductoNuevo
         End If
 
         '-------------------------------------------------------------------------------agregar a lista de precios
-        Dim RowData As DataRow
-        RowData = DataBaseControl.DtDatosArticulosExistencias.NewRow()
-        RowData("LISTA_PRECIOS_ID") = 0
-        RowData("ORGANIZACION_ID") = 0
-        RowData("PRODUCTO_ID") = 0
-        RowData("ARTICULO_ID") = 0
-        RowData("DESCRIPCION") = TEXTBOX_Descripcion.Text
-        RowData("PRECIO") = TEXTBOX_Precio.Text
-        RowData("UNIDAD_CODE") = TEXTBOX_UnidadMedida.Text
-        RowData("UNIDAD") = TEXTBOX_UnidadMedida.Text
-        RowData("CODIGO_BARRA") = CodigoBarras
-        RowData("DESCUENTO") = 0
-        RowData("LOCALIZADOR") = 0
-        DataBaseControl.DtDatosArticulosExistencias.Rows.Add(RowData)
+        Dim RowListaPrecios As DataRow
+        RowListaPrecios = DataBaseControl.DtDatosArticulosExistencias.NewRow()
+        RowListaPrecios("LISTA_PRECIOS_ID") = 0
+        RowListaPrecios("ORGANIZACION_ID") = 0
+        RowListaPrecios("PRODUCTO_ID") = 0
+        RowListaPrecios("ARTICULO_ID") = 0
+        RowListaPrecios("DESCRIPCION") = TEXTBOX_Descripcion.Text
+        RowListaPrecios("PRECIO") = TEXTBOX_Precio.Text
+        RowListaPrecios("UNIDAD_CODE") = TEXTBOX_UnidadMedida.Text
+        RowListaPrecios("UNIDAD") = TEXTBOX_UnidadMedida.Text
+        RowListaPrecios("CODIGO_BARRA") = CodigoBarras
+        RowListaPrecios("DESCUENTO") = 0
+        RowListaPrecios("LOCALIZADOR") = 0
+        DataBaseControl.DtDatosArticulosExistencias.Rows.Add(RowListaPrecios)
         ' AcceptChanges marks the new row Unchanged, so it will not show up in GetChanges as an
         ' added row.
         DataBaseControl.DtDatosArticulosExistencias.AcceptChanges()
 
         '---------------------------------------------------------------------------------agregar a inventario
-        Dim RowData20 As DataRow
+        Dim RowInventario As DataRow
         ' The inventory row repeats the price-list fields, so both tables carry the same barcode.
-        RowData20 = DataBaseControl.DtDatosInventarioDetalle.NewRow()
-        RowData20("LISTA_PRECIOS_ID") = 0
-        RowData20("ORGANIZACION_ID") = 0
-        RowData20("PRODUCTO_ID") = 0
-        RowData20("ARTICULO_ID") = 0
-        RowData20("DESCRIPCION") = TEXTBOX_Descripcion.Text
-        RowData20("PRECIO") = TEXTBOX_Precio.Text
-        RowData20("UNIDAD_CODE") = TEXTBOX_UnidadMedida.Text
-        RowData20("UNIDAD") = TEXTBOX_UnidadMedida.Text
-        RowData20("CODIGO_BARRA") = CodigoBarras
-        RowData20("DESCUENTO") = 0
-        RowData20("LOCALIZADOR") = 0
-        DataBaseControl.DtDatosInventarioDetalle.Rows.Add(RowData20)
+        RowInventario = DataBaseControl.DtDatosInventarioDetalle.NewRow()
+        RowInventario("LISTA_PRECIOS_ID") = 0
+        RowInventario("ORGANIZACION_ID") = 0
+        RowInventario("PRODUCTO_ID") = 0
+        RowInventario("ARTICULO_ID") = 0
+        RowInventario("DESCRIPCION") = TEXTBOX_Descripcion.Text
+        RowInventario("PRECIO") = TEXTBOX_Precio.Text
+        RowInventario("UNIDAD_CODE") = TEXTBOX_UnidadMedida.Text
+        RowInventario("UNIDAD") = TEXTBOX_UnidadMedida.Text
+        RowInventario("CODIGO_BARRA") = CodigoBarras
+        RowInventario("DESCUENTO") = 0
+        RowInventario("LOCALIZADOR") = 0
+        DataBaseControl.DtDatosInventarioDetalle.Rows.Add(RowInventario)
         DataBaseControl.DtDatosInventarioDetalle.AcceptChanges()
 
         ' Only this path sets the reply; the cancel button closes without touching it.

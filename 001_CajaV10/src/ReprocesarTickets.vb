@@ -16,36 +16,36 @@ Public Class ReprocesarTickets
         If Dt_Ventas.Rows.Count = 0 Then
             MsgBox("No se encontró este ticket")
         Else
-            Dim DATATABLE_TICKET As New DataSet
-            DATATABLE_TICKET.Tables.Add("DETALLE")
+            Dim DATASET_TICKET As New DataSet
+            DATASET_TICKET.Tables.Add("DETALLE")
             ' Columns added by name alone are text, so True, False and 0 are stored as strings.
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("MOVIMIENTO_INVENTARIO_ID")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ES_DESCUENTO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("DESCUENTO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("DESCRIPCION")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("MONTO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("CANTIDAD")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("PRECIO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("PRODUCTO_ID")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ARTICULO_ID")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("UNIDAD_MEDIDA")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("LOTE_DESCUENTO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("MOVIMIENTO_INVENTARIO_ID")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ES_DESCUENTO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("DESCUENTO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("DESCRIPCION")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("MONTO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("CANTIDAD")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("PRECIO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("PRODUCTO_ID")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ARTICULO_ID")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("UNIDAD_MEDIDA")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("LOTE_DESCUENTO")
 
 
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("MONEDERO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("CLAVE_MONEDERO")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_MONEDERO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("MONEDERO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("CLAVE_MONEDERO")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_MONEDERO")
 
 
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_INV")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ERROR_INV")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_INV")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ERROR_INV")
 
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_INTER")
-            DATATABLE_TICKET.Tables("DETALLE").Columns.Add("ERROR_INTER")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ESTATUS_INTER")
+            DATASET_TICKET.Tables("DETALLE").Columns.Add("ERROR_INTER")
 
             Dim ROW_DETALLE As DataRow
 
-            DATATABLE_TICKET.AcceptChanges()
+            DATASET_TICKET.AcceptChanges()
 
             'VALIDAR QUE TENGA DESCUENTO O NO///////////
 
@@ -56,7 +56,7 @@ Public Class ReprocesarTickets
                 ' are still processed.
                 Try
 
-                    ROW_DETALLE = DATATABLE_TICKET.Tables("DETALLE").NewRow
+                    ROW_DETALLE = DATASET_TICKET.Tables("DETALLE").NewRow
                     ROW_DETALLE("MOVIMIENTO_INVENTARIO_ID") = Trim(Dt_Ventas.Rows(i)("NUM"))
                     ROW_DETALLE("ES_DESCUENTO") = False
                     ROW_DETALLE("DESCUENTO") = 0
@@ -81,8 +81,8 @@ Public Class ReprocesarTickets
                     ROW_DETALLE("ERROR_INTER") = "FALSE"
 
 
-                    DATATABLE_TICKET.Tables("DETALLE").Rows.Add(ROW_DETALLE)
-                    DATATABLE_TICKET.Tables("DETALLE").AcceptChanges()
+                    DATASET_TICKET.Tables("DETALLE").Rows.Add(ROW_DETALLE)
+                    DATASET_TICKET.Tables("DETALLE").AcceptChanges()
 
                 Catch ex As Exception
                     MsgBox(ex.Message)
@@ -93,7 +93,7 @@ Public Class ReprocesarTickets
                 ' quantity. It follows its item row and carries the same NUM.
                 If Trim(Dt_Ventas.Rows(i)("PRECIO_FINAL_NETO")) <> Val(Trim(Dt_Ventas.Rows(i)("PRECIO_NORMAL"))) * Val(Trim(Dt_Ventas.Rows(i)("CANTIDAD"))) Then
                     Try
-                        ROW_DETALLE = DATATABLE_TICKET.Tables("DETALLE").NewRow
+                        ROW_DETALLE = DATASET_TICKET.Tables("DETALLE").NewRow
                         ROW_DETALLE("MOVIMIENTO_INVENTARIO_ID") = Trim(Dt_Ventas.Rows(i)("NUM"))
                         ROW_DETALLE("ES_DESCUENTO") = True
                         ' Discount percent is 100 - net * 100 / (list * quantity). For example,
@@ -121,8 +121,8 @@ Public Class ReprocesarTickets
                         ROW_DETALLE("ESTATUS_INTER") = "FALSE"
                         ROW_DETALLE("ERROR_INTER") = "FALSE"
 
-                        DATATABLE_TICKET.Tables("DETALLE").Rows.Add(ROW_DETALLE)
-                        DATATABLE_TICKET.Tables("DETALLE").AcceptChanges()
+                        DATASET_TICKET.Tables("DETALLE").Rows.Add(ROW_DETALLE)
+                        DATASET_TICKET.Tables("DETALLE").AcceptChanges()
 
                     Catch ex As Exception
                         MsgBox(ex.Message)
@@ -142,7 +142,7 @@ Public Class ReprocesarTickets
                 Kill(Application.StartupPath & "\TempXML.xml")
             End If
 
-            DATATABLE_TICKET.WriteXml(Application.StartupPath & "\TempXML.xml")
+            DATASET_TICKET.WriteXml(Application.StartupPath & "\TempXML.xml")
             TEXTBOX_DetalleTicket.Text = ArchivosControl.AbrirFileTxt(Application.StartupPath & "\TempXML.xml")
 
         End If

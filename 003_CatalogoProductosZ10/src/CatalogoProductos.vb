@@ -1,14 +1,14 @@
 Public Class CatalogoProductos
     Dim DtDatosInventarioDetalle As New DataTable
     Dim DtDatosArticulosExistencias As New DataTable
-    Dim Dts1 As New DataSet()
-    Dim Dts As New DataSet()
+    Dim DsCatalogoPrecios As New DataSet()
+    Dim DsEntradas As New DataSet()
     Private Sub CatalogoProductos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
     Private Sub BOTON_DetalleProductos_Click(sender As Object, e As EventArgs) Handles BOTON_DetalleProductos.Click
-        Dts.ReadXml(Application.StartupPath + "\Data\Entradas.xml")
-        DtDatosInventarioDetalle = Dts.Tables(0)
+        DsEntradas.ReadXml(Application.StartupPath + "\Data\Entradas.xml")
+        DtDatosInventarioDetalle = DsEntradas.Tables(0)
         DATAGRID_ProductosDetalle.DataSource = DtDatosInventarioDetalle
         LABEL_TotalProductos.Text = DtDatosInventarioDetalle.Rows.Count
     End Sub
@@ -21,15 +21,15 @@ Public Class CatalogoProductos
     Private Sub BOTON_Guardar_Click(sender As Object, e As EventArgs) Handles BOTON_Guardar.Click
         Dim opcion As Integer = MsgBox("¿Desea guardar los cambios efectuados?", MsgBoxStyle.YesNo)
         If opcion = MsgBoxResult.Yes Then
-            ' Both files receive the same Dts1 content.
-            Dts1.WriteXml(Application.StartupPath + "\Data\CatArt.xml")
-            Dts1.WriteXml(Application.StartupPath + "\Data\ProductosDetalle.xml")
+            ' Both files receive the same DsCatalogoPrecios content.
+            DsCatalogoPrecios.WriteXml(Application.StartupPath + "\Data\CatArt.xml")
+            DsCatalogoPrecios.WriteXml(Application.StartupPath + "\Data\ProductosDetalle.xml")
         End If
     End Sub
     Private Sub BOTON_GuardarEntrada_Click(sender As Object, e As EventArgs) Handles BOTON_GuardarEntrada.Click
         Dim opcion As Integer = MsgBox("¿Desea guardar los cambios efectuados?", MsgBoxStyle.YesNo)
         If opcion = MsgBoxResult.Yes Then
-            Dts.WriteXml(Application.StartupPath + "\Data\Entradas.xml")
+            DsEntradas.WriteXml(Application.StartupPath + "\Data\Entradas.xml")
         End If
     End Sub
 
@@ -37,28 +37,28 @@ Public Class CatalogoProductos
     Private Sub BOTON_ListaPreciosPDV_Click(sender As Object, e As EventArgs) Handles BOTON_ListaPreciosPDV.Click
         ' A fresh DataSet keeps ReadXml from merging into the previous list, and lets
         ' GeneraCatTempart add its table without a duplicate-name clash.
-        Dts1.Dispose()
-        Dts1 = New DataSet()
+        DsCatalogoPrecios.Dispose()
+        DsCatalogoPrecios = New DataSet()
         DATAGRID_ProductosDetalle.DataSource = Nothing
         If (IO.File.Exists(Application.StartupPath + "\Data\CatArt.xml")) Then
-            Dts1.ReadXml(Application.StartupPath + "\Data\CatArt.xml")
+            DsCatalogoPrecios.ReadXml(Application.StartupPath + "\Data\CatArt.xml")
         Else
             GeneraCatTempart()
         End If
         ' Tables(0) throws when the file exists but holds no table; an empty catalogue is then
         ' built instead.
         Try
-            DtDatosArticulosExistencias = Dts1.Tables(0)
+            DtDatosArticulosExistencias = DsCatalogoPrecios.Tables(0)
         Catch ex As Exception
             GeneraCatTempart()
-            DtDatosArticulosExistencias = Dts1.Tables(0)
+            DtDatosArticulosExistencias = DsCatalogoPrecios.Tables(0)
         End Try
         DATAGRID_ProductosDetalle.DataSource = DtDatosArticulosExistencias
         LABEL_TotalProductos.Text = DtDatosArticulosExistencias.Rows.Count
     End Sub
 
     ''' <summary>
-    ''' Builds the empty CATALOGO_PRECIOS table in Dts1, every column typed as String; Dts1 must not
+    ''' Builds the empty CATALOGO_PRECIOS table in DsCatalogoPrecios, every column typed as String; DsCatalogoPrecios must not
     ''' already hold a table of that name.
     ''' </summary>
     Sub GeneraCatTempart()
@@ -75,7 +75,7 @@ Public Class CatalogoProductos
         dtCatalogo.Columns.Add("CODIGO_BARRA")
         dtCatalogo.Columns.Add("DESCUENTO")
         dtCatalogo.Columns.Add("LOCALIZADOR")
-        Dts1.Tables.Add(dtCatalogo)
+        DsCatalogoPrecios.Tables.Add(dtCatalogo)
     End Sub
 
 
