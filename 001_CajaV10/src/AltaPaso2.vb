@@ -308,7 +308,7 @@ Public Class AltaPaso2
     End Sub
 
     Private Sub TEXTBOX_Nombres_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_Nombres.KeyPress
-        If CStr(e.KeyChar) <> vbCr Or CStr(e.KeyChar) <> vbLf Then
+        If e.KeyChar <> vbCr Or e.KeyChar <> vbLf Then
             FiltraLetrasMayus(e, True)
         End If
 
@@ -324,7 +324,7 @@ Public Class AltaPaso2
     End Sub
 
     Private Sub TEXTBOX_PrimApe_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_PrimApe.KeyPress
-        If CStr(e.KeyChar) <> vbCr Or CStr(e.KeyChar) <> vbLf Then
+        If e.KeyChar <> vbCr Or e.KeyChar <> vbLf Then
             FiltraLetrasMayus(e, True)
         End If
 
@@ -340,7 +340,7 @@ Public Class AltaPaso2
     End Sub
 
     Private Sub TEXTBOX_SegApe_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_SegApe.KeyPress
-        If CStr(e.KeyChar) <> vbCr Or CStr(e.KeyChar) <> vbLf Then
+        If e.KeyChar <> vbCr Or e.KeyChar <> vbLf Then
             FiltraLetrasMayus(e, True)
         End If
     End Sub

@@ -56,8 +56,7 @@ Public Class CorteCaja
 
     Private Sub CorteCaja_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The drawer opens when the form loads if the configuration asks for it.
-        Dim AbrirCajon As Boolean = CajaControlV10.AbrirCajon
-        If AbrirCajon Then
+        If CajaControlV10.AbrirCajon Then
             MiniPrinterControlV10.AbrirCajonMiniPrinterV10(CajaControlV10.RutaPrinter, "EPSON")
         End If
         Herramientas.PICTURE_Corte.Visible = False

@@ -3,30 +3,30 @@ Public Class EditaCantidadPersonalizada
     Public CantidadReset As Boolean = True
     Public Sub KeyDownPress(ByVal e As KeyEventArgs)
         Select Case e.KeyValue
-            Case 8
+            Case Keys.Back
                 If LABEL_Cantidad.Text.Length > 0 Then
                     LABEL_Cantidad.Text = Mid(LABEL_Cantidad.Text, 1, LABEL_Cantidad.Text.Length - 1)
                 End If
-            Case 13
+            Case Keys.Enter
                 Aplicar()
                 Me.Close()
-            Case 27
+            Case Keys.Escape
                 Me.Close()
-            Case 38
+            Case Keys.Up
                 ActuCantidad = True
-            Case 40
+            Case Keys.Down
                 ActuCantidad = True
-            Case 37
+            Case Keys.Left
                 ActuCantidad = True
-            Case 39
+            Case Keys.Right
                 ActuCantidad = True
-            Case 46
-            Case 115 'VALES
-            Case 116 'HISTORIAL
-            Case 117 'HISTORIAL
+            Case Keys.Delete
+            Case Keys.F4 'VALES
+            Case Keys.F5 'HISTORIAL
+            Case Keys.F6 'HISTORIAL
             Case Else
-                ' Only key codes 48 to 57 pass, and Chr turns them into digits 0 to 9.
-                If e.KeyValue <= 47 Or e.KeyValue > 57 Then
+                ' Only Keys.D0 to Keys.D9 pass, and Chr turns them into digits 0 to 9.
+                If e.KeyValue < Keys.D0 Or e.KeyValue > Keys.D9 Then
                     Exit Sub
                 End If
                 ' After a reset the first digit replaces the quantity, so 12 then 5 shows 5, and a

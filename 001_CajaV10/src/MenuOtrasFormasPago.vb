@@ -5,10 +5,9 @@ Public Class MenuOtrasFormasPago
     Dim DsListaOtrasFormaPago As New DataSet
     Private Sub LISTBOX_MenuHerramientas_KeyDown(sender As Object, e As KeyEventArgs) Handles LISTBOX_MenuHerramientas.KeyDown
 
-        ' Key codes 13 and 27 are Enter and Escape.
         Select Case e.KeyValue
 
-            Case 13
+            Case Keys.Enter
                 ' SelectedIndex is -1 when nothing is selected, so this skips Enter in that case.
                 ' Before any selection event the field is still 0, so Enter applies the first
                 ' entry.
@@ -18,7 +17,7 @@ Public Class MenuOtrasFormasPago
                     AplicaOpcion(DatosIndexMenu + 1)
 
                 End If
-            Case 27
+            Case Keys.Escape
                 Me.Close()
         End Select
 
@@ -285,10 +284,10 @@ Public Class MenuOtrasFormasPago
         ' AplicaOpcion reads. For example, rows "Saldo a Favor" and "Monedero" give "1- Saldo
         ' a Favor", "2- Monedero", "3- Salir".
         For index = 0 To DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count - 1
-            LISTBOX_MenuHerramientas.Items.Add(Val(index + 1) & "- " & DsListaOtrasFormaPago.Tables("FormasPago").Rows(index)("FORMAPAGO"))
+            LISTBOX_MenuHerramientas.Items.Add((index + 1) & "- " & DsListaOtrasFormaPago.Tables("FormasPago").Rows(index)("FORMAPAGO"))
         Next
         ' "Salir" takes number Rows.Count + 1, the value AplicaOpcion treats as close.
-        LISTBOX_MenuHerramientas.Items.Add(Val(DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count + 1) & "- Salir")
+        LISTBOX_MenuHerramientas.Items.Add((DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count + 1) & "- Salir")
     End Sub
 
 End Class

@@ -98,7 +98,7 @@ Public Class ReprocesarTickets
                         ROW_DETALLE("ES_DESCUENTO") = True
                         ' Discount percent is 100 - net * 100 / (list * quantity). For example,
                         ' list 50, quantity 2 and net 90 give 100 - 9000 / 100 = 10.
-                        ROW_DETALLE("DESCUENTO") = ContableControlV10.RedondearDecimales(100 - (Val(Trim(Dt_Ventas.Rows(i)("PRECIO_FINAL_NETO"))) * 100) / Val(Val(Trim(Dt_Ventas.Rows(i)("PRECIO_NORMAL"))) * Val(Trim(Dt_Ventas.Rows(i)("CANTIDAD")))), 2)
+                        ROW_DETALLE("DESCUENTO") = ContableControlV10.RedondearDecimales(100 - (Val(Trim(Dt_Ventas.Rows(i)("PRECIO_FINAL_NETO"))) * 100) / (Val(Trim(Dt_Ventas.Rows(i)("PRECIO_NORMAL"))) * Val(Trim(Dt_Ventas.Rows(i)("CANTIDAD")))), 2)
                         ROW_DETALLE("DESCRIPCION") = "DESCUENTO"
                         ' Negated difference between the list total and the net total. For
                         ' example, 100 - 90 = 10 gives -10. Here the text goes through implicit

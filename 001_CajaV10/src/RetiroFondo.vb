@@ -50,7 +50,7 @@ Public Class RetiroFondo
 
     Public Sub RetiraFondoCaja()
         Try
-            ' Both system totals are read before the stored balance changes at 744. The receipt
+            ' Both system totals are read before EditaTabla_REGISTRO_CAJAS below changes the stored balance. The receipt
             ' therefore shows the figures from before this withdrawal.
             Dim TotalVentasSistema As Double = CajaControlV10.TotalVentasCorte()
             Dim TotalCajaSistema As Double = CajaControlV10.TotalCajaCorte(CajaControlV10.Caja)
@@ -93,7 +93,8 @@ Public Class RetiroFondo
             Ticket &= "Venta Anterior en caja= $ " & TotalVentasSistema & vbNewLine
             Ticket &= "Fondo Entregado en este documento= $ " & TotalRetiroFondoCaja & vbNewLine
             ' Fund minus withdrawal plus sales. For example, a fund of 1500, a withdrawal of 400
-            ' and sales of 2000 print 3100. This printed figure is not the value stored at 744.
+            ' and sales of 2000 print 3100. This printed figure is not the value that
+            ' EditaTabla_REGISTRO_CAJAS stores.
             Ticket &= "Cantidad Total en caja= $ " & TotalCajaSistema - TotalRetiroFondoCaja + TotalVentasSistema & vbNewLine
             Ticket &= vbNewLine & vbNewLine & vbNewLine & vbNewLine
 
@@ -371,8 +372,7 @@ Public Class RetiroFondo
 
     Private Sub FondoCaja_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Si esta prendido abrir la gaveta
-        Dim AbrirCajon As Boolean = CajaControlV10.AbrirCajon
-        If AbrirCajon Then
+        If CajaControlV10.AbrirCajon Then
             MiniPrinterControlV10.AbrirCajonMiniPrinterV10(CajaControlV10.RutaPrinter, "EPSON")
         End If
 
