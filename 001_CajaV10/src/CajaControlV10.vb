@@ -588,9 +588,9 @@ Module CajaControlV10
                 Importe_Precio = DatosArticulo(3)
                 DescuentoPorciento = DatosArticulo(4)
 
-                ' The price goes through tax (when enabled), then the discount percent, then six-place
-                ' rounding, then two-place price rounding. Changing this order changes the stored
-                ' cents.
+                ' The price goes through tax (when enabled), then the discount percent, then
+                ' six-place rounding, then two-place price rounding. Changing this order changes the
+                ' stored cents.
                 Importe_PrecioFinal = AplicaDescuento(Importe_Precio, DescuentoPorciento)
                 Importe_PrecioFinal = RedondearDecimales(Importe_PrecioFinal, 6)
                 Importe_Precio = RedondearPrecio(Importe_Precio, 2)

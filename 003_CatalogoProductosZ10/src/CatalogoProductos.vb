@@ -58,8 +58,8 @@ Public Class CatalogoProductos
     End Sub
 
     ''' <summary>
-    ''' Builds the empty CATALOGO_PRECIOS table in DsCatalogoPrecios, every column typed as String; DsCatalogoPrecios must not
-    ''' already hold a table of that name.
+    ''' Builds the empty CATALOGO_PRECIOS table in DsCatalogoPrecios, every column typed as String;
+    ''' DsCatalogoPrecios must not already hold a table of that name.
     ''' </summary>
     Sub GeneraCatTempart()
         Dim dtCatalogo As New DataTable
