@@ -122,9 +122,9 @@ Class AccessControl
                 Entrada(7) = "XX:XX:XX"
 
                 If InsertInTabla(Conexion, "DATABASE_TABLAS", Campo, Tipo, Entrada, StructureV10) Then
-                    ReDim Campo(8)
-                    ReDim Tipo(8)
-                    ReDim Entrada(8)
+                    ReDim Campo(9)
+                    ReDim Tipo(9)
+                    ReDim Entrada(9)
                     Campo(0) = "CAMPO_ID"
                     Campo(1) = "DATABASE_ID"
                     Campo(2) = "TABLA_ID"
@@ -134,6 +134,7 @@ Class AccessControl
                     Campo(6) = "ESTATUS_ENABLE"
                     Campo(7) = "FECHA_BAJA"
                     Campo(8) = "HORA_BAJA"
+                    Campo(9) = "CAMPO_TIPO"
                     Tipo(0) = "INT"
                     Tipo(1) = "INT"
                     Tipo(2) = "INT"
@@ -143,6 +144,7 @@ Class AccessControl
                     Tipo(6) = "INT"
                     Tipo(7) = "CHAR"
                     Tipo(8) = "CHAR"
+                    Tipo(9) = "CHAR"
                     For I As Integer = 0 To ArrayCampos.Count - 1
                         Entrada(0) = Val(CountRegistros(Conexion, "DATABASE_CAMPOS")) + 1
                         Entrada(1) = StructureV10
@@ -153,6 +155,7 @@ Class AccessControl
                         Entrada(6) = 1
                         Entrada(7) = "XX/XX/XXXX"
                         Entrada(8) = "XX:XX:XX"
+                        Entrada(9) = ArrayTipos(I)
                         If InsertInTabla(Conexion, "DATABASE_CAMPOS", Campo, Tipo, Entrada, StructureV10) Then
                             If I = ArrayCampos.Count - 1 Then
                                 Return True
@@ -182,7 +185,7 @@ Class AccessControl
         Dim Comando As String = "DROP TABLE " & Tabla
         Try
             Dim Result As DataTable = QueryExe(Conexion, Comando)
-            Return True
+            Return Result IsNot Nothing
         Catch ex As Exception
             Return False
         End Try
@@ -284,7 +287,7 @@ Class AccessControl
             Entrada2 = Mid(Entrada2, 1, Len(Entrada2) - 1) & ")"
             Comando = Comando & Entrada & Entrada2
             Dim Result As DataTable = QueryExe(Conexion, Comando)
-            Return True
+            Return Result IsNot Nothing
         Catch ex As Exception
             If MsgBoxesAccess Then
                 MsgBox(ex.Message)
@@ -300,7 +303,7 @@ Class AccessControl
             For I = 0 To Campos.Count - 1
                 If Tipo(I) = "INT" Then
                 ElseIf Tipo(I) = "DATE" Then
-                    Valores(I) = "TO_DATE(" & Valores(I) & ")"
+                    Valores(I) = "CDate('" & Replace(Valores(I), "'", "''") & "')"
                 Else
                     Valores(I) = "'" & Replace(Valores(I), "'", "''") & "'"
                 End If
@@ -311,7 +314,7 @@ Class AccessControl
             Entrada = Entrada & " WHERE " & Llave
             Comando = Comando & Entrada
             Result = QueryExe(Conexion, Comando)
-            Return True
+            Return Result IsNot Nothing
         Catch ex As Exception
             If MsgBoxesAccess Then
                 MsgBox(ex.Message)
@@ -324,15 +327,16 @@ Class AccessControl
             Dim Comando As String = "DELETE FROM " & Tabla & " WHERE " & CampoLlave & "="
             Dim Entrada As String = ""
             If TipoLlave = "INT" Then
+                ValorLlave = Long.Parse(ValorLlave).ToString()
             ElseIf TipoLlave = "DATE" Then
-                ValorLlave = ValorLlave
+                ValorLlave = "CDate('" & Replace(ValorLlave, "'", "''") & "')"
             Else
                 ValorLlave = "'" & Replace(ValorLlave, "'", "''") & "'"
             End If
             Entrada = Entrada & ValorLlave
             Comando = Comando & Entrada
             Dim Result As DataTable = QueryExe(Conexion, Comando)
-            Return True
+            Return Result IsNot Nothing
         Catch ex As Exception
             If MsgBoxesAccess Then
                 MsgBox(ex.Message)
@@ -354,7 +358,7 @@ Class AccessControl
         Dim ExisteTabla As Boolean = False
         Dim Columna As Integer = 0
         Dim ClavesDeTabla As DataTable = ListaTablas(Conexion, StructureV10)
-        If ClavesDeTabla.Rows.Count < 1 Then
+        If ClavesDeTabla Is Nothing OrElse ClavesDeTabla.Rows.Count < 1 Then
             Return False
         End If
         For I = 0 To ClavesDeTabla.Rows.Count - 1
