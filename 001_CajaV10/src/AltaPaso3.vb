@@ -14,8 +14,12 @@ Public Class AltaPaso3
 
 
     Public Sub Aplicar()
-        ' The search box text, not the grid selection, is what the next step receives.
-        AltaPaso4.Paso3 = TEXTBOX_Buscar.Text
+        ' The selected grid row is what the next step receives; the search text is used when no row is current.
+        If Datos.CurrentRow IsNot Nothing Then
+            AltaPaso4.Paso3 = Datos.CurrentRow.Cells("PAIS").Value.ToString()
+        Else
+            AltaPaso4.Paso3 = TEXTBOX_Buscar.Text
+        End If
         AltaPaso4.ShowDialog()
     End Sub
 
@@ -24,6 +28,7 @@ Public Class AltaPaso3
             Case Keys.Enter
                 Aplicar()
             Case Keys.Escape
+                AC_PDV.CerrarConexion()
                 Me.Close()
             Case Keys.F4
             Case Keys.F5

@@ -7,7 +7,8 @@
 Public Class AltaPaso4
 
     ''' <summary>
-    ''' Set by AltaPaso3 to its search text, the country, before ShowDialog.
+    ''' Set by AltaPaso3 to the chosen country (the search text when no row is current) before
+    ''' ShowDialog.
     ''' </summary>
     Public Paso3 As String
 
