@@ -6,7 +6,7 @@ Partial Module ArchivosControl
     ''' Any error, such as a missing file, returns an empty string.
     ''' </summary>
     Public Function AbrirFileTxt(ByVal Ruta As String) As String
-        Dim Arc As StreamReader
+        Dim Arc As StreamReader = Nothing
         Dim NuevoTexto As String = ""
         Dim Linea As String = ""
         Dim Conten As New ArrayList
@@ -26,6 +26,7 @@ Partial Module ArchivosControl
             ' Removes at most one trailing line break, then the leading and trailing spaces.
             NuevoTexto = RecortaTXT(NuevoTexto, True, True)
         Catch Ex As Exception
+            If Arc IsNot Nothing Then Arc.Close()
             Return ""
         End Try
         Return NuevoTexto
@@ -37,21 +38,24 @@ Partial Module ArchivosControl
         Dim NuevoTexto As String = AbrirFileTxt(RutaArchivo)
 
         NuevoTexto = RecortaTXT(NuevoTexto, True, True)
-        Arc2 = New StreamWriter(RutaArchivo, False)
-        If NuevoTexto <> "" Then
-            NuevoTexto &= vbNewLine & Contenido
-        Else
-            NuevoTexto = Contenido
-        End If
-        NuevoTexto = Trim(NuevoTexto)
-        ' When true, the old text is kept and the content goes on a new line after it. Otherwise
-        ' only the content is written, replacing the file.
-        If AñadirLinea Then
-            Arc2.Write(NuevoTexto)
-        Else
-            Arc2.Write(Contenido)
-        End If
-        Arc2.Close()
+        Arc2 = New StreamWriter(RutaArchivo, False, System.Text.Encoding.Default)
+        Try
+            If NuevoTexto <> "" Then
+                NuevoTexto &= vbNewLine & Contenido
+            Else
+                NuevoTexto = Contenido
+            End If
+            NuevoTexto = Trim(NuevoTexto)
+            ' When true, the old text is kept and the content goes on a new line after it.
+            ' Otherwise only the content is written, replacing the file.
+            If AñadirLinea Then
+                Arc2.Write(NuevoTexto)
+            Else
+                Arc2.Write(Contenido)
+            End If
+        Finally
+            Arc2.Close()
+        End Try
         ' Always returns True. Errors from opening or writing are thrown to the caller.
         Return True
     End Function
@@ -275,21 +279,27 @@ Partial Module ArchivosControl
         Dim fs As New System.IO.FileStream(RutaArchivo, System.IO.FileMode.Create)
         Dim bw As New System.IO.BinaryWriter(fs)
 
-        bw.Seek(0, IO.SeekOrigin.Begin)
-        bw.Write(ContenidoBytes)
-        bw.Close()
-        fs.Close()
+        Try
+            bw.Seek(0, IO.SeekOrigin.Begin)
+            bw.Write(ContenidoBytes)
+            bw.Close()
+        Finally
+            fs.Close()
+        End Try
         Return True
     End Function
     Public Function LeerArchivoBinario(ByVal PathFile As String)
         Try
             Dim Bytes() As Byte
-            Dim Fichero As New IO.FileStream(PathFile, IO.FileMode.Open)
-            Fichero.Position = 0
-            ' An empty file gives a zero-length array.
-            ReDim Bytes(Fichero.Length - 1)
-            Fichero.Read(Bytes, 0, Fichero.Length)
-            Fichero.Close()
+            Dim Fichero As New IO.FileStream(PathFile, IO.FileMode.Open, IO.FileAccess.Read)
+            Try
+                Fichero.Position = 0
+                ' An empty file gives a zero-length array.
+                ReDim Bytes(Fichero.Length - 1)
+                Fichero.Read(Bytes, 0, Fichero.Length)
+            Finally
+                Fichero.Close()
+            End Try
             Return Bytes
         Catch excepcion As Exception
             Throw New Exception(excepcion.Message, excepcion)
