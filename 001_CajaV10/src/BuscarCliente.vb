@@ -15,10 +15,12 @@ Public Class BuscarCliente
         Try
             Dim DtProductosBusqueda As New DataTable
             ColumnaBusqueda = COMBO_CampoBusqueda.Text
-            ' The combo text is used directly as the column name, so its items must match column
-            ' names in DtCliente. Quotes are doubled so a name with an apostrophe still makes a
-            ' valid filter. Empty text gives like '%%', which matches every BILL_TO row.
-            DATAGRID_Cliente.DataSource = SelectDataTable(DtCliente, ColumnaBusqueda & " like '%" & Replace(TEXTBOX_ClaveProducto.Text, "'", "''") & "%' and site_use_code='BILL_TO'", "")
+            If ColumnaBusqueda = "CLIENTE_ID" Then ColumnaBusqueda = "Convert(numero_cliente, 'System.String')"
+            ' The combo text is used as the column name, so its items must match column names in
+            ' DtCliente, except CLIENTE_ID, which is the header shown for numero_cliente. Quotes
+            ' are doubled so a name with an apostrophe still makes a valid filter. Empty text gives
+            ' like '%%', which matches every BILL_TO row.
+            DATAGRID_Cliente.DataSource = SelectDataTable(DtCliente, ColumnaBusqueda & " like '%" & TextoLike(TEXTBOX_ClaveProducto.Text) & "%' and site_use_code='BILL_TO'", "")
             Try
                 DATAGRID_Cliente.Columns.Item("NOMBRE").Width = 250
                 DATAGRID_Cliente.Columns.Item("PARTY_NAME").Width = 250
@@ -61,7 +63,7 @@ Public Class BuscarCliente
     End Sub
     Private Sub DATAGRID_Cliente_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DATAGRID_Cliente.CellClick
         Try
-            DatosLectura = e.RowIndex
+            If e.RowIndex >= 0 Then DatosLectura = e.RowIndex
         Catch ex As Exception
         End Try
     End Sub
@@ -71,6 +73,7 @@ Public Class BuscarCliente
     Private Sub AplicarProductoEncontrado()
         Dim LineasDescuento() As String
         Dim ValoresLinea() As String
+        If DATAGRID_Cliente.Rows.Count = 0 Then Exit Sub
         ' DatosLectura holds the row index as text, and Val turns it back into a number.
         CajaV10.LABEL_Cliente.Text = DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("PARTY_NAME").Value & vbCrLf & DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("NOMBRE").Value
         ClienteId = DATAGRID_Cliente.Rows.Item(Val(DatosLectura)).Cells.Item("numero_cliente").Value
@@ -121,8 +124,8 @@ Public Class BuscarCliente
         Catch ex As Exception
             DatosLectura = 0
         End Try
-        ' When more than one cell is selected, the index also falls back to row 0.
-        If DATAGRID_Cliente.GetCellCount(DataGridViewElementStates.Selected) > 1 Then
+        ' When cells of more than one row are selected, the index also falls back to row 0.
+        If DATAGRID_Cliente.SelectedCells.Cast(Of DataGridViewCell)().Select(Function(c) c.RowIndex).Distinct().Count() > 1 Then
             MsgBox("No puede tener seleccionados varios registros.")
             DatosLectura = 0
         End If

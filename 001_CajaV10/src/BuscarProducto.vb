@@ -73,25 +73,6 @@ Public Class BuscarProducto
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Makes typed text literal inside a DataTable like pattern: quotes are doubled, and the
-    ''' wildcard and bracket characters are wrapped in brackets.
-    ''' </summary>
-    Private Function TextoLike(ByVal Texto As String) As String
-        Dim Resultado As New System.Text.StringBuilder
-        For Each Caracter As Char In Texto
-            Select Case Caracter
-                Case "'"c
-                    Resultado.Append("''")
-                Case "*"c, "%"c, "["c, "]"c
-                    Resultado.Append("[").Append(Caracter).Append("]")
-                Case Else
-                    Resultado.Append(Caracter)
-            End Select
-        Next
-        Return Resultado.ToString
-    End Function
-
     Private Sub BuscarProducto_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyValue = Keys.Escape Then
             Me.Close()

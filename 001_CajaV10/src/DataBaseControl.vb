@@ -72,6 +72,25 @@ Module DataBaseControl
     End Function
 
     ''' <summary>
+    ''' Makes typed text literal inside a DataTable like pattern: quotes are doubled, and the
+    ''' wildcard and bracket characters are wrapped in brackets.
+    ''' </summary>
+    Public Function TextoLike(ByVal Texto As String) As String
+        Dim Resultado As New System.Text.StringBuilder
+        For Each Caracter As Char In Texto
+            Select Case Caracter
+                Case "'"c
+                    Resultado.Append("''")
+                Case "*"c, "%"c, "["c, "]"c
+                    Resultado.Append("[").Append(Caracter).Append("]")
+                Case Else
+                    Resultado.Append(Caracter)
+            End Select
+        Next
+        Return Resultado.ToString
+    End Function
+
+    ''' <summary>
     ''' Startup check for the data folder, the four .mdb files and every table this module uses. The
     ''' order matters: folders first, then files, then tables, because TablaExiste and the creators
     ''' need the file to exist. If a missing file can be neither copied from brasavik.mdb nor
