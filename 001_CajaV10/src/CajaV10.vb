@@ -218,7 +218,7 @@ TryAgain:
     End Sub
 
     Private Sub BOTON_CobrarVenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BOTON_CobrarVenta.Click
-        CobrarVenta.ShowDialog()
+        CobrarPedido()
     End Sub
 
     Private Sub PICTURE_Herramientas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PICTURE_Herramientas.Click
@@ -310,7 +310,11 @@ TryAgain:
                 For Ciclo = 1 To LineasTemporales.Count - 1
                     ValoresLineas = Split(Replace(Trim(LineasTemporales(Ciclo)), Chr(9), ""), "=")
                     If Trim(ValoresLineas(0)) = DatosArticuloId Then
-                        DatosDescuentoTemporal = Trim(ValoresLineas(1))
+                        If ValoresLineas.Count > 1 Then
+                            DatosDescuentoTemporal = Trim(ValoresLineas(1))
+                        ElseIf UBound(Split(LineasTemporales(0), "=")) > 0 AndAlso Replace(Trim(Split(LineasTemporales(0), "=")(0)), Chr(9), "") = "DESCUENTO" Then
+                            DatosDescuentoTemporal = Trim(Replace(Split(LineasTemporales(0), "=")(1), Chr(9), ""))
+                        End If
                         Exit For
                     End If
                 Next
@@ -326,12 +330,11 @@ TryAgain:
                     DatosPrecioFinal = RedondearPrecio(DatosPrecioFinal, 2)
                 End If
 
-                LABEL_TotalPagar.Text = RedondearPrecio(Val(LABEL_TotalPagar.Text) + DatosPrecioFinal, 2) 'formato de precio y formato de 2 decimales
-
                 AC_TMP.AbrirConexion(ConexionAccessTMP)
                 ' Every scan is inserted as its own row with quantity 1, and the row's import
                 ' equals the final unit price.
                 If InsertaTabla_PREORDEN_TEMP(DatosProductoId, DatosArticuloId, DatosLectura, "", "1", DatosDescripcion, "Piezas", DatosPrecio, DatosPrecioFinal, DatosPrecioFinal) Then
+                    LABEL_TotalPagar.Text = RedondearPrecio(Val(LABEL_TotalPagar.Text) + DatosPrecioFinal, 2) 'formato de precio y formato de 2 decimales
                     ActuTablaPreorden()
 
                     Try
@@ -461,7 +464,7 @@ TryAgain:
                                             ' on MsgBoxPromocion.
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("Producto en Promoción de $" & DatosPrecioFinal, 64)
+                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), 64)
                                                 End If
                                             End If
 
@@ -472,7 +475,7 @@ TryAgain:
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("¡A solo $" & DatosPrecioFinal - ValorPromoMesAplicado & " !", 64)
+                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", 64)
                                                 End If
                                             End If
 
@@ -492,7 +495,7 @@ TryAgain:
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("Producto en Promoción de $" & DatosPrecioFinal, 64)
+                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), 64)
                                                 End If
                                             End If
 
@@ -500,7 +503,7 @@ TryAgain:
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("¡A solo $" & DatosPrecioFinal - ValorPromoMesAplicado & " !", 64)
+                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", 64)
                                                 End If
                                             End If
 
