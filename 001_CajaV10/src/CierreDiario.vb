@@ -218,7 +218,7 @@ Public Class CierreDiario
                     End If
                 Next
             Catch ex As Exception
-
+                continuar = False
             End Try
 
             BAR_CerrarVenta.Value = 60
