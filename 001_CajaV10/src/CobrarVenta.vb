@@ -117,7 +117,8 @@ Public Class CobrarVenta
         LABEL_TotalPagar.Text = RedondearDecimales(TotalPagar, 2)
         LABEL_TotalPagado.Text = RedondearDecimales(TotalPagado, 2)
         LABEL_TotalVenta.Text = RedondearDecimales(TotalVenta, 2)
-        If LABEL_TotalAbonado.Text = RedondearDecimales(TotalAbonado, 2) <> "0.00" Then
+        LABEL_TotalAbonado.Text = RedondearDecimales(TotalAbonado, 2)
+        If LABEL_TotalAbonado.Text = "0.00" Then
             LABEL_AbonadoTitulo.Visible = False
             LABEL_TotalAbonado.Visible = False
         End If
