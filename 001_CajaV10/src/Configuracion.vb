@@ -2,20 +2,23 @@ Public Class Configuracion
 
     Private Sub BOTON_BusPrinter_Click(sender As System.Object, e As System.EventArgs) Handles BOTON_BusPrinter.Click
         Dim PD As New PrintDialog
-        PD.ShowDialog()
-        TEXTBOX_RutaPrinter.Text = PD.PrinterSettings.PrinterName
+        If PD.ShowDialog() = DialogResult.OK Then
+            TEXTBOX_RutaPrinter.Text = PD.PrinterSettings.PrinterName
+        End If
     End Sub
 
     Private Sub BOTON_RutaPreventa_Click(sender As System.Object, e As System.EventArgs) Handles BOTON_RutaPreventa.Click
         Dim FD As New FolderBrowserDialog
-        FD.ShowDialog()
-        TEXTBOX_RutaPreventa.Text = FD.SelectedPath
+        If FD.ShowDialog() = DialogResult.OK Then
+            TEXTBOX_RutaPreventa.Text = FD.SelectedPath
+        End If
     End Sub
 
     Private Sub BOTON_RutaTiccketsRed_Click(sender As System.Object, e As System.EventArgs) Handles BOTON_RutaTiccketsRed.Click
         Dim FD As New FolderBrowserDialog
-        FD.ShowDialog()
-        TEXTBOX_RutaTickesRed.Text = FD.SelectedPath
+        If FD.ShowDialog() = DialogResult.OK Then
+            TEXTBOX_RutaTickesRed.Text = FD.SelectedPath
+        End If
     End Sub
 
     Private Sub BOTON_Cancelar_Click(sender As System.Object, e As System.EventArgs) Handles BOTON_Cancelar.Click
@@ -41,7 +44,10 @@ Public Class Configuracion
         CajaControlV10.RutaPreventa = TEXTBOX_RutaPreventa.Text
         CajaControlV10.TicketsRed = TEXTBOX_RutaTickesRed.Text
         ' The mask "9" allows a single digit, so the copy count is 0 to 9.
-        CajaControlV10.CopiasTicket = CInt(TEXTBOX_CopiasTicket.Text)
+        Dim Copias As Integer
+        If Integer.TryParse(TEXTBOX_CopiasTicket.Text, Copias) Then
+            CajaControlV10.CopiasTicket = Copias
+        End If
 
 
         CajaControlV10.AbrirCajon = CHECKBOX_AbrirCajon.Checked
