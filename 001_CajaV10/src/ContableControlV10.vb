@@ -56,10 +56,10 @@ Module ContableControlV10
         arPrecio = Split(Precio, ".")
         ' With the default two decimals, 10 becomes "10.00" and 10.5 becomes "10.50".
         If arPrecio.Count = 1 Then
-            Precio = arPrecio(0) & ".00"
+            Precio = arPrecio(0) & If(NumDecimales > 0, "." & New String("0"c, NumDecimales), "")
         Else
-            If Len(arPrecio(1)) = 1 Then
-                arPrecio(1) = arPrecio(1) & "0"
+            If Len(arPrecio(1)) < NumDecimales Then
+                arPrecio(1) = arPrecio(1).PadRight(NumDecimales, "0"c)
             End If
             Precio = arPrecio(0) & "." & arPrecio(1)
         End If
