@@ -119,9 +119,9 @@ Module Control_CURP
             Else
                 'Los siguientes 6 dig  Pasan a Numeros
                 Digitos(0) = Mid(CURP, 5, 6)
-                ' The message is built before the call, so CURP.Substring(11) throws on codes
-                ' shorter than 11 characters even when the digits are fine.
-                If ValidaSoloNumeros(Digitos(0), "La CURP solo puede tener Numeros en los Digitos " & Mid(CURP, 1, 4) & "-" & Digitos(0) & "-" & CURP.Substring(11)) = False Then
+                ' The message is built before the call, so Mid is used to allow codes shorter
+                ' than 11 characters.
+                If ValidaSoloNumeros(Digitos(0), "La CURP solo puede tener Numeros en los Digitos " & Mid(CURP, 1, 4) & "-" & Digitos(0) & "-" & Mid(CURP, 12)) = False Then
 
                     Verificada = False
 
@@ -129,7 +129,7 @@ Module Control_CURP
                 Else
                     'ValidaSexo
                     If Digitos(11) <> "H" And Digitos(11) <> "M" Then
-                        MsgBox("El Digito " & Mid(CURP, 1, 10) & "-" & Digitos(11) & "-" & CURP.Substring(12) & " No es válido,")
+                        MsgBox("El Digito " & Mid(CURP, 1, 10) & "-" & Digitos(11) & "-" & Mid(CURP, 13) & " No es válido,")
                         Verificada = False
                     Else
 
@@ -164,9 +164,8 @@ Module Control_CURP
                                         MsgBox("El digito " & CURP.Substring(16) & "-" & Digitos(0) & "- que ha Introducido No es válido, seguramente se trata de un -0- Lo hemos Cambiado por" & " 0")
                                     End If
                                     Digitos(0) = Mid(CURP, 17, 1)
-                                    ' Position 17 must be "0" or "A", matching what HomoclaveCURV
-                                    ' generates.
-                                    If Digitos(0) <> "0" And Digitos(0) <> "A" Then
+                                    ' Position 17 must be a digit or an uppercase letter.
+                                    If Not (Digitos(0) Like "[0-9A-Z]") Then
                                         MsgBox("El Digito " & CURP.Substring(16) & "-" & Digitos(0) & "-" & Mid(CURP, 18, 1) & " No es válido")
                                         Verificada = False
                                     Else
@@ -230,7 +229,7 @@ Module Control_CURP
                                         CURP = CURP.Substring(0, 16) & "0" & Digitos(0)
                                     End If
                                     Digitos(0) = Mid(CURP, 17, 1)
-                                    If Digitos(0) <> "0" And Digitos(0) <> "A" Then
+                                    If Not (Digitos(0) Like "[0-9A-Z]") Then
                                         Verificada = False
                                     Else
                                         If ValidaDigVerifCURP(CURP) = False Then
@@ -369,6 +368,13 @@ Module Control_CURP
             Reglas_CURP_VS_CURV = ResFalse
             Exit Function
         End If
+        If Len(Resultado_CURP_VS_CURV) <> 18 Then
+            If MBox = True Then
+                MsgBox("Esta CURP No es válida, verifique sus datos Nuevamente", , "ERROR#13")
+            End If
+            Reglas_CURP_VS_CURV = False
+            Exit Function
+        End If
         If MBox = True Then
             MsgBox("CURP VERIFICADA CORRECTAMENTE")
         End If
@@ -445,25 +451,24 @@ Module Control_CURP
     End Function
     Public Function HayNum(ByVal Cadena As String) As Boolean
         Dim Index As Integer
+        HayNum = False
         For Index = 1 To Len(Cadena)
             If Asc(Mid(Cadena, Index, 1)) >= 47 And Asc(Mid(Cadena, Index, 1)) <= 57 Then
                 HayNum = True
-            Else
-                HayNum = False
+                Exit For
             End If
         Next
     End Function
     Public Function HayLetra(ByVal Cadena As String) As Boolean
         Dim Index As Integer
+        HayLetra = False
         For Index = 1 To Len(Cadena)
             If Asc(Mid(Cadena, Index, 1)) >= 65 And Asc(Mid(Cadena, Index, 1)) <= 122 Then
                 HayLetra = True
                 If Asc(Mid(Cadena, Index, 1)) >= 91 And Asc(Mid(Cadena, Index, 1)) <= 96 Then
                     HayLetra = False
                 End If
-            Else
-                HayLetra = False
-
+                If HayLetra = True Then Exit For
             End If
         Next
     End Function
@@ -563,8 +568,8 @@ Module Control_CURP
 
     End Function
     Public Function HomoclaveCURV(ByVal Fecha As Date) As Char
-        ' Years before 2000 get "0" and years from 2000 on get "A". This is the same rule
-        ' ValidaCURP enforces on position 17.
+        ' Years before 2000 get "0" and years from 2000 on get "A". ValidaCURP accepts any
+        ' digit or uppercase letter on position 17.
         If Fecha.Year < 2000 Then
             HomoclaveCURV = "0"
         Else
@@ -613,9 +618,9 @@ Module Control_CURP
         Next
         Digito = Digito & Segundo
         ApeMaterno = Trim(ApeMaterno)
-        ' An empty maternal surname adds nothing here, so the four-letter key and the whole
-        ' generated code come out one character short.
+        ' An empty maternal surname adds X here, so the four-letter key keeps its width.
         Tercero = Mid(ApeMaterno, 1, 1)
+        If Tercero = "" Then Tercero = "X"
         Digito = Digito & Tercero
         Cuarto = Mid(Nombre_s, 1, 1)
         ' The four letters are checked against the word list only after all of them are joined.
