@@ -7,6 +7,9 @@ Module Control_Fechas
     Function Edad(ByVal Nacimiento As Date, ByVal Actual As Date)
         Dim ReturnVar
         ReturnVar = Actual.Date.Year - Nacimiento.Date.Year
+        If Actual.Month < Nacimiento.Month OrElse (Actual.Month = Nacimiento.Month AndAlso Actual.Day < Nacimiento.Day) Then
+            ReturnVar = ReturnVar - 1
+        End If
         Edad = ReturnVar
     End Function
     Function Dia2Dig(ByVal Fecha As Date)
