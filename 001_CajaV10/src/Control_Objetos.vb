@@ -87,8 +87,8 @@ Module Control_Objetos
 
         'Teclas a ADMITIR...
 
-        If (Asc(e.KeyChar) <= 47 Or Asc(e.KeyChar) >= 58) Then
-            ' Only 0-9 pass. Backspace (8) is replaced too, and nothing is uppercased.
+        If (Asc(e.KeyChar) <= 47 Or Asc(e.KeyChar) >= 58) And Asc(e.KeyChar) <> 8 Then
+            ' Only 0-9 and backspace (8) pass, and nothing is uppercased.
             e.KeyChar = Chr(0)
         End If
     End Sub
