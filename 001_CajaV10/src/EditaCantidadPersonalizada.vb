@@ -42,6 +42,9 @@ Public Class EditaCantidadPersonalizada
 
     End Sub
     Public Sub Aplicar()
+        If LIST_DescripcionesArticulos.SelectedIndex < 0 Then
+            Exit Sub
+        End If
         ' The list index doubles as the grid row index, which holds because Load adds one item per
         ' row in row order.
         CajaV10.LABEL_Num.Text = Trim(CajaV10.DATAGRID_Preorden.Rows(LIST_DescripcionesArticulos.SelectedIndex).Cells("NUM").Value)
@@ -64,7 +67,10 @@ Public Class EditaCantidadPersonalizada
 
     Private Sub LIST_DescripcionesArticulos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LIST_DescripcionesArticulos.Click
 
-        ActuCantidad = True
+        If LIST_DescripcionesArticulos.SelectedIndex >= 0 Then
+            LABEL_Cantidad.Text = Trim(CajaV10.DATAGRID_Preorden.Rows(LIST_DescripcionesArticulos.SelectedIndex).Cells("CANTIDAD").Value)
+            CantidadReset = True
+        End If
     End Sub
 
     Private Sub LIST_DescripcionesArticulos_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LIST_DescripcionesArticulos.KeyDown
@@ -72,8 +78,8 @@ Public Class EditaCantidadPersonalizada
     End Sub
 
     Private Sub LIST_DescripcionesArticulos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LIST_DescripcionesArticulos.SelectedIndexChanged
-        ' Only changes from an arrow key or a click set ActuCantidad and reload the quantity; the
-        ' flag is cleared after every change.
+        ' Only changes from an arrow key set ActuCantidad and reload the quantity (a click reloads it
+        ' in the Click handler); the flag is cleared after every change.
         If ActuCantidad Then
             LABEL_Cantidad.Text = Trim(CajaV10.DATAGRID_Preorden.Rows(LIST_DescripcionesArticulos.SelectedIndex).Cells("CANTIDAD").Value)
             CantidadReset = True
