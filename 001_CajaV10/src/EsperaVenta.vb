@@ -563,7 +563,7 @@ Public Class EsperaVenta
                         ' learns whether the copy succeeded.
                         DsTickets.WriteXml(Application.StartupPath & "\Tickets\Ticket" & CajaControlV10.CancelaNumTicket & "_2_1_" & Val(UnidadNegocio) & "_" & Val(Canal) & "_" & Val(Sucursal) & "_" & Val(Caja) & ".xml")
                         'Ejecutamos el RPA
-                        Shell(Application.StartupPath & "\SlaveRemoteService.exe " & Application.StartupPath & "\Tickets\Ticket" & CajaControlV10.CancelaNumTicket & "_2_1_" & Val(UnidadNegocio) & "_" & Val(Canal) & "_" & Val(Sucursal) & "_" & Val(Caja) & ".xml|" & CajaControlV10.TicketsRed & "\Ticket" & CajaControlV10.CancelaNumTicket & "_2_1_" & Val(UnidadNegocio) & "_" & Val(Canal) & "_" & Val(Sucursal) & "_" & Val(Caja) & ".xml", AppWinStyle.Hide, False)
+                        Shell(Chr(34) & Application.StartupPath & "\SlaveRemoteService.exe" & Chr(34) & " " & Chr(34) & Application.StartupPath & "\Tickets\Ticket" & CajaControlV10.CancelaNumTicket & "_2_1_" & Val(UnidadNegocio) & "_" & Val(Canal) & "_" & Val(Sucursal) & "_" & Val(Caja) & ".xml|" & CajaControlV10.TicketsRed & "\Ticket" & CajaControlV10.CancelaNumTicket & "_2_1_" & Val(UnidadNegocio) & "_" & Val(Canal) & "_" & Val(Sucursal) & "_" & Val(Caja) & ".xml" & Chr(34), AppWinStyle.Hide, False)
                     Catch ex As Exception
                         MsgBox(ex.Message)
                     End Try
@@ -1112,11 +1112,11 @@ Public Class EsperaVenta
                 Catch ex As Exception
                     MsgBox(ex.Message)
                 End Try
-                ' MontoTotal is the gross amount of DtPreordenTemp at normal price, printed as the
+                ' MontoTotal is the amount of DtPreordenTemp at final price, printed as the
                 ' total.
                 Dim MontoTotal As Double = 0
                 For index = 0 To DtPreordenTemp.Rows.Count - 1
-                    MontoTotal = MontoTotal + (Val(Trim(DtPreordenTemp.Rows(index).Item("PRECIO_NORMAL"))) * Val(Trim(DtPreordenTemp.Rows(index).Item("CANTIDAD"))))
+                    MontoTotal = MontoTotal + (Val(Trim(DtPreordenTemp.Rows(index).Item("PRECIO_FINAL"))) * Val(Trim(DtPreordenTemp.Rows(index).Item("CANTIDAD"))))
 
                     RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque(Trim(DtPreordenTemp.Rows(index).Item("ARTICULO_ID")), 14, ImprimirControlV10.AlineacionText.Izquierda) & ImprimirControlV10.AjustaBloque(Trim(DtPreordenTemp.Rows(index).Item("CANTIDAD")), 4, ImprimirControlV10.AlineacionText.Izquierda) & ImprimirControlV10.AjustaBloque(Trim(DtPreordenTemp.Rows(index).Item("UNIDAD")), 10, ImprimirControlV10.AlineacionText.Izquierda) & ImprimirControlV10.AjustaBloque("$ " & (Val(Trim(DtPreordenTemp.Rows(index).Item("PRECIO_NORMAL"))) * Val(Trim(DtPreordenTemp.Rows(index).Item("CANTIDAD")))), 12, ImprimirControlV10.AlineacionText.Derecha) & vbNewLine
                     RegistroTicket = RegistroTicket & ImprimirControlV10.AjustaBloque(Trim(DtPreordenTemp.Rows(index).Item("DESCRIPCION")), 40, ImprimirControlV10.AlineacionText.Izquierda) & vbNewLine
