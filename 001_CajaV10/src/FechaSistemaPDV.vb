@@ -94,7 +94,8 @@ Public Class FechaSistemaPDV
                 Close()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End
         End Try
     End Function
 
