@@ -2,9 +2,9 @@ Imports System.IO
 Partial Module FileTempV10_Filebrasavik
     Function CreaFile_brasavik(ByVal RutaArchivo As String) As Boolean
         Try
-            ' OpenOrCreate does not truncate, so an existing longer file keeps its trailing bytes.
+            ' Create truncates an existing file, so no trailing bytes remain after the new content.
             Dim oFile As New System.IO.FileStream(RutaArchivo, _
-                                                  System.IO.FileMode.OpenOrCreate)
+                                                  System.IO.FileMode.Create)
             Dim oWriter As New _
                 System.IO.BinaryWriter(oFile)
             oWriter.Seek(0, SeekOrigin.Begin)
