@@ -119,9 +119,11 @@ Public Class Fondo
             ' The window is hidden while the helper is launched. Shell is called with Wait set to
             ' False, so it returns at once and the window is shown again straight away.
             Me.Visible = False
-            Dim id = Shell(Application.StartupPath + "\EntradasSalidasZ10.exe " + Application.StartupPath + "\EntradaZ10.xml", AppWinStyle.NormalFocus, False, -1)
+            Dim id = Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\EntradaZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
             Me.Visible = True
         Catch ex As Exception
+            Me.Visible = True
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -130,9 +132,11 @@ Public Class Fondo
             Me.Visible = False
             ' Same helper program as Entradas. Only the XML file passed as its argument is
             ' different.
-            Dim id = Shell(Application.StartupPath + "\EntradasSalidasZ10.exe " + Application.StartupPath + "\TraspasoZ10.xml", AppWinStyle.NormalFocus, False, -1)
+            Dim id = Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\TraspasoZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
             Me.Visible = True
         Catch ex As Exception
+            Me.Visible = True
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -217,7 +221,13 @@ Public Class Fondo
     Private Sub TutorialToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TutorialToolStripMenuItem.Click
         Me.Visible = False
         CreaArchivo(Application.StartupPath + "\TutorialEstatus.est", 0, False)
-        Shell(Application.StartupPath + "\TutorialCaja.exe", AppWinStyle.MinimizedFocus)
+        Try
+            Shell(Application.StartupPath + "\TutorialCaja.exe", AppWinStyle.MinimizedFocus)
+        Catch ex As Exception
+            Me.Visible = True
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         Me.Visible = False
         TIMER_EsperaTuto.Enabled = True
     End Sub
