@@ -61,9 +61,10 @@ Public Class FondoCaja
         Try
             Dim totalcortecaja As Double = TotalVentasCorte()
             Dim fondocorte As Double = TotalCajaCorte(CInt(Caja))
-            ' This is parsed back from the labels rather than recomputed from the boxes, so it
-            ' holds whatever the last successful CalcularTodo displayed. CDbl follows the current
-            ' culture's decimal separator.
+            LABEL_TotalEnDocumentos.Text = CalcularTotalEnDocumentos()
+            LABEL_TotalEnEfectivo.Text = CalcularTotalEnEfectivo()
+            ' This is parsed back from the labels, which are refreshed from the boxes just above.
+            ' CDbl follows the current culture's decimal separator.
             Dim SumaEfectivoYDoc As Double = CDbl(LABEL_TotalEnEfectivo.Text) + CDbl(LABEL_TotalEnDocumentos.Text)
 
             Dim str As String = ""
@@ -107,9 +108,9 @@ Public Class FondoCaja
             If Not IO.Directory.Exists(Application.StartupPath + "\FondosCaja") Then
                 MkDir(Application.StartupPath + "\FondosCaja")
             End If
-            ' The date and time parts are appended without zero padding, so the length of the file
-            ' name varies.
-            Dim file As String = Application.StartupPath + "\FondosCaja\FondosCaja" + Caja + "_" + CStr(CDate(FechaSistema).Day) + CStr(CDate(FechaSistema).Month) + CStr(CDate(FechaSistema).Year) + CStr(TimeOfDay.Hour) + CStr(TimeOfDay.Minute) + CStr(TimeOfDay.Second) + ".crt"
+            ' The date and time parts are appended with zero padding, so the length of the file
+            ' name is fixed.
+            Dim file As String = Application.StartupPath + "\FondosCaja\FondosCaja" + Caja + "_" + CDate(FechaSistema).ToString("ddMMyyyy") + TimeOfDay.ToString("HHmmss") + ".crt"
             ' The receipt file is written before the user is asked to save, so a .crt file exists
             ' even when the float is declined.
             CreaArchivo(file, str, False)
@@ -299,7 +300,7 @@ Public Class FondoCaja
     End Sub
 
     Private Sub TEXTBOX_50pesos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TEXTBOX_50pesos.KeyDown
-
+        KeyDownPress(e)
     End Sub
 
     Private Sub TEXTBOX_50pesos_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TEXTBOX_50pesos.TextChanged
