@@ -29,11 +29,11 @@ Public Class Herramientas
     Public DescuentoEspecial As String
     Private Sub PICTURE_Editar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PICTURE_Editar.Click
         Dim IndexPreorden As Integer
-        ' An empty discount entry cancels. LABEL_Num holds the 1-based line number, so 1 is
+        ' An empty or non-numeric discount entry cancels. LABEL_Num holds the 1-based line number, so 1 is
         ' subtracted to get the row index.
         If InputBox("Escriba Clave") = "descuento2010" Then
             DescuentoEspecial = InputBox("Escriba el Descuento adicional en Efectivo")
-            If DescuentoEspecial = "" Then Exit Sub
+            If DescuentoEspecial = "" OrElse Not IsNumeric(DescuentoEspecial) Then Exit Sub
             IndexPreorden = CInt(Val(CajaV10.LABEL_Num.Text) - 1)
             AplicaDescuentoEspecial(IndexPreorden)
         End If
