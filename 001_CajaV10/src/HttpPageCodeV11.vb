@@ -21,20 +21,22 @@ Public Class HttpPageCodeV11
             PaginaWeb.Headers.Set(HttpRequestHeader.KeepAlive, "300")
 
             Dim Codigo As New StringBuilder("")
-            Dim Respuesta As WebResponse = PaginaWeb.GetResponse
-            ' Decodes as UTF-8 regardless of the charset the server reports.
-            Dim reader As New StreamReader(Respuesta.GetResponseStream, Encoding.UTF8)
+            Using Respuesta As WebResponse = PaginaWeb.GetResponse
+                ' Decodes as UTF-8 regardless of the charset the server reports.
+                Using reader As New StreamReader(Respuesta.GetResponseStream, Encoding.UTF8)
 
-            Dim linea As String = ""
-            Do
-                linea = reader.ReadLine
-                If Not linea Is Nothing Then
-                    ' ReadLine strips line endings, so every line, including the last, is rejoined
-                    ' with CRLF.
-                    Codigo.Append(linea + vbCrLf)
-                End If
-            Loop While Not linea Is Nothing
-            reader.Close()
+                    Dim linea As String = ""
+                    Do
+                        linea = reader.ReadLine
+                        If Not linea Is Nothing Then
+                            ' ReadLine strips line endings, so every line, including the last,
+                            ' is rejoined with CRLF.
+                            Codigo.Append(linea + vbCrLf)
+                        End If
+                    Loop While Not linea Is Nothing
+                    reader.Close()
+                End Using
+            End Using
             Return Codigo.ToString()
         Catch ex As Exception
             Return ex.Message
