@@ -34,6 +34,7 @@ Public Class MenuOtrasFormasPago
         ' 1. Anything larger throws when Rows(Opcion - 1) is read below.
         If (Opcion - 1) = DsListaOtrasFormaPago.Tables("FormasPago").Rows.Count Then
             Me.Close()
+            Exit Sub
         Else
             ' The current totals go in before the dialog opens, so it works from the amounts
             ' already owed and paid.
