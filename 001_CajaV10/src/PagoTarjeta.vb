@@ -23,7 +23,7 @@ Public Class PagoTarjeta
             dtPreordenLocal = New DataTable
             dtPreordenLocal = DataBaseControl.AC_TMP.QueryExe(DataBaseControl.ConexionAccessTMP, "SELECT * FROM PREORDEN_TEMP")
 
-            If Val(TotalPagar) <= 0 Then 'si el total a pagar es 0 o negativo
+            If Val(TotalPagar) - Val(TEXTBOX_TotalRecibido.Text) <= 0 Then 'si el total a pagar es 0 o negativo
                 If Val(TEXTBOX_TotalRecibido.Text) > Val(TotalPagar) Then
                     MsgBox("El monto capturado es mayor al Total a pagar. Si se ha cobrado al cliente un monto equivocado, debe cancelar el movimiento. y volver a cobrar el monto. Si tiene dudas, le recomendamos llamar a sistemas.", MsgBoxStyle.Exclamation)
                     Exit Sub
