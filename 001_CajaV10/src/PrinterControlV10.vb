@@ -48,7 +48,7 @@ Module MiniPrinterControlV10
         Select Case Resultados
             ' Results not listed here, such as OK,BAD,BAD, leave the Select, and the function
             ' returns False by default.
-            Case "OK,OK,OK", "OK,BAD,OK" 'El ultimo valor da lo mismo pues no cuenta en la funcion principal (con BAD impreso el Archivo Creado y Borrado (se veria ok,ok)
+            Case "OK,OK,OK" 'Archivo creado, impreso y borrado
                 Return True
             ' The bytes reached the port, but the control file stayed behind.
             Case "OK,OK,BAD" 'Archivo impreso y creado
@@ -89,10 +89,10 @@ Module MiniPrinterControlV10
 
         'Pasamos Buffer a Cadena (mas facil para guardar en archivo de texto y tambien por si lo queremos hacer visible)
         Comando = ""
-        ' The string holds the decimal values run together with no separator: 27,112,0,40,250
-        ' becomes "27112040250". With a name other than EPSON, Buffer is Nothing and Count throws.
+        ' The string holds one character per byte, in order: 27,112,0,40,250.
+        ' With a name other than EPSON, Buffer is Nothing and Count throws.
         For i = 0 To Buffer.Count - 1
-            Comando = Comando & Buffer(i)
+            Comando = Comando & Chr(Buffer(i))
         Next
 
         'LO MISMO PODEMOS HACERLO PARA MANDAR A IMPRIMIR DEPENDIENDO DEL miniprinter
@@ -162,9 +162,9 @@ Module MiniPrinterControlV10
 
         'Pasamos Buffer a Cadena (mas facil para guardar en archivo de texto y tambien por si lo queremos hacer visible)
         Comando = ""
-        ' With the default 11, the string is "131013101310131013101310" followed by "27109".
+        ' With the default 11, the string holds six 13,10 pairs followed by 27,109, one character per byte.
         For i = 0 To Buffer.Count - 1
-            Comando = Comando & Buffer(i)
+            Comando = Comando & Chr(Buffer(i))
         Next
 
         'LO MISMO PODEMOS HACERLO PARA MANDAR A IMPRIMIR DEPENDIENDO DEL miniprinter
@@ -267,14 +267,15 @@ Module Herramientas_MiniPrinterControlV10
         Try
 
             'En binario
-            Dim MiWrite As New IO.FileStream(RutaArchivo, IO.FileMode.OpenOrCreate)
-            Dim CodigoBin As New IO.BinaryWriter(MiWrite)
-            CodigoBin.Seek(0, IO.SeekOrigin.Begin) 'Importante para casos en lo que se reescribe un archivo y el txt ya existia.
-            CodigoBin.Write(ContenidoBytes)
+            Using MiWrite As New IO.FileStream(RutaArchivo, IO.FileMode.Create)
+                Dim CodigoBin As New IO.BinaryWriter(MiWrite)
+                CodigoBin.Seek(0, IO.SeekOrigin.Begin) 'Importante para casos en lo que se reescribe un archivo y el txt ya existia.
+                CodigoBin.Write(ContenidoBytes)
 
-            'Cerramos y retornamos
-            CodigoBin.Close()
-            MiWrite.Close()
+                'Cerramos y retornamos
+                CodigoBin.Close()
+                MiWrite.Close()
+            End Using
             Return True
         Catch ex As Exception
             Return False
