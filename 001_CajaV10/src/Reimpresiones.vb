@@ -79,6 +79,7 @@ Public Class Reimpresiones
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(10) Then
             If TEXTBOX_NumTicket.Text = TicketCargado And TEXTBOX_Ticket.Text <> "" Then
                 Imprimir()
+                Exit Sub
             End If
             TEXTBOX_Ticket.Text = ArchivosControl.AbrirFileTxt(Application.StartupPath & "\Tickets\Ticket" & TEXTBOX_NumTicket.Text & ".tck")
 
