@@ -91,7 +91,7 @@ Public Class ReprocesarTickets
 
                 ' A discount row is added only when the net total differs from list price times
                 ' quantity. It follows its item row and carries the same NUM.
-                If Trim(Dt_Ventas.Rows(i)("PRECIO_FINAL_NETO")) <> Val(Trim(Dt_Ventas.Rows(i)("PRECIO_NORMAL"))) * Val(Trim(Dt_Ventas.Rows(i)("CANTIDAD"))) Then
+                If Math.Round(Val(Trim(Dt_Ventas.Rows(i)("PRECIO_FINAL_NETO"))) - Val(Trim(Dt_Ventas.Rows(i)("PRECIO_NORMAL"))) * Val(Trim(Dt_Ventas.Rows(i)("CANTIDAD"))), 2) <> 0 Then
                     Try
                         ROW_DETALLE = DATASET_TICKET.Tables("DETALLE").NewRow
                         ROW_DETALLE("MOVIMIENTO_INVENTARIO_ID") = Trim(Dt_Ventas.Rows(i)("NUM"))
