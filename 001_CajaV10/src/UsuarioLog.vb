@@ -8,9 +8,11 @@ Public Class UsuarioLog
                                                ByVal e As System.EventArgs) Handles TIMER_ActualizaInventario.Tick
         TIMER_ActualizaInventario.Enabled = False
 
+        Dim ContadorPrevio As Integer = ContadorActuInv
         If Not ActualizaInventario() Then
             ValidaactuInv = False
         End If
+        If ContadorActuInv = ContadorPrevio Then ContadorActuInv += 1
         Label1.Text = ContadorActuInv
 
         If ContadorActuInv <> Val(Label2.Text) Then
@@ -149,9 +151,8 @@ Public Class UsuarioLog
 
         If Not CalcularInventario(DtPDI, ContadorActuInv) Then
             ValidaactuInv = False
-        Else
-            ContadorActuInv += 1
         End If
+        ContadorActuInv += 1
 
         If ContadorActuInv <> Val(Label2.Text) Then
             TIMER_CalculaInventario.Enabled = True
