@@ -7,7 +7,7 @@ namespace EvvaRia
 	{
 		public bool CreaFile_brasavik(string RutaArchivo)
 		{
-			FileStream objFilestreamCR = new FileStream(RutaArchivo, FileMode.OpenOrCreate);
+			FileStream objFilestreamCR = new FileStream(RutaArchivo, FileMode.Create);
 			BinaryWriter objBinarStreamCR = new BinaryWriter(objFilestreamCR);
 			objBinarStreamCR.Seek(0, System.IO.SeekOrigin.Begin);
 			objBinarStreamCR.Write(Filebrasavik());
