@@ -67,6 +67,15 @@ Public Class ClientesTests
     Public Sub F3EligeClienteYSuDescuentoBajaLosPrecios()
         InstalarConClientes()
         Dim C = AbrirCaja()
+        ' Aplicar sin resultados no elige a nadie.
+        Responder(En(Of BuscarCliente)(Sub(B)
+                                           B.TEXTBOX_ClaveProducto.Text = "ZZZ"
+                                           B.BOTON_Aplicar.PerformClick()
+                                           B.BOTON_Cancelar.PerformClick()
+                                       End Sub))
+        Tecla(C, Keys.F3)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("VENTA PUBLICO EN GENERAL", C.LABEL_Cliente.Text)
         ElegirAna(C)
         Assert.Contains("ANA RUIZ", C.LABEL_Cliente.Text)
         Assert.Equal("1005", CajaControlV10.ClienteId)

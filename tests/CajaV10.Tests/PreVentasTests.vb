@@ -32,6 +32,28 @@ Public Class PreVentasTests
     End Sub
 
     <Fact>
+    Public Sub F7ConPromocionDelMesGuardaElTotalConDescuento()
+        ' Un solo porcentaje en el encabezado para los artículos de los renglones siguientes.
+        Dim Promocion = Ruta & "/Promociones/Promocion_" & Today.Year & Today.Month & ".rgl"
+        Directory.CreateDirectory(Ruta & "/Promociones")
+        File.WriteAllText(Promocion, "DESCUENTO=10" & vbCrLf & "100")
+        Try
+            Dim T = AbrirCajaConLineas("7501", "7502")
+            Assert.Equal("34.00", T.LABEL_TotalPagar.Text)
+            Directory.CreateDirectory(Ruta & "/Preventas")
+            File.WriteAllText(Ruta & "/Preventas/ImprimirPreventa.txt", "1")
+            Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes, MsgBoxResult.Ok)
+            Tecla(T, Keys.F7)
+            Dim Vale = File.ReadAllText(Ruta & "/Preventas/Preventa1.prv")
+            Assert.Contains("Total=$34.00", Vale)
+            Assert.Contains("Descuento Total=$1.00", Vale)
+            Assert.Empty(Errores)
+        Finally
+            File.Delete(Promocion)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub F6RecuperaLaPreventa()
         Dim T = AbrirCajaConLineas("7501", "7502")
         Responder(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Ok, MsgBoxResult.No)

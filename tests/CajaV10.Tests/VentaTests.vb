@@ -200,6 +200,11 @@ Public Class VentaTests
         Esperar(Function() SinResponder() = 0)
         Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
         Assert.Equal("4", C.LABEL_TotalCapturados.Text)
+        ' Enter sin renglón elegido cierra sin cambiar nada.
+        Responder(En(Of EditaCantidadPersonalizada)(Sub(E) Tecla(E, Keys.Enter)))
+        Tecla(C, Keys.Up)
+        Esperar(Function() SinResponder() = 0)
+        Assert.Equal("85.00", C.LABEL_TotalPagar.Text)
         Assert.Empty(Errores)
     End Sub
 
