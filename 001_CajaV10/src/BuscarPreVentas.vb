@@ -131,8 +131,8 @@ Public Class BuscarPreVentas
             DatosLectura = -1
         End Try
 
-        ' Several selected cells count as an ambiguous choice, so the selection is cleared.
-        If DATAGRID_PreVenta.GetCellCount(DataGridViewElementStates.Selected) > 1 Then
+        ' Cells of several rows count as an ambiguous choice, so the selection is cleared.
+        If DATAGRID_PreVenta.SelectedCells.Cast(Of DataGridViewCell)().Select(Function(c) c.RowIndex).Distinct().Count() > 1 Then
             MsgBox("No puede tener seleccionados varios registros.")
             DatosLectura = -1
         End If
