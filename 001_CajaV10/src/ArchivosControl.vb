@@ -212,18 +212,18 @@ Partial Module ArchivosControl
     End Sub
     Private Sub Asignar(ByVal Linea As String)
         Dim Pos As Integer = 0
-        Dim Variable As String = ""
+        Dim Campo As String = ""
         Dim Valor As String = ""
-        ' The loop keeps running, so the last "=" wins. For example, "a=b=c" gives Variable "a=b"
+        ' The loop keeps running, so the last "=" wins. For example, "a=b=c" gives Campo "a=b"
         ' and Valor "c".
         For i As Integer = 1 To Len(Linea)
             If Mid(Linea, i, 1) = "=" Then
                 Pos = i
-                Variable = Trim(Mid(Linea, 1, Pos - 1))
+                Campo = Trim(Mid(Linea, 1, Pos - 1))
                 Valor = Trim(Mid(Linea, Pos + 1, Len(Linea) - Pos))
             End If
         Next
-        MsgBox(Variable)
+        MsgBox(Campo)
         MsgBox(Pos)
         MsgBox(Valor)
     End Sub

@@ -45,7 +45,7 @@ Public Class CobrarVenta
     Sub AplicarVenta()
         Dim ReciboTotalPagado, ReciboTotalPagar As String
         Dim MsgResultado As MsgBoxResult
-        Dim strError As Exception
+        Dim ex As Exception
         ReciboTotalPagado = LABEL_TotalPagado.Text
         ReciboTotalPagar = LABEL_TotalPagar.Text
         ' TotalPagar is sale total minus paid, so zero or below means nothing is owed. A negative
@@ -85,7 +85,7 @@ Public Class CobrarVenta
                     ' "57.xml".
                     Kill(RutaPreventa & CajaV10.DatosPreventa & ".xml")
 
-                Catch strError
+                Catch ex
                     MsgBox("Error al Eliminar el Archivo cargado de la Venta", MsgBoxStyle.Critical)
 
                 End Try

@@ -38,8 +38,8 @@ Module ContableControlV10
     ''' </summary>
     Function AplicaDescuento(ByVal Precio As String, ByVal DescuentoPorciento As String)
         ' A price of 200 with a discount of "15" gives 200 - 30 = 170.
-        Dim Desc As String = CDbl(Precio) - (CDbl(Precio) * (CDbl(DescuentoPorciento) / 100))
-        Return Desc
+        Dim PrecioConDescuento As String = CDbl(Precio) - (CDbl(Precio) * (CDbl(DescuentoPorciento) / 100))
+        Return PrecioConDescuento
     End Function
 
     ''' <summary>

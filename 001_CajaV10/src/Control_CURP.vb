@@ -249,8 +249,8 @@ Module Control_CURP
         ValidaCURP = Verificada
     End Function
     Public Function Reglas_CURP_VS_CURV(ByVal Resultado_CURP_VS_CURV As String, ByVal MBox As Boolean) As Boolean
-        Dim ResFalse As Boolean
-        ResFalse = False
+        Dim Resultado As Boolean
+        Resultado = False
         ' Flags are read by position: 1 is the paternal initial, 4 the name initial, 5-10 the
         ' date, 11 the sex, 12-13 the state, 14-16 the inner consonants, 17 the homoclave and 18
         ' the check digit. Positions 2 and 3 (the vowel and the maternal initial) are never
@@ -259,80 +259,80 @@ Module Control_CURP
             If MBox = True Then
                 MsgBox("El Apellido Paterno No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#1")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 4, 1) = "0" Then
             If MBox = True Then
                 MsgBox("El Nombre NO Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#2")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 5, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#3")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 6, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#4")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 7, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#5")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 8, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#6")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 9, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#7")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 10, 1) = "0" Then
             If MBox = True Then
                 MsgBox("La Fecha de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#8")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 11, 1) = "0" Then
             If MBox = True Then
                 MsgBox("El Sexo No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#9")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 12, 1) = "0" Or Mid(Resultado_CURP_VS_CURV, 13, 1) = "0" Then
             If MBox = True Then
                 MsgBox("El Estado de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#10")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         ' The three inner consonants fail only when all three differ, so one or two mismatches
@@ -342,8 +342,8 @@ Module Control_CURP
                 If MBox = True Then
                     MsgBox("Los Datos de Nombre o Apellidos No Corresponden a la CURP, verifique sus datos Nuevamente", , "ERROR#11")
                 End If
-                ResFalse = False
-                Reglas_CURP_VS_CURV = ResFalse
+                Resultado = False
+                Reglas_CURP_VS_CURV = Resultado
                 Exit Function
 
             End If
@@ -356,16 +356,16 @@ Module Control_CURP
             If MBox = True Then
                 MsgBox("El año de Nacimiento No Corresponde a la CURP, verifique sus datos Nuevamente", , "ERROR#12")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Mid(Resultado_CURP_VS_CURV, 18, 1) = "0" Then
             If MBox = True Then
                 MsgBox("Esta CURP No es válida, verifique sus datos Nuevamente", , "ERROR#13")
             End If
-            ResFalse = False
-            Reglas_CURP_VS_CURV = ResFalse
+            Resultado = False
+            Reglas_CURP_VS_CURV = Resultado
             Exit Function
         End If
         If Len(Resultado_CURP_VS_CURV) <> 18 Then
@@ -378,8 +378,8 @@ Module Control_CURP
         If MBox = True Then
             MsgBox("CURP VERIFICADA CORRECTAMENTE")
         End If
-        ResFalse = True
-        Reglas_CURP_VS_CURV = ResFalse
+        Resultado = True
+        Reglas_CURP_VS_CURV = Resultado
 
     End Function
     Public Function CURP_VS_CURV(ByVal CURP As String, ByVal CURV As String) As String

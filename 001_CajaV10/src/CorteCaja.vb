@@ -342,27 +342,27 @@ Public Class CorteCaja
                 End If
                 ' A returned ID of 0 is treated as failure. In that case no tickets or refunds are
                 ' touched and the form stays open.
-                Dim ID_Cotes As Integer = DataBaseControl.InsertaTabla_REGISTRO_CORTES(CajaControlV10.Sucursal, CajaControlV10.Caja, TotalDeEfectivoEnCaja, TotalEnVentas, LABEL_TotalEnEfectivo.Text, TEXTBOX_TotalEnDocumentos.Text, TEXTBOX_OtrosDocumentos.Text, 1, 1)
-                If Not ID_Cotes = 0 Then
+                Dim IdCorte As Integer = DataBaseControl.InsertaTabla_REGISTRO_CORTES(CajaControlV10.Sucursal, CajaControlV10.Caja, TotalDeEfectivoEnCaja, TotalEnVentas, LABEL_TotalEnEfectivo.Text, TEXTBOX_TotalEnDocumentos.Text, TEXTBOX_OtrosDocumentos.Text, 1, 1)
+                If Not IdCorte = 0 Then
                     'Actualiza Cortes
                     Dim DATA As New DataTable
                     ' Every ticket with ENABLE=1 goes into this cut, whoever sold it. A failed
                     ' link is reported and the loop goes on with the next ticket.
                     DATA = DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM REGISTRO_TICKETS WHERE ENABLE=1")
-                    For Ticket As Integer = 0 To (DATA.Rows.Count - 1)
-                        CajaControlV10.CorteVentas(DATA.Rows(Ticket).Item("TICKET_ID"))
-                        If Not DataBaseControl.InsertaTabla_CORTE_TICKET(ID_Cotes, DATA.Rows(Ticket).Item("TICKET_ID"), 1) Then
-                            MsgBox("Error al Insertar el Ticket " & DATA.Rows(Ticket).Item("TICKET_ID") & " en el corte " & ID_Cotes, MsgBoxStyle.Critical)
+                    For Fila As Integer = 0 To (DATA.Rows.Count - 1)
+                        CajaControlV10.CorteVentas(DATA.Rows(Fila).Item("TICKET_ID"))
+                        If Not DataBaseControl.InsertaTabla_CORTE_TICKET(IdCorte, DATA.Rows(Fila).Item("TICKET_ID"), 1) Then
+                            MsgBox("Error al Insertar el Ticket " & DATA.Rows(Fila).Item("TICKET_ID") & " en el corte " & IdCorte, MsgBoxStyle.Critical)
                         End If
                     Next
 
                     'Actualiza Devoluciones
                     DATA = DataBaseControl.AC_PDV.QueryExe(DataBaseControl.ConexionAccessPDV, "SELECT * FROM TIPOS_DEVOLUCION WHERE ENABLE=1")
-                    For Devoluciones As Integer = 0 To (DATA.Rows.Count - 1)
+                    For Fila As Integer = 0 To (DATA.Rows.Count - 1)
                         ' Setting ENABLE to 2 takes each refund type out of the ENABLE=1 set. The
                         ' next cut then no longer picks it up.
-                        If Not DataBaseControl.EditaEnable_TIPOS_DEVOLUCION("TIPO_DEVOLUCION_ID=" & DATA.Rows(Devoluciones).Item("TIPO_DEVOLUCION_ID"), 2) Then
-                            MsgBox("Error al editar la devolucion " & DATA.Rows(Devoluciones).Item("NUM"), MsgBoxStyle.Critical)
+                        If Not DataBaseControl.EditaEnable_TIPOS_DEVOLUCION("TIPO_DEVOLUCION_ID=" & DATA.Rows(Fila).Item("TIPO_DEVOLUCION_ID"), 2) Then
+                            MsgBox("Error al editar la devolucion " & DATA.Rows(Fila).Item("NUM"), MsgBoxStyle.Critical)
                         End If
                     Next
 

@@ -2114,18 +2114,18 @@ Module DataBaseControl
         ' including failure. The insert and both reads run while it is open.
         AC_PDV.AbrirConexion(ConexionAccessPDV)
         If AC_PDV.InsertInTabla(ConexionAccessPDV, "PREVENTA_CONTROL", cNameColumnas, cTiposColumnas, cDatosColumnas, 0) Then
-            Dim DtPC As New DataTable
+            Dim DtPreventas As New DataTable
             ' The new PREVENTA_ID is read back as the highest PREVENTA_ID, using the same one-row
             ' or ordered-last-row rule as the other insert routines that return an ID.
-            DtPC = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL")
+            DtPreventas = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL")
 
-            If DtPC.Rows.Count = 1 Then
+            If DtPreventas.Rows.Count = 1 Then
                 AC_PDV.CerrarConexion()
-                Return DtPC.Rows(0)("PREVENTA_ID")
+                Return DtPreventas.Rows(0)("PREVENTA_ID")
             Else
-                DtPC = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL ORDER BY PREVENTA_ID")
+                DtPreventas = AC_PDV.QueryExe(ConexionAccessPDV, "SELECT * FROM PREVENTA_CONTROL ORDER BY PREVENTA_ID")
                 AC_PDV.CerrarConexion()
-                Return DtPC.Rows(DtPC.Rows.Count - 1)("PREVENTA_ID")
+                Return DtPreventas.Rows(DtPreventas.Rows.Count - 1)("PREVENTA_ID")
             End If
         Else
             AC_PDV.CerrarConexion()

@@ -214,17 +214,17 @@ Public Class FondoCaja
     ''' zero.
     ''' </summary>
     Private Function CalcularTotalEnDocumentos()
-        Dim z As Double = 0
+        Dim Total As Double = 0
         If TEXTBOX_TotalEnDocumentos.Text <> "" Then
             ' The text is converted to Double implicitly. The empty check avoids a conversion
             ' error on a blank box, but any other non-numeric text throws, and CalcularTodo
             ' catches it.
-            z += TEXTBOX_TotalEnDocumentos.Text
+            Total += TEXTBOX_TotalEnDocumentos.Text
         End If
         If TEXTBOX_OtrosDocumentos.Text <> "" Then
-            z += TEXTBOX_OtrosDocumentos.Text
+            Total += TEXTBOX_OtrosDocumentos.Text
         End If
-        Return z
+        Return Total
     End Function
 
     Private Sub PICTURE_Escapar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PICTURE_Escapar.Click

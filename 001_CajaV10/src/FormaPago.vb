@@ -723,9 +723,9 @@ Public Class FormaPago
         TotalRecibidoFormaPago = Val(TotalRecibidoFormaPago) + Val(TEXTBOX_TotalRecibido.Text)
 
         'Busco Forma de esta forma de pago en la tabla de forma de pago detalle
-        Dim TestVal0 As Boolean = False
+        Dim FormaPagoExiste As Boolean = False
         Dim DtRowFPD As DataRow
-        Dim FoundTemp As Integer = 0 'para buscar a que foprma de pago tomo el total para la edicion
+        Dim IndiceFormaPago As Integer = 0 'para buscar a que foprma de pago tomo el total para la edicion
 
         Try
             ' DtFormasPagoDetalle keeps one row per payment type name with its total, and
@@ -733,20 +733,20 @@ Public Class FormaPago
             ' once, the last index wins.
             For t0 = 0 To DtFormasPagoDetalle.Rows.Count - 1
                 If DtFormasPagoDetalle.Rows(t0).Item("FORMA_PAGO") = Nombre Then
-                    TestVal0 = True
-                    FoundTemp = t0
+                    FormaPagoExiste = True
+                    IndiceFormaPago = t0
                 End If
             Next
         Catch ex As Exception
         End Try
 
-        If TestVal0 Then
+        If FormaPagoExiste Then
             'si existe la forma de pago
             If FormaEdit Then
                 'si es el caso de una edicion quitar el total que antes tenia
                 TotalRecibidoFormaPago = Val(TotalRecibidoFormaPago) - Val(MontoEdit)
-                DtFormasPagoDetalle.Rows(FoundTemp)("MONTO") = Val(DtFormasPagoDetalle.Rows(FoundTemp)("MONTO")) - Val(MontoEdit)
-                DtFormasPagoDetalle.Rows(FoundTemp)("MONTO") = Val(DtFormasPagoDetalle.Rows(FoundTemp)("MONTO")) + Val(TotalCapturadoFormaPago)
+                DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO") = Val(DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO")) - Val(MontoEdit)
+                DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO") = Val(DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO")) + Val(TotalCapturadoFormaPago)
                 'edito la forma de pago
                 For t0 = 0 To DtFormasPagoCuenta.Rows.Count - 1
                     ' A row is identified by type name, amount, authorization, reference and bank.
@@ -782,7 +782,7 @@ Public Class FormaPago
                 FormaEdit = False
             Else
                 ''si es el caso de ser una forma de pago ya existente pegar aqui la cuenta
-                DtFormasPagoDetalle.Rows(FoundTemp)("MONTO") = Val(DtFormasPagoDetalle.Rows(FoundTemp)("MONTO")) + Val(TotalCapturadoFormaPago)
+                DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO") = Val(DtFormasPagoDetalle.Rows(IndiceFormaPago)("MONTO")) + Val(TotalCapturadoFormaPago)
                 'si es una forma de pago ya existente solo crear la columna de cuentas
                 DtRowFPD = DtFormasPagoCuenta.NewRow
                 DtRowFPD("CUENTA") = Cuenta

@@ -14,16 +14,16 @@ Module ImprimirControlV10
 
     Public Function Imprimir(ByVal Texto As String, ByVal Impresora As String) As Boolean
         Try
-            Dim PResultado As New PrintDocument()
+            Dim Documento As New PrintDocument()
 
             PreparandoImpresion(Texto)
             ' The page index is module-level state shared across calls, so it must restart at zero
             ' before Print raises PrintPage.
             IndexHoja = 0
 
-            AddHandler PResultado.PrintPage, AddressOf ImprimirTexto
-            PResultado.PrinterSettings.PrinterName = Impresora
-            PResultado.Print()
+            AddHandler Documento.PrintPage, AddressOf ImprimirTexto
+            Documento.PrinterSettings.PrinterName = Impresora
+            Documento.Print()
             Return True
         Catch ex As Exception
             Return False

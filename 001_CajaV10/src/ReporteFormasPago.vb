@@ -57,28 +57,28 @@ Public Class ReporteFormasPago
     End Sub
 
     Private Sub BOTON_Imprimir_Click(sender As Object, e As EventArgs) Handles BOTON_Imprimir.Click
-        Dim Ticked As String = ""
-        Ticked = EncabezadoTicket
-        Ticked = Ticked & "Fecha: " & FechaSistema & "   " & "Hora:" & Replace(TimeString, "-", ":") & vbCrLf
+        Dim Reporte As String = ""
+        Reporte = EncabezadoTicket
+        Reporte = Reporte & "Fecha: " & FechaSistema & "   " & "Hora:" & Replace(TimeString, "-", ":") & vbCrLf
         ' If any one of the three is zero or not numeric, all three print as 1.
         If Val(UnidadNegocio) = 0 Or Val(Canal) = 0 Or Val(Sucursal) = 0 Then
-            Ticked = Ticked & "Negocio: " & 1 & "     Canal: " & 1 & "     Sucursal:" & 1 & vbCrLf
+            Reporte = Reporte & "Negocio: " & 1 & "     Canal: " & 1 & "     Sucursal:" & 1 & vbCrLf
         Else
-            Ticked = Ticked & "Negocio: " & UnidadNegocio & "     Canal: " & Canal & "     Sucursal:" & Sucursal & vbCrLf
+            Reporte = Reporte & "Negocio: " & UnidadNegocio & "     Canal: " & Canal & "     Sucursal:" & Sucursal & vbCrLf
         End If
         If Val(Caja) = 0 Then
             ' This overwrites the shared Caja value, not just the printed text.
             Caja = 1
         End If
-        Ticked = Ticked & "Caja: " & Caja & vbCrLf
-        Ticked = Ticked & "Usuario: " & UsuarioActivo.UserName & vbCrLf
-        Ticked = Ticked & "Detalle:" & vbCrLf
-        Ticked = Ticked & "****************************************"
+        Reporte = Reporte & "Caja: " & Caja & vbCrLf
+        Reporte = Reporte & "Usuario: " & UsuarioActivo.UserName & vbCrLf
+        Reporte = Reporte & "Detalle:" & vbCrLf
+        Reporte = Reporte & "****************************************"
         For Renglon = 0 To DATAGRID_Venta.RowCount - 1
             ' The grid must have TICKED_ID, FORMA_PAGO and IMPORTE columns.
-            Ticked = Ticked & vbCrLf & Trim(DATAGRID_Venta.Rows(Renglon).Cells("TICKED_ID").Value) & " = " & Trim(DATAGRID_Venta.Rows(Renglon).Cells("FORMA_PAGO").Value) & " = " & Trim(DATAGRID_Venta.Rows(Renglon).Cells("IMPORTE").Value)
+            Reporte = Reporte & vbCrLf & Trim(DATAGRID_Venta.Rows(Renglon).Cells("TICKED_ID").Value) & " = " & Trim(DATAGRID_Venta.Rows(Renglon).Cells("FORMA_PAGO").Value) & " = " & Trim(DATAGRID_Venta.Rows(Renglon).Cells("IMPORTE").Value)
         Next
-        Ticked = Ticked & vbCrLf & "****************************************" & vbCrLf & vbCrLf
-        MsgBox(Ticked)
+        Reporte = Reporte & vbCrLf & "****************************************" & vbCrLf & vbCrLf
+        MsgBox(Reporte)
     End Sub
 End Class

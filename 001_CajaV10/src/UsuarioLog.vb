@@ -32,7 +32,7 @@ Public Class UsuarioLog
             Dim DtPC As New DataTable
             Dim i As Integer = 0
             Dim Ventas As String = "0"
-            Dim Capturados As String = "0"
+            Dim Diferencias As String = "0"
             Dim Flag As Boolean = True
 
             DtPC = AC_CTG.QueryExe(ConexionAccessCTG, "SELECT * FROM PRODUCTOS_CONTROL")
@@ -43,13 +43,13 @@ Public Class UsuarioLog
                     Flag = False
                     If DtPC.Rows.Count = 1 Then
                         Ventas = Val(Trim(DtPC.Rows(0)("VENTAS"))) + 1
-                        Capturados = Val(Trim(DtPC.Rows(0)("CAPTURADOS"))) - Val(Ventas)
+                        Diferencias = Val(Trim(DtPC.Rows(0)("CAPTURADOS"))) - Val(Ventas)
                         Flag = True 'CAMBIO
                     End If
                     Flag = True
                     If Flag = True Then
                         If Not EditaTabla_AfectaInventarioPorVenta_PRODUCTOS_CONTROL("PRODUCTO_ID=" & DtVenta.Rows(ContadorActuInv)("PRODUCTO_ID"), _
-                                                                      Ventas, Capturados) Then
+                                                                      Ventas, Diferencias) Then
                             Flag = False
                         Else
                             EditaEnable_REGISTRO_VENTA("NUM=" & DtVenta.Rows(ContadorActuInv)("NUM"), 2)
@@ -67,7 +67,7 @@ Public Class UsuarioLog
                     For i = 0 To DtPC.Rows.Count - 1
                         If DtPC.Rows(i)("PRODUCTO_ID") = PRODUCTO_ID Then
                             Ventas = Val(Trim(DtPC.Rows(i)("VENTAS"))) + 1
-                            Capturados = Val(Trim(DtPC.Rows(i)("CAPTURADOS"))) - Val(Ventas)
+                            Diferencias = Val(Trim(DtPC.Rows(i)("CAPTURADOS"))) - Val(Ventas)
                             Flag = True
                             Exit For
                         End If
@@ -75,7 +75,7 @@ Public Class UsuarioLog
 
                     If Flag = True Then
                         If Not EditaTabla_AfectaInventarioPorVenta_PRODUCTOS_CONTROL("PRODUCTO_ID=" & PRODUCTO_ID, _
-                                                                      Ventas, Capturados) Then
+                                                                      Ventas, Diferencias) Then
                             Flag = False
                         Else
                             EditaEnable_REGISTRO_VENTA("ORDEN_ID=" & ORDEN_ID, 2)

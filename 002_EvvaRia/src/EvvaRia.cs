@@ -177,14 +177,14 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryUser);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryUser);
+                    if (tabla.Rows.Count > 0)
                     {
-                        Array.Resize(ref Users, dt2.Rows.Count);
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        Array.Resize(ref Users, tabla.Rows.Count);
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
-                            Users[i] = ConsultaUsuario(Convert.ToString(dt2.Rows[i]["RowId"]).Trim());
+                            Users[i] = ConsultaUsuario(Convert.ToString(tabla.Rows[i]["RowId"]).Trim());
                         }
                     }
                     else
@@ -875,13 +875,13 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryTipoPersona);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryTipoPersona);
+                    if (tabla.Rows.Count > 0)
                     {
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
-                            AgregaTipoPersona(ConsultaTipoPersona(Convert.ToString(dt2.Rows[i]["RowId"]).Trim()));
+                            AgregaTipoPersona(ConsultaTipoPersona(Convert.ToString(tabla.Rows[i]["RowId"]).Trim()));
                         }
                     }
                     else
@@ -903,13 +903,13 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryTipoGrupo);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryTipoGrupo);
+                    if (tabla.Rows.Count > 0)
                     {
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
-                            AgregaTipoGrupo(ConsultaTipoGrupo(Convert.ToString(dt2.Rows[i]["RowId"]).Trim()));
+                            AgregaTipoGrupo(ConsultaTipoGrupo(Convert.ToString(tabla.Rows[i]["RowId"]).Trim()));
                         }
                     }
                     else
@@ -931,13 +931,13 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryGrupoPersona);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryGrupoPersona);
+                    if (tabla.Rows.Count > 0)
                     {
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
-                            AgregaGrupoPersona(ConsultaGrupo(Convert.ToString(dt2.Rows[i]["RowId"]).Trim()));
+                            AgregaGrupoPersona(ConsultaGrupo(Convert.ToString(tabla.Rows[i]["RowId"]).Trim()));
                         }
                     }
                     else
@@ -959,15 +959,15 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryPersona);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryPersona);
+                    if (tabla.Rows.Count > 0)
                     {
                         PersonaEBS persona;
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
                             persona = new PersonaEBS();
-                            persona = ConsultaPersona(Convert.ToString(dt2.Rows[i]["RowId"]).Trim());
+                            persona = ConsultaPersona(Convert.ToString(tabla.Rows[i]["RowId"]).Trim());
                             AgregaPersona(persona);
                         }
                     }
@@ -985,18 +985,18 @@ namespace EvvaRia
                 {
                     AccessControl ac = new AccessControl();
                     ConUserDB = ac.Access_Conexion(this.RutaDB);
-                    DataTable dt2 = new DataTable();
-                    dt2 = ac.Access_QueryExe(ConUserDB, QueryCredencialPersona);
-                    if (dt2.Rows.Count > 0)
+                    DataTable tabla = new DataTable();
+                    tabla = ac.Access_QueryExe(ConUserDB, QueryCredencialPersona);
+                    if (tabla.Rows.Count > 0)
                     {
                         CredencialPersonaEBS Credencial;
-                        for (int i = 0; i < dt2.Rows.Count; i++)
+                        for (int i = 0; i < tabla.Rows.Count; i++)
                         {
                             Credencial = new CredencialPersonaEBS();
-                            Credencial.Id = Convert.ToString(dt2.Rows[i]["RowId"]).Trim();
-                            Credencial.Clave = Convert.ToString(dt2.Rows[i]["CLAVE"]).Trim();
-                            Credencial.NombreCredencial = Convert.ToString(dt2.Rows[i]["NOMBRE_CREDENCIAL"]).Trim();
-                            Credencial.PersonaId = Convert.ToString(dt2.Rows[i]["PERSONA_ID"]).Trim();
+                            Credencial.Id = Convert.ToString(tabla.Rows[i]["RowId"]).Trim();
+                            Credencial.Clave = Convert.ToString(tabla.Rows[i]["CLAVE"]).Trim();
+                            Credencial.NombreCredencial = Convert.ToString(tabla.Rows[i]["NOMBRE_CREDENCIAL"]).Trim();
+                            Credencial.PersonaId = Convert.ToString(tabla.Rows[i]["PERSONA_ID"]).Trim();
                             AgregaCredencial(Credencial);
                         }
                     }

@@ -198,7 +198,7 @@ namespace EvvaRia
 		public string AbrirFileTxtLogControl(string Ruta)
 		{
 			string TextoFinal = "";
-			string Texto1 = "";
+			string linea = "";
 			ArrayList ArrElementos = new ArrayList();
 
 			try
@@ -206,20 +206,20 @@ namespace EvvaRia
 				StreamReader objReader = new StreamReader(Ruta);
 				do
 				{
-					Texto1 = objReader.ReadLine();
-					if ((Texto1 != null))
+					linea = objReader.ReadLine();
+					if ((linea != null))
 					{
-						ArrElementos.Add(Texto1);
+						ArrElementos.Add(linea);
 					}
 				}
-				while (!(Texto1 == null));
+				while (!(linea == null));
 				objReader.Close();
 
 				foreach (string element in ArrElementos)
 				{
-					Texto1 = element;
+					linea = element;
 					//unión de listado
-					TextoFinal = TextoFinal + Texto1 + "\r\n";
+					TextoFinal = TextoFinal + linea + "\r\n";
 				}
 
 				//Recorta
