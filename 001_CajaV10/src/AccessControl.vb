@@ -78,7 +78,7 @@ Class AccessControl
             End If
             Return False
         Else
-            Dim ExeCreate As DataTable = QueryExe(Conexion, "CREATE TABLE " & Tabla & campos_tipo2)
+            QueryExe(Conexion, "CREATE TABLE " & Tabla & campos_tipo2)
             If TablaExiste(Conexion, Tabla) Then
                 If StructureV10 = 0 Then
                     Return True

@@ -119,7 +119,7 @@ Public Class Fondo
             ' The window is hidden while the helper is launched. Shell is called with Wait set to
             ' False, so it returns at once and the window is shown again straight away.
             Me.Visible = False
-            Dim id = Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\EntradaZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
+            Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\EntradaZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
             Me.Visible = True
         Catch ex As Exception
             Me.Visible = True
@@ -132,7 +132,7 @@ Public Class Fondo
             Me.Visible = False
             ' Same helper program as Entradas. Only the XML file passed as its argument is
             ' different.
-            Dim id = Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\TraspasoZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
+            Shell(Chr(34) + Application.StartupPath + "\EntradasSalidasZ10.exe" + Chr(34) + " " + Chr(34) + Application.StartupPath + "\TraspasoZ10.xml" + Chr(34), AppWinStyle.NormalFocus, False, -1)
             Me.Visible = True
         Catch ex As Exception
             Me.Visible = True

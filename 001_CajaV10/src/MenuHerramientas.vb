@@ -34,7 +34,7 @@ Public Class MenuHerramientas
                 EdicionRegistroVenta.ShowDialog()
 
             Case 3
-                Dim Cantidad As String, CantidadNum As Integer
+                Dim Cantidad As String
 
                 Cantidad = InputBox("Escriba la cantidad a modificar:", "Cambiar Cantidad", 1)
 

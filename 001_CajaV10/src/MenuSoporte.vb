@@ -30,7 +30,6 @@ Public Class MenuSoporte
     ''' Option numbers start at 1, matching the "1-" and "2-" prefixes of the list items.
     ''' </summary>
     Public Sub AplicaOpcion(ByVal Opcion As Integer)
-        Dim SubDataTable As New DataTable
         'creamos una tabla para filtrar posteriormente y general asi un gridview sin editar cabeceras
 
         'tomamos en cuenta que para elegir opcion del menu se debe pulsar intro, esto quiere decir que no solo se puede seleccionar una opcion pulsando intro, tambien se puede

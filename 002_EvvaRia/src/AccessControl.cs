@@ -139,7 +139,7 @@ namespace EvvaRia
                 string comm = "INSERT INTO " + Tabla + "(";
                 string comm1 = "";
                 string comm2 = "";
-                for (int x = 0; x < Campos.Where(item => true).Count(); x++)
+                for (int x = 0; x < Campos.Length; x++)
                 {
                     if (Tipo[x].ToUpper().Substring(0, 3) == "INT")
                     {
@@ -188,7 +188,7 @@ namespace EvvaRia
                 string comm = "UPDATE " + Tabla + " SET ";
                 string comm1 = "";
                 DataTable dataTable = new DataTable();
-                for (int x = 0; x < Campos.Where(item => true).Count(); x++)
+                for (int x = 0; x < Campos.Length; x++)
                 {
                     if (Tipo[x].ToUpper().Substring(0, 3) == "INT")
                     {
@@ -726,11 +726,11 @@ namespace EvvaRia
                 Tope = '/';
 
             p = DirFile.Split(Tope);
-            for (int i = 0; i <= p.Where(item => true).Count() - 2; i++)
+            for (int i = 0; i <= p.Length - 2; i++)
             {
                 Direccion += p[i] + Tope;
             }
-            return Direccion.Substring(0, Direccion.Length);
+            return Direccion;
         }
         #endregion FUNCIONES DE SOPORTE
     }

@@ -735,9 +735,9 @@ namespace EvvaRia
                     AgregaCampo(Campo8, false);
 
                     CampoEBS Campo9 = new CampoEBS();
-                    Campo8.Campo = "EnableSystem";
-                    Campo8.Tipo = IntType;
-                    AgregaCampo(Campo8, false);
+                    Campo9.Campo = "EnableSystem";
+                    Campo9.Tipo = IntType;
+                    AgregaCampo(Campo9, false);
                 }
 
                 public bool ExisteCampo(string NombreCampo)
