@@ -84,7 +84,7 @@ Public Class AltaPaso5
     End Sub
 
     Private Sub TEXTBOX_CodigoPostal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_CodigoPostal.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = vbCr Then
             ValidaCodigoPostal()
         End If
     End Sub

@@ -277,7 +277,7 @@ TryAgain:
         ElseIf Asc(Dato) = 27 Then 'resetear toda la lectura
             Dato = ""
 
-        ElseIf Dato = Chr(13) Or Dato = Chr(10) Then 'agrega el dato a la pantaña y a la BDD y BORRA eL DatosLectura
+        ElseIf Dato = vbCr Or Dato = vbLf Then 'agrega el dato a la pantaña y a la BDD y BORRA eL DatosLectura
             If DatosLectura = "" Then
                 Exit Sub
             End If
@@ -293,9 +293,6 @@ TryAgain:
                 DatosPrecio = RedondearPrecio(DatosPrecio, 2)
                 DatosPrecioFinal = RedondearPrecio(DatosPrecioFinal, 2)
 
-                Dim ValorPromoMesAplicado As String
-                ValorPromoMesAplicado = 0
-
                 Dim LineasTemporales() As String
                 LineasTemporales = Nothing
 
@@ -308,12 +305,12 @@ TryAgain:
                 LineasTemporales = Split(ReglaPromoMes, vbCrLf)
 
                 For Ciclo = 1 To LineasTemporales.Count - 1
-                    ValoresLineas = Split(Replace(Trim(LineasTemporales(Ciclo)), Chr(9), ""), "=")
+                    ValoresLineas = Split(Replace(Trim(LineasTemporales(Ciclo)), vbTab, ""), "=")
                     If Trim(ValoresLineas(0)) = DatosArticuloId Then
                         If ValoresLineas.Count > 1 Then
                             DatosDescuentoTemporal = Trim(ValoresLineas(1))
-                        ElseIf UBound(Split(LineasTemporales(0), "=")) > 0 AndAlso Replace(Trim(Split(LineasTemporales(0), "=")(0)), Chr(9), "") = "DESCUENTO" Then
-                            DatosDescuentoTemporal = Trim(Replace(Split(LineasTemporales(0), "=")(1), Chr(9), ""))
+                        ElseIf UBound(Split(LineasTemporales(0), "=")) > 0 AndAlso Replace(Trim(Split(LineasTemporales(0), "=")(0)), vbTab, "") = "DESCUENTO" Then
+                            DatosDescuentoTemporal = Trim(Replace(Split(LineasTemporales(0), "=")(1), vbTab, ""))
                         End If
                         Exit For
                     End If
@@ -443,7 +440,7 @@ TryAgain:
                             ' A "DESCUENTO=n" header means one percentage for every article id
                             ' listed on the lines below. Any other header means each line holds
                             ' its own "ARTICULO_ID=value".
-                            Select Case Replace(Trim(ValoresLineas(0)), Chr(9), "")
+                            Select Case Replace(Trim(ValoresLineas(0)), vbTab, "")
                                 Case "DESCUENTO"
                                     For Ciclo = 1 To LineasTemporales.Count - 1
                                         If Trim(LineasTemporales(Ciclo)) = Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("ARTICULO_ID")) Then
@@ -464,7 +461,7 @@ TryAgain:
                                             ' on MsgBoxPromocion.
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), 64)
+                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), MsgBoxStyle.Information)
                                                 End If
                                             End If
 
@@ -475,7 +472,7 @@ TryAgain:
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", 64)
+                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", MsgBoxStyle.Information)
                                                 End If
                                             End If
 
@@ -486,16 +483,16 @@ TryAgain:
                                 Case Else
                                     For Ciclo = 1 To LineasTemporales.Count - 1
                                         ValoresLineas = Split(Trim(LineasTemporales(Ciclo)), "=")
-                                        If Replace(Trim(ValoresLineas(0)), Chr(9), "") = Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("ARTICULO_ID")) Then
-                                            If Val(Replace(Trim(ValoresLineas(1)), Chr(9), "")) < DescuentoClienteId Then
+                                        If Replace(Trim(ValoresLineas(0)), vbTab, "") = Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("ARTICULO_ID")) Then
+                                            If Val(Replace(Trim(ValoresLineas(1)), vbTab, "")) < DescuentoClienteId Then
                                                 ValoresLineas(1) = DescuentoClienteId
                                             End If
-                                            ValorPromoMesAplicado = Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")) - AplicaDescuento(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), Replace(Trim(ValoresLineas(1)), Chr(9), ""))
+                                            ValorPromoMesAplicado = Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")) - AplicaDescuento(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), Replace(Trim(ValoresLineas(1)), vbTab, ""))
                                             ValorPromoMesAplicado = RedondearPrecio(ValorPromoMesAplicado, 2)
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), 64)
+                                                    MsgBox("Producto en Promoción de $" & Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL")), MsgBoxStyle.Information)
                                                 End If
                                             End If
 
@@ -503,7 +500,7 @@ TryAgain:
 
                                             If DtPreordenTemp.Rows.Count - 1 = TotalArticulosPreorden Then 'Compara el ultimo para mostrarle el mensaje de que tiene una promo
                                                 If MsgBoxPromocion Then
-                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", 64)
+                                                    MsgBox("¡A solo $" & Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden)("PRECIO_FINAL"))) - Val(ValorPromoMesAplicado) & " !", MsgBoxStyle.Information)
                                                 End If
                                             End If
 
@@ -808,18 +805,18 @@ TryAgain:
         TIMER_RespuestaPaqueteria.Enabled = False
 
         If Not AbrirFileTxt(Application.StartupPath & "\RespuestaSemaforo.rsp") = "" Then
-            Dim TempDatos() As String = Split(AbrirFileTxt(Application.StartupPath & "\RespuestaSemaforo.rsp"), vbCrLf)
-            Dim TempDatos2() As String = Nothing
+            Dim Lineas() As String = Split(AbrirFileTxt(Application.StartupPath & "\RespuestaSemaforo.rsp"), vbCrLf)
+            Dim ClaveValor() As String = Nothing
 
             ' The content needs at least one CRLF. Every line whose key is IMPORTE, in any letter
             ' case, adds its own insurance row with quantity 1, using the text value as price and
             ' import.
-            If TempDatos.Count > 1 Then
-                For Index = 0 To TempDatos.Count - 1
-                    TempDatos2 = Split(Trim(TempDatos(Index)), "=")
+            If Lineas.Count > 1 Then
+                For Index = 0 To Lineas.Count - 1
+                    ClaveValor = Split(Trim(Lineas(Index)), "=")
 
-                    If Trim(TempDatos2(0).ToUpper) = "IMPORTE" Then
-                        If InsertaTabla_PREORDEN_TEMP(0, 0, "XXXXXXXXXX", 0, 1, "SEGURO DE MERCANCIA", "PIEZA", TempDatos2(1), (TempDatos2(1)), (TempDatos2(1))) Then
+                    If Trim(ClaveValor(0).ToUpper) = "IMPORTE" Then
+                        If InsertaTabla_PREORDEN_TEMP(0, 0, "XXXXXXXXXX", 0, 1, "SEGURO DE MERCANCIA", "PIEZA", ClaveValor(1), (ClaveValor(1)), (ClaveValor(1))) Then
                             MsgBox("Paqueteria agregada correctamente", MsgBoxStyle.Information)
                             ActuTablaPreorden()
                             ActuTotalPagar()
@@ -839,11 +836,11 @@ TryAgain:
         TIMER_ActCatCliDetalle.Enabled = False
 
         If IO.File.Exists(Application.StartupPath & "\ClientesDetalle.xml") Then
-            Dim XMLdATASET As DataSet = New DataSet
+            Dim DsClientesDetalle As DataSet = New DataSet
 
             Try
-                XMLdATASET.ReadXml(Application.StartupPath & "\ClientesDetalle.xml")
-                DtClienteDetalle = XMLdATASET.Tables(0)
+                DsClientesDetalle.ReadXml(Application.StartupPath & "\ClientesDetalle.xml")
+                DtClienteDetalle = DsClientesDetalle.Tables(0)
 
                 ' An empty catalog still replaces DtClienteDetalle but is not copied to Data, and
                 ' the timer stays off. A read error re-arms the timer for another try.

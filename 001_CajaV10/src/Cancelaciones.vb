@@ -94,7 +94,7 @@ Public Class Cancelaciones
 
     Private Sub TEXTBOX_NumTicket_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_NumTicket.KeyPress
         ' Enter loads the ticket; Enter again on the ticket shown cancels it.
-        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(10) Then
+        If e.KeyChar = vbCr Or e.KeyChar = vbLf Then
             e.Handled = True
             If TicketCargado <> "" And TEXTBOX_Ticket.Text <> "" Then
                 CancelarTicket()

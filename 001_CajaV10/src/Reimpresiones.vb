@@ -21,12 +21,12 @@ Public Class Reimpresiones
 
         ' Each "Detalle:" gets the copy banner placed just before it; if the ticket has no
         ' "Detalle:" nothing is inserted here.
-        TEXTBOX_Ticket.Text = Replace(TEXTBOX_Ticket.Text, "Detalle:", ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & Chr(13) & Chr(10) & "Detalle:")
+        TEXTBOX_Ticket.Text = Replace(TEXTBOX_Ticket.Text, "Detalle:", ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & vbCrLf & "Detalle:")
 
         ' The banner also goes at the top and bottom of the text that is printed.
-        TEXTBOX_Ticket.Text = ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & Chr(13) & Chr(10) & TEXTBOX_Ticket.Text
+        TEXTBOX_Ticket.Text = ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & vbCrLf & TEXTBOX_Ticket.Text
 
-        TEXTBOX_Ticket.Text = TEXTBOX_Ticket.Text & Chr(13) & Chr(10) & ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & Chr(13) & Chr(13) & Chr(10)
+        TEXTBOX_Ticket.Text = TEXTBOX_Ticket.Text & vbCrLf & ImprimirControlV10.AjustaBloque("COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL*COPIA DEL ORIGINAL ", 40, ImprimirControlV10.AlineacionText.Izquierda) & vbCr & vbCrLf
 
 
         If CajaControlV10.Printer = True Then
@@ -76,7 +76,7 @@ Public Class Reimpresiones
     Private Sub TEXTBOX_NumTicket_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TEXTBOX_NumTicket.KeyPress
         ' Enter on a number already loaded prints it; otherwise it loads the ticket from
         ' StartupPath\Tickets, e.g. number 15 reads Ticket15.tck.
-        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(10) Then
+        If e.KeyChar = vbCr Or e.KeyChar = vbLf Then
             If TEXTBOX_NumTicket.Text = TicketCargado And TEXTBOX_Ticket.Text <> "" Then
                 Imprimir()
                 Exit Sub
