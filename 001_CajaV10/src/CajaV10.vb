@@ -307,11 +307,10 @@ TryAgain:
                 For Ciclo = 1 To LineasTemporales.Count - 1
                     ValoresLineas = Split(Replace(Trim(LineasTemporales(Ciclo)), vbTab, ""), "=")
                     If Trim(ValoresLineas(0)) = DatosArticuloId Then
-                        If ValoresLineas.Count > 1 Then
-                            DatosDescuentoTemporal = Trim(ValoresLineas(1))
-                        ElseIf UBound(Split(LineasTemporales(0), "=")) > 0 AndAlso Replace(Trim(Split(LineasTemporales(0), "=")(0)), vbTab, "") = "DESCUENTO" Then
-                            DatosDescuentoTemporal = Trim(Replace(Split(LineasTemporales(0), "=")(1), vbTab, ""))
-                        End If
+                        ' Under a "DESCUENTO=n" header the lines hold only article ids.
+                        Dim Encabezado() As String = Split(Replace(Trim(LineasTemporales(0)), vbTab, ""), "=")
+                        If ValoresLineas.Count = 1 AndAlso Trim(Encabezado(0)) = "DESCUENTO" Then ValoresLineas = Encabezado
+                        If ValoresLineas.Count > 1 Then DatosDescuentoTemporal = Trim(ValoresLineas(1))
                         Exit For
                     End If
                 Next

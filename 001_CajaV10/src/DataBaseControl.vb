@@ -1,7 +1,6 @@
 Imports EvvaRia.AccesoDatos
 Imports EvvaRia.DatosGlobales
 Imports System.IO
-Imports System.Globalization
 Imports EvvaRia.Negocios
 
 Module DataBaseControl
@@ -1795,13 +1794,13 @@ Module DataBaseControl
 
         DtAperturaTemp = New DataTable
         ' The row to update comes from the in-memory DtApertura, not from the database. The first
-        ' row with ENABLE=1 on the given FechaApertura there decides which APERTURA_ID is changed,
-        ' so DtApertura must be loaded and current before this call. DtAperturaFiltro is
-        ' module-wide, so this also replaces whatever another caller last left in it.
-        DtAperturaFiltro = SelectDataTable(DtApertura, "ENABLE=1 AND FECHA_APERTURA >= #" & FechaApertura.Date.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture) & "# AND FECHA_APERTURA < #" & FechaApertura.Date.AddDays(1).ToString("MM/dd/yyyy", CultureInfo.InvariantCulture) & "#", "")
+        ' row with ENABLE=1 there decides which APERTURA_ID is changed, so DtApertura must be
+        ' loaded and current before this call. DtAperturaFiltro is module-wide, so this also
+        ' replaces whatever another caller last left in it.
+        DtAperturaFiltro = SelectDataTable(DtApertura, "ENABLE=1", "")
 
 
-        ' With no matching row in DtApertura, False is returned. Only ENABLE is written here; the
+        ' With no ENABLE=1 row in DtApertura, False is returned. Only ENABLE is written here; the
         ' modification date and time keep their old values.
         If DtAperturaFiltro.Rows.Count = 0 Then
             Return False
