@@ -12,9 +12,8 @@ Public Class RetiroFondo
             Case Keys.Escape
                 Close()
             Case Keys.Enter
-                ' Enter skips the prompts in PICTURE_Aplicar_Click and uses whatever reason and
-                ' authoriser are already stored. The first time, both are "".
-                RetiraFondoCaja()
+                ' Enter applies as the picture does, asking first for the reason and the authoriser.
+                PICTURE_Aplicar_Click(Nothing, Nothing)
             Case Keys.F2
             Case Keys.F3
             Case Keys.F4

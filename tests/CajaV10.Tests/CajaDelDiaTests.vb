@@ -184,7 +184,7 @@ Public Class CajaDelDiaTests
         Responder(En(Of RetiroFondo)(Sub(R)
                                          Cajon = File.Exists(Ruta & "/Impresora.prn")
                                          R.TEXTBOX_100pesos.Text = "2"
-                                         Clic(R.PICTURE_Aplicar)
+                                         Tecla(R.TEXTBOX_100pesos, Keys.Enter)
                                      End Sub), "PAGO A PROVEEDOR", "GERENTE", MsgBoxResult.Ok, MsgBoxResult.Yes)
         Principal.RetiroDeCajaToolStripMenuItem.PerformClick()
         Assert.Equal(0, SinResponder())
@@ -240,10 +240,6 @@ Public Class CajaDelDiaTests
         Assert.Equal(0, SinResponder())
         Assert.Equal({"10+25=35 True", "0+0=0 False", "10+25=35 True"}, Vistos)
         Assert.Empty(Errores)
-    End Sub
-
-    Private Sub Clic(ByVal C As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub
 
     Private Sub Enter(ByVal Campo As TextBox)
