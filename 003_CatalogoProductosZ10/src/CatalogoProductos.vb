@@ -7,6 +7,8 @@ Public Class CatalogoProductos
 
     End Sub
     Private Sub BOTON_DetalleProductos_Click(sender As Object, e As EventArgs) Handles BOTON_DetalleProductos.Click
+        ' Emptied first, so a second reading does not add the same rows again.
+        DsEntradas.Clear()
         DsEntradas.ReadXml(Application.StartupPath + "\Data\Entradas.xml")
         DtDatosInventarioDetalle = DsEntradas.Tables(0)
         DATAGRID_ProductosDetalle.DataSource = DtDatosInventarioDetalle
@@ -20,7 +22,8 @@ Public Class CatalogoProductos
 
     Private Sub BOTON_Guardar_Click(sender As Object, e As EventArgs) Handles BOTON_Guardar.Click
         Dim opcion As Integer = MsgBox("¿Desea guardar los cambios efectuados?", MsgBoxStyle.YesNo)
-        If opcion = MsgBoxResult.Yes Then
+        ' Nothing is written before the price list has been loaded, so the files are not emptied.
+        If opcion = MsgBoxResult.Yes And DsCatalogoPrecios.Tables.Count > 0 Then
             ' Both files receive the same DsCatalogoPrecios content.
             DsCatalogoPrecios.WriteXml(Application.StartupPath + "\Data\CatArt.xml")
             DsCatalogoPrecios.WriteXml(Application.StartupPath + "\Data\ProductosDetalle.xml")
@@ -28,7 +31,7 @@ Public Class CatalogoProductos
     End Sub
     Private Sub BOTON_GuardarEntrada_Click(sender As Object, e As EventArgs) Handles BOTON_GuardarEntrada.Click
         Dim opcion As Integer = MsgBox("¿Desea guardar los cambios efectuados?", MsgBoxStyle.YesNo)
-        If opcion = MsgBoxResult.Yes Then
+        If opcion = MsgBoxResult.Yes And DsEntradas.Tables.Count > 0 Then
             DsEntradas.WriteXml(Application.StartupPath + "\Data\Entradas.xml")
         End If
     End Sub

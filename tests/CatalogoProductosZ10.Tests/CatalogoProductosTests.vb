@@ -38,8 +38,11 @@ Public Class CatalogoProductosTests
             Assert.Equal(2, Ds.Tables("CATALOGO_PRECIOS").Rows.Count)
         Next
 
+        ' Guardar antes de cargar la lista no vacía los archivos.
         F = Global.CatalogoProductosZ10.My.MyProject.Forms.CatalogoProductos
         F.Show()
+        Responder(DialogResult.Yes)
+        F.BOTON_Guardar.PerformClick()
         F.BOTON_ListaPreciosPDV.PerformClick()
         Assert.Equal("CREMA", F.DATAGRID_ProductosDetalle.Rows(1).Cells("DESCRIPCION").Value)
         Assert.Equal("2", F.LABEL_TotalProductos.Text)
