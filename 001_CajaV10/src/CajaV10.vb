@@ -415,6 +415,9 @@ TryAgain:
         TotalArticulosPreorden = DtPreordenTemp.Rows.Count
 
         If TotalArticulosPreorden = 0 Then
+        ElseIf Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden - 1)("PRECIO_FINAL"))) < Val(Trim(DtPreordenTemp.Rows(TotalArticulosPreorden - 1)("PRECIO_NORMAL"))) Then
+            ' A line already below its normal price was discounted when it was read, so a reopened
+            ' sale keeps that price.
         Else
             ' Only the last row, the most recently added article, is checked against the
             ' promotion.

@@ -38,7 +38,7 @@ Public Class PreVentasTests
         Directory.CreateDirectory(Ruta & "/Promociones")
         File.WriteAllText(Promocion, "DESCUENTO=10" & vbCrLf & "100")
         Try
-            Dim T = AbrirCajaConLineas("7501", "7502")
+            Dim T = AbrirCajaConLineas("7502", "7501")
             Assert.Equal("34.00", T.LABEL_TotalPagar.Text)
             Directory.CreateDirectory(Ruta & "/Preventas")
             File.WriteAllText(Ruta & "/Preventas/ImprimirPreventa.txt", "1")
@@ -47,6 +47,13 @@ Public Class PreVentasTests
             Dim Vale = File.ReadAllText(Ruta & "/Preventas/Preventa1.prv")
             Assert.Contains("Total=$34.00", Vale)
             Assert.Contains("Descuento Total=$1.00", Vale)
+            ' Abierta de nuevo, el último renglón (en promoción) conserva su precio.
+            Responder(En(Of BuscarPreVentas)(Sub(B)
+                                                 B.TEXTBOX_ClavePreventa.Text = "GENERAL"
+                                                 Tecla(B.TEXTBOX_ClavePreventa, Keys.Enter)
+                                             End Sub))
+            Tecla(T, Keys.F6)
+            Assert.Equal("34.00", T.LABEL_TotalPagar.Text)
             Assert.Empty(Errores)
         Finally
             File.Delete(Promocion)
