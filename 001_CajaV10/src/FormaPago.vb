@@ -224,6 +224,8 @@ Public Class FormaPago
                         TotalRecibidoFormaPago = Val(TotalRecibidoFormaPago) - Val(MontoEdit)
                         TotalFaltanteFormaPago = Val(TotalVentaFormaPago) - Val(TotalRecibidoFormaPago)
                         LABEL_TotalPagar.Text = TotalFaltanteFormaPago
+                        ' A payment loaded for editing is no longer being edited once one is deleted.
+                        FormaEdit = False
                         MontoEdit = ""
                         DescripcionEdit = ""
                         BancoEdit = ""

@@ -172,6 +172,8 @@ Public Class VentaTests
         Dim Efectivo = En(Of CobrarVenta)(Sub(F) Tecla(F, Keys.F5))
         Responder(Efectivo, Pagar("10.00"), Efectivo, Pagar("5.00"), Efectivo,
                   En(Of FormaPago)(Sub(F)
+                                       ' Cargado para editar y luego borrado: el que queda se edita.
+                                       Tecla(F.DATAGRID_Cuentas, Keys.Enter)
                                        Tecla(F.DATAGRID_Cuentas, Keys.Delete)
                                        Tecla(F.DATAGRID_Cuentas, Keys.Enter)
                                        F.TEXTBOX_TotalRecibido.Text = "25.00"
