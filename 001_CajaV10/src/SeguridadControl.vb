@@ -96,7 +96,9 @@ Module SeguridadControl
 
     Function Login(ByVal Usuario As String, _
                      ByVal Password As String)
-        If Usuario = "Admin" Then
+        ' The name and password must match a stored user before any menu is enabled.
+        Dim Valido As Boolean = New EvvaRia.EvvaRia.AccesoEBS("CajaV10", "Admin", RutaData, RutaDataTemplate).ValidaUsuario(Usuario, Password)
+        If Usuario = "Admin" And Valido Then
             SeguridadControl.MVenta = True
             SeguridadControl.MFondoCaja = True
             SeguridadControl.MCorte = True
@@ -108,7 +110,7 @@ Module SeguridadControl
             SeguridadControl.MSeguridad = True
             SeguridadControl.MActuSistema = True
         End If
-        Return True
+        Return Valido
     End Function
 
 
