@@ -390,7 +390,8 @@ Public Class AltaPaso2
     End Sub
 
     Private Sub PICTURE_Cancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PICTURE_Cancelar.Click
-        Me.Close()
+        ' Cancels as Escape does, clearing the lookup's results too.
+        KeyDownPress(New KeyEventArgs(Keys.Escape))
 
     End Sub
 End Class

@@ -21,6 +21,7 @@ Public Class AltaPaso2_Curp
                                     ' throws, and the RFC is rejected.
                                     FechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 9, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 7, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 5, 2)))
                                     FechaRFCValida = True
+                                    RFC_Fiscal = Trim(TEXTBOX_RFC.Text)
                                 Catch ex As Exception
                                     FechaRFCValida = False
                                 End Try
@@ -36,7 +37,7 @@ Public Class AltaPaso2_Curp
                                 Try
                                     FechaRFC = CDate((Mid(TEXTBOX_RFC.Text, 8, 2)) & "/" & Mid(TEXTBOX_RFC.Text, 6, 2) & "/" & (Mid(TEXTBOX_RFC.Text, 4, 2)))
                                     FechaRFCValida = True
-                                    ' RFC_Fiscal is set only after the embedded date parses.
+                                    ' As for a person, RFC_Fiscal is set only after the embedded date parses.
                                     RFC_Fiscal = Trim(TEXTBOX_RFC.Text)
                                 Catch ex As Exception
                                     FechaRFCValida = False

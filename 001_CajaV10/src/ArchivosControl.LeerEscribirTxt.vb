@@ -34,9 +34,9 @@ Partial Module ArchivosControl
                 ' the file has one.
                 Dim Lector As New IO.StreamReader(Ruta, True)
                 leer = Lector.ReadToEnd()
-                ' Lines ended by LF alone become CRLF-ended, so callers that split on vbCrLf get
-                ' one entry per line.
-                leer = leer.Replace(vbLf, vbCrLf)
+                ' Lines ended by LF alone become CRLF-ended, and CRLF stays CRLF, so callers that
+                ' split on vbCrLf get one entry per line.
+                leer = leer.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
                 ' Trim removes leading and trailing whitespace, including blank lines at either
                 ' end.
                 leer = leer.Trim()
@@ -56,7 +56,7 @@ Partial Module ArchivosControl
 
         Dim g As Boolean = False
         Try
-            Dim w As StreamWriter = New StreamWriter(Ruta, Append, System.Text.Encoding.UTF7)
+            Dim w As StreamWriter = New StreamWriter(Ruta, Append, System.Text.Encoding.UTF8)
             w.Write(Datos)
             w.Flush()
             w.Close()

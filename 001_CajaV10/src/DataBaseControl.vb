@@ -2234,8 +2234,9 @@ Module DataBaseControl
         Dim cTiposColumnas(cNumColumns) As String
         Dim cDatosColumnas(cNumColumns) As String
 
-        cNameColumnas(0) = "CLAVE_CLIENTE"
-        cTiposColumnas(0) = "CHAR(0)"
+        ' The customer's key goes in CLIENTE_ID, the table's column for it.
+        cNameColumnas(0) = "CLIENTE_ID"
+        cTiposColumnas(0) = "INT"
         cDatosColumnas(0) = CLAVE
         cNameColumnas(1) = "NOMBRE"
         cTiposColumnas(1) = "CHAR(0)"

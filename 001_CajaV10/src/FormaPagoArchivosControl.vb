@@ -36,7 +36,8 @@ Friend Class FormaPagoArchivosControl
         ' empties the file. A missing file reads as empty, so no leading line break is added.
         ContenidoOriginal = AbrirFileTxt(RutaArchivo)
         ContenidoOriginal = RecortaTXT(ContenidoOriginal, True, True)
-        Escritor = New IO.StreamWriter(RutaArchivo, False)
+        ' Written in the encoding AbrirFileTxt reads with, so appended text stays readable.
+        Escritor = New IO.StreamWriter(RutaArchivo, False, System.Text.Encoding.Default)
         If ContenidoOriginal <> "" Then
             ContenidoOriginal = ContenidoOriginal + vbCrLf + Contenido
         Else
@@ -238,7 +239,7 @@ Friend Class FormaPagoArchivosControl
     End Function
     Public Function LeerArchivoBinario(ByVal PathFile As String)
         Try
-            Dim LeerBinario As IO.FileStream = New IO.FileStream(PathFile, IO.FileMode.Open)
+            Dim LeerBinario As IO.FileStream = New IO.FileStream(PathFile, IO.FileMode.Open, IO.FileAccess.Read)
             Dim ArrayLeido As Byte()
             LeerBinario.Position = 0
             ' A zero-length file gives an empty array.

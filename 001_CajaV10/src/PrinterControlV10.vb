@@ -96,7 +96,7 @@ Module MiniPrinterControlV10
         Next
 
         'LO MISMO PODEMOS HACERLO PARA MANDAR A IMPRIMIR DEPENDIENDO DEL miniprinter
-        If ImprimirControlV10.Imprimir(Comando, RutaPrinter) Then 'Ojo Y NO MIEMRAS ENVIA ESPERA!
+        If ImprimirControlV10.Imprimir(Comando, PuertoDispositivo) Then 'Ojo Y NO MIEMRAS ENVIA ESPERA!
             Return True
         Else
             Return False
@@ -168,7 +168,7 @@ Module MiniPrinterControlV10
         Next
 
         'LO MISMO PODEMOS HACERLO PARA MANDAR A IMPRIMIR DEPENDIENDO DEL miniprinter
-        If ImprimirControlV10.Imprimir(Comando, RutaPrinter) Then 'Ojo Y NO MIEMRAS ENVIA ESPERA!
+        If ImprimirControlV10.Imprimir(Comando, PuertoDispositivo) Then 'Ojo Y NO MIEMRAS ENVIA ESPERA!
             Return True
         Else
             Return False
@@ -285,7 +285,7 @@ Module Herramientas_MiniPrinterControlV10
     Public Function MiniPrinterControlV10_LeerArchivoBinario(ByVal PathFile As String)
         Try
             ' FileMode.Open needs an existing file. An empty file gives a zero-length array.
-            Dim MiLeer As New IO.FileStream(PathFile, IO.FileMode.Open)
+            Dim MiLeer As New IO.FileStream(PathFile, IO.FileMode.Open, IO.FileAccess.Read)
             'Posicionamos para leer desde la posicion 0
             MiLeer.Position = 0
             'Definimos que tamaño de Cantidad (bytes) va a tener Verctor que recibe el archivo

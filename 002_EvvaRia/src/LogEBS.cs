@@ -390,10 +390,10 @@ namespace EvvaRia
 					resultado = Fecha.Year.ToString();
 					break;
 				case 3:
-					resultado = Mid(Fecha.Year.ToString(), Len(Fecha.Year.ToString()) - 1, 2);
+					resultado = Mid(Fecha.Year.ToString(), Len(Fecha.Year.ToString()) - 2, 2);
 					break;
 				case 4:
-					resultado = Mid(Fecha.Year.ToString(), Len(Fecha.Year.ToString()) - 1, 2);
+					resultado = Mid(Fecha.Year.ToString(), Len(Fecha.Year.ToString()) - 2, 2);
 					break;
 			}
 

@@ -118,6 +118,7 @@ namespace EvvaRia.Tests
             Assert.True(log.LogInicio("10.5", "01/01/2026", "Autor", "Tienda", "S", "R", "V"));
             Assert.True(log.Log("venta 1", "EVENTO"));
             Assert.True(log.LogMultiLine("linea 1\r\nlinea 2", "EVENTO"));
+            Assert.Equal("26", log.Year2DigLogControl(new DateTime(2026, 12, 17)));
             DateTime despues = DateTime.Now;
 
             string texto = File.ReadAllText(dir + "\\" + antes.ToString("yyMMdd") + "\\" + log.NombreFileLog + "_EVENTO" + antes.Hour + ".log");
