@@ -171,30 +171,33 @@ Partial Module ArchivosControl
 
 
     ''' <summary>
-    ''' Copies into DirectorioDestino\&lt;folder name&gt; the files of the folder and of its direct
-    ''' subfolders only. Any failure returns False and leaves what was already copied.
+    ''' Copies into DirectorioDestino\&lt;folder name&gt;, or into DirectorioDestino itself when
+    ''' SoloContenido, the files of the folder and of its direct subfolders only; a file already
+    ''' there is kept unless ReemplazarTodo. Any failure returns False and leaves what was already copied.
     ''' </summary>
     Public Function CopiarCarpeta(ByVal Directorio As String, ByVal DirectorioDestino As String, ByVal SoloContenido As Boolean, ByVal ReemplazarTodo As Boolean) As Boolean
         Dim Carpeta() As String
         Dim Archivos() As String
+        Dim Destino As String = DirectorioDestino & "\" & CarpetaHost(Directorio)
+        If SoloContenido Then Destino = DirectorioDestino
         Try
-            If System.IO.Directory.Exists(DirectorioDestino & "\" & CarpetaHost(Directorio)) = False Then
-                MkDir(DirectorioDestino & "\" & CarpetaHost(Directorio))
+            If System.IO.Directory.Exists(Destino) = False Then
+                MkDir(Destino)
             End If
             Carpeta = ListCarpetas(Directorio)
 
             For i = 0 To Carpeta.Count - 1
-                If System.IO.Directory.Exists(DirectorioDestino & "\" & CarpetaHost(Directorio) & "\" & CarpetaHost(Carpeta(i))) = False Then
-                    MkDir(DirectorioDestino & "\" & CarpetaHost(Directorio) & "\" & CarpetaHost(Carpeta(i)))
+                If System.IO.Directory.Exists(Destino & "\" & CarpetaHost(Carpeta(i))) = False Then
+                    MkDir(Destino & "\" & CarpetaHost(Carpeta(i)))
                 End If
                 Archivos = ListArchivos(Carpeta(i))
                 For f = 0 To Archivos.Count - 1
-                    FileCopy(Archivos(f), DirectorioDestino & "\" & CarpetaHost(Directorio) & "\" & CarpetaHost(Carpeta(i)) & "\" & FileNameExt(Archivos(f)))
+                    If ReemplazarTodo OrElse Not System.IO.File.Exists(Destino & "\" & CarpetaHost(Carpeta(i)) & "\" & FileNameExt(Archivos(f))) Then FileCopy(Archivos(f), Destino & "\" & CarpetaHost(Carpeta(i)) & "\" & FileNameExt(Archivos(f)))
                 Next
             Next
             Archivos = ListArchivos(Directorio)
             For f = 0 To Archivos.Count - 1
-                FileCopy(Archivos(f), DirectorioDestino & "\" & CarpetaHost(Directorio) & "\" & FileNameExt(Archivos(f)))
+                If ReemplazarTodo OrElse Not System.IO.File.Exists(Destino & "\" & FileNameExt(Archivos(f))) Then FileCopy(Archivos(f), Destino & "\" & FileNameExt(Archivos(f)))
             Next
             Return True
         Catch ex As Exception

@@ -138,20 +138,23 @@ Friend Class FormaPagoArchivosControl
         Dim ArchivosV1 As String()
         Try
             ' The source folder is recreated under the destination with its last segment as its
-            ' name. Its files and one level of subfolders are copied. Any exception returns False,
-            ' and files already copied stay in place.
-            If IO.Directory.Exists(DirectorioDestino + "\" + CarpetaHost(Directorio)) = False Then MkDir(DirectorioDestino + "\" + CarpetaHost(Directorio))
+            ' name, or its contents go straight into the destination when SoloContenido. Its files
+            ' and one level of subfolders are copied; a file already there is kept unless
+            ' ReemplazarTodo. Any exception returns False, and files already copied stay in place.
+            Dim Destino As String = DirectorioDestino + "\" + CarpetaHost(Directorio)
+            If SoloContenido Then Destino = DirectorioDestino
+            If IO.Directory.Exists(Destino) = False Then MkDir(Destino)
             DirectoriosV1 = ListCarpetas(Directorio)
             For x1 = 0 To DirectoriosV1.Count - 1
-                If IO.Directory.Exists(DirectorioDestino + "\" + CarpetaHost(Directorio) + "\" + CarpetaHost(DirectoriosV1(x1))) = False Then MkDir(DirectorioDestino + "\" + CarpetaHost(Directorio) + "\" + CarpetaHost(DirectoriosV1(x1)))
+                If IO.Directory.Exists(Destino + "\" + CarpetaHost(DirectoriosV1(x1))) = False Then MkDir(Destino + "\" + CarpetaHost(DirectoriosV1(x1)))
                 ArchivosV1 = ListArchivos(DirectoriosV1(x1))
                 For x2 = 0 To ArchivosV1.Count - 1
-                    FileCopy(ArchivosV1(x2), DirectorioDestino + "\" + CarpetaHost(Directorio) + "\" + CarpetaHost(DirectoriosV1(x1)) + "\" + FileNameExt(ArchivosV1(x2)))
+                    If ReemplazarTodo OrElse Not IO.File.Exists(Destino + "\" + CarpetaHost(DirectoriosV1(x1)) + "\" + FileNameExt(ArchivosV1(x2))) Then FileCopy(ArchivosV1(x2), Destino + "\" + CarpetaHost(DirectoriosV1(x1)) + "\" + FileNameExt(ArchivosV1(x2)))
                 Next
             Next
             ArchivosV1 = ListArchivos(Directorio)
             For x3 = 0 To ArchivosV1.Count - 1
-                FileCopy(ArchivosV1(x3), DirectorioDestino + "\" + CarpetaHost(Directorio) + "\" + FileNameExt(ArchivosV1(x3)))
+                If ReemplazarTodo OrElse Not IO.File.Exists(Destino + "\" + FileNameExt(ArchivosV1(x3))) Then FileCopy(ArchivosV1(x3), Destino + "\" + FileNameExt(ArchivosV1(x3)))
             Next
             Return True
         Catch ex As Exception
