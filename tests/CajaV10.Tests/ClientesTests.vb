@@ -105,7 +105,11 @@ Public Class ClientesTests
                                          Tecla(F, Keys.F2)
                                      End Sub), "123456789016", MsgBoxResult.Ok,
                   En(Of InfoCliente)(Sub(F) Tecla(F, Keys.F2)), "123456789015",
-                  En(Of InfoCliente)(Sub(F) Tecla(F, Keys.F3)),
+                  En(Of InfoCliente)(Sub(F)
+                                         ' Dos altas a la vez se pisarían el renglón en el log del sustituto.
+                                         Esperar(Function() File.Exists(Log) AndAlso File.ReadAllText(Log).EndsWith(vbLf))
+                                         Tecla(F, Keys.F3)
+                                     End Sub),
                   En(Of InfoCliente)(Sub(F) Tecla(F, Keys.Escape)))
         Tecla(C, Keys.F10)
         Esperar(Function() SinResponder() = 0)
